@@ -1,0 +1,265 @@
+namespace AVCOMPAREXLib
+{
+    /// <summary>
+    /// Receives the control's outgoing COM events and forwards each one to the matching delegate
+    /// field. ClassInterfaceType.None means COM reaches it only through the event interface it
+    /// implements, not through a generated class interface.
+    /// </summary>
+    [global::System.Runtime.InteropServices.ClassInterfaceAttribute(global::System.Runtime.InteropServices.ClassInterfaceType.None)]
+    public sealed class _DAvCompareXEvents_SinkHelper : _DAvCompareXEvents
+    {
+        /// <summary>
+        /// Each delegate field may be null; a null field means nobody has subscribed to that event,
+        /// and the matching handler method then does nothing.
+        /// </summary>
+        public _DAvCompareXEvents_FlipChangedEventHandler m_FlipChangedDelegate;
+        public _DAvCompareXEvents_RotateChangedEventHandler m_RotateChangedDelegate;
+        public _DAvCompareXEvents_PageChangedEventHandler m_PageChangedDelegate;
+        public _DAvCompareXEvents_ExtentsChangedEventHandler m_ExtentsChangedDelegate;
+        public _DAvCompareXEvents_HelpStringEventHandler m_HelpStringDelegate;
+        public _DAvCompareXEvents_StatusChangedEventHandler m_StatusChangedDelegate;
+        /// <summary>
+        /// Cookie for this sink's connection-point subscription. Zero means no connection has been
+        /// recorded yet; keep the value so the same connection can be identified when it is
+        /// removed.
+        /// </summary>
+        public int m_dwCookie;
+
+        /// <summary>
+        /// Every handler has the same shape: it calls the delegate only when one is set, so an
+        /// event raised with no subscriber is dropped silently rather than throwing a
+        /// NullReferenceException back into the control.
+        /// </summary>
+        public void FlipChanged(short a)
+        {
+            if (m_FlipChangedDelegate != null)
+            {
+                // The delegate runs on whatever thread the control raises the event from, and an
+                // exception thrown by a subscriber propagates back through this call into the
+                // control.
+                m_FlipChangedDelegate(a);
+                return;
+            }
+        }
+        public void RotateChanged(short a)
+        {
+            if (m_RotateChangedDelegate != null)
+            {
+                m_RotateChangedDelegate(a);
+                return;
+            }
+        }
+        public void PageChanged(short a)
+        {
+            if (m_PageChangedDelegate != null)
+            {
+                m_PageChangedDelegate(a);
+                return;
+            }
+        }
+        /// <summary>
+        /// The four doubles are passed on in the order the control supplies them, with no
+        /// reordering or checking, so subscribers must read them in that same order.
+        /// </summary>
+        public void ExtentsChanged(double a, double b, double c, double d)
+        {
+            if (m_ExtentsChangedDelegate != null)
+            {
+                m_ExtentsChangedDelegate(a, b, c, d);
+                return;
+            }
+        }
+        /// <summary>
+        /// The string is handed to the subscriber exactly as marshalled and may be null or empty;
+        /// no check is made here.
+        /// </summary>
+        public void HelpString(string a)
+        {
+            if (m_HelpStringDelegate != null)
+            {
+                m_HelpStringDelegate(a);
+                return;
+            }
+        }
+        public void StatusChanged(short a)
+        {
+            if (m_StatusChangedDelegate != null)
+            {
+                m_StatusChangedDelegate(a);
+                return;
+            }
+        }
+
+        /// <summary>
+        /// Internal, so only code in this assembly can create a sink; outside callers get one
+        /// indirectly by subscribing to the events.
+        /// </summary>
+        internal _DAvCompareXEvents_SinkHelper()
+        {
+            // The cookie starts at zero and every delegate starts null, so a fresh sink forwards
+            // nothing until delegates are assigned.
+            m_dwCookie = 0;
+            m_FlipChangedDelegate = null;
+            m_RotateChangedDelegate = null;
+            m_PageChangedDelegate = null;
+            m_ExtentsChangedDelegate = null;
+            m_HelpStringDelegate = null;
+            m_StatusChangedDelegate = null;
+        }
+    }
+
+
+
+    /// <summary>
+    /// ComImport class: the runtime creates the real COM object from the Guid below instead of
+    /// running managed constructor code. The Guid and the listed interfaces must stay matched to
+    /// the registered control, or creation and casts fail.
+    /// </summary>
+    [global::System.Runtime.InteropServices.TypeLibTypeAttribute(((short)(34)))]
+    [global::System.Runtime.InteropServices.GuidAttribute("CF1DAA9D-4300-11D5-B7EC-00E0291BF403")]
+    [global::System.Runtime.InteropServices.ClassInterfaceAttribute(global::System.Runtime.InteropServices.ClassInterfaceType.None)]
+    [global::System.Runtime.InteropServices.ComSourceInterfacesAttribute("AVCOMPAREXLib._DAvCompareXEvents\0\0")]
+    [global::System.Runtime.InteropServices.ComImport()]
+    public class AvCompareXClass : AVCOMPAREXLib._DAvCompareX, AVCOMPAREXLib.AvCompareX, AVCOMPAREXLib._DAvCompareXEvents_Event
+    {
+        /// <summary>
+        /// InternalCall with MethodCodeType.Runtime means the runtime supplies the body as a COM
+        /// call. PreserveSig means no HRESULT-to-exception translation is added in this signature.
+        /// </summary>
+        [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
+        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(20)))]
+        public virtual extern void ZoomFit();
+        
+        [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
+        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(21)))]
+        public virtual extern void ZoomPrevious();
+        
+        [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
+        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(22)))]
+        public virtual extern void ZoomWidth();
+        
+        [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
+        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(23)))]
+        public virtual extern void ZoomHeight();
+        
+        [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
+        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(24)))]
+        public virtual extern void ZoomFullResolution();
+        
+        /// <summary>
+        /// The factor is passed straight to the control; no range or sign check is made here, so
+        /// zero, negative or non-finite values reach the control as they are.
+        /// </summary>
+        [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
+        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(25)))]
+        public virtual extern void ZoomFactor(double factor);
+        
+        /// <summary>
+        /// The bool is marshalled to the control's own boolean representation by the interop layer;
+        /// what true or false selects is decided by the control.
+        /// </summary>
+        [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
+        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(26)))]
+        public virtual extern void PrintPreview(bool bDirectPreview);
+        
+        [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
+        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(27)))]
+        public virtual extern void Print(bool bDirectPrint);
+        
+        [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
+        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(28)))]
+        public virtual extern void PageNext();
+        
+        [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
+        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(29)))]
+        public virtual extern void PagePrevious();
+        
+        [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
+        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(30)))]
+        public virtual extern void PageSelect();
+        
+        [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
+        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(31)))]
+        public virtual extern void SetContrastLight();
+        
+        [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
+        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(32)))]
+        public virtual extern void SetContrastDark();
+        
+        [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
+        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(33)))]
+        public virtual extern void SetContrastNormal();
+        
+        [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
+        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(34)))]
+        public virtual extern void SetContrastDarkest();
+        
+        /// <summary>
+        /// Returns the control's contrast setting as a raw int; the four SetContrast methods above
+        /// each take no value, so the meaning of each returned number comes from the control.
+        /// </summary>
+        [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
+        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(35)))]
+        public virtual extern int GetContrast();
+        
+        [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
+        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(36)))]
+        public virtual extern void SetAntiAlias();
+        
+        [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
+        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(37)))]
+        public virtual extern void InvertImage();
+        
+        [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
+        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(38)))]
+        public virtual extern void TileModeAutomatic();
+        
+        /// <summary>
+        /// This member name is part of the COM binding as declared, so renaming it breaks callers
+        /// without changing the DispId it invokes.
+        /// </summary>
+        [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
+        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(39)))]
+        public virtual extern void TileModePaparSpace();
+        
+        [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
+        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(40)))]
+        public virtual extern void TileModeModelSpace();
+        
+        [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
+        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(41)))]
+        public virtual extern void TileModeNoViewPorts();
+        
+        [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
+        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(42)))]
+        public virtual extern void ShowLayersDlg();
+        
+        [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
+        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(43)))]
+        public virtual extern void ShowBlocksDlg();
+        
+        [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
+        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(44)))]
+        public virtual extern void ShowNamedViewsDlg();
+        
+        [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
+        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(45)))]
+        public virtual extern void ShowXRefDlg();
+        
+        /// <summary>
+        /// The path is marshalled as a BSTR; a null string is passed through as a null BSTR. The
+        /// bool result is the control's own answer and is returned to the caller unchecked.
+        /// </summary>
+        [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
+        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(46)))]
+        public virtual extern bool SetLicenseFilePath([global::System.Runtime.InteropServices.MarshalAsAttribute(global::System.Runtime.InteropServices.UnmanagedType.BStr)] string sLicPath);
+        
+        /// <summary>
+        /// DispId -552 is the standard OLE dispatch ID for an About box, which is why it sits
+        /// outside the 20 to 46 range used by the other members.
+        /// </summary>
+        [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
+        [global::System.Runtime.InteropServices.DispIdAttribute(-552)]
+        public virtual extern void AboutBox();
+    }
+}

@@ -1,0 +1,171 @@
+namespace AVCOMPAREXLib
+{
+    using System;
+    using System.Runtime.CompilerServices;
+    using System.Runtime.InteropServices;
+    using System.Security.Permissions;
+
+    /// <summary>
+    /// Source (outgoing) interface the control fires events on. Its DispIds 1–6 must match the type
+    /// library, because IDispatch::Invoke routes events by number, not by name.
+    /// </summary>
+    [Guid("CF1DAA9C-4300-11D5-B7EC-00E0291BF403"), TypeLibType(TypeLibTypeFlags.FDispatchable), InterfaceType(ComInterfaceType.InterfaceIsIDispatch), ComImport]
+    public interface _DAvCompareXEvents
+    {
+        [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+        [DispId(1)]
+        void StatusChanged(short nNewStatus);
+        [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+        [DispId(2)]
+        void HelpString([MarshalAs(UnmanagedType.BStr)] string szMsg);
+        [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+        [DispId(3)]
+        void ExtentsChanged(double ExtMinX, double ExtMinY, double ExtMaxX, double ExtMaxY);
+        [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+        [DispId(4)]
+        void PageChanged(short nNewPage);
+        [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+        [DispId(5)]
+        void RotateChanged(short nNewRotate);
+        [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+        [DispId(6)]
+        void FlipChanged(short nNewFlip);
+    }
+
+    /// <summary>
+    /// Hidden dispatch interface the control is driven through. Calls are late-bound by DispId, so
+    /// the numbers must stay as the type library declares them. Renaming a method here is harmless,
+    /// but changing an id silently calls a different member.
+    /// </summary>
+    [Guid("CF1DAA9B-4300-11D5-B7EC-00E0291BF403"), TypeLibType(TypeLibTypeFlags.FHidden | TypeLibTypeFlags.FDispatchable), InterfaceType(ComInterfaceType.InterfaceIsIDispatch), ComImport]
+    public interface _DAvCompareX
+    {
+        [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+        [DispId(20)]
+        void ZoomFit();
+        [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+        [DispId(21)]
+        void ZoomPrevious();
+        [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+        [DispId(22)]
+        void ZoomWidth();
+        [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+        [DispId(23)]
+        void ZoomHeight();
+        [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+        [DispId(24)]
+        void ZoomFullResolution();
+        [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+        [DispId(25)]
+        void ZoomFactor(double factor);
+        [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+        [DispId(26)]
+        void PrintPreview(bool bDirectPreview);
+        [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+        [DispId(27)]
+        void Print(bool bDirectPrint);
+        [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+        [DispId(28)]
+        void PageNext();
+        [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+        [DispId(29)]
+        void PagePrevious();
+        [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+        [DispId(30)]
+        void PageSelect();
+        [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+        [DispId(0x1f)]
+        void SetContrastLight();
+        [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+        [DispId(0x20)]
+        void SetContrastDark();
+        [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+        [DispId(0x21)]
+        void SetContrastNormal();
+        [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+        [DispId(0x22)]
+        void SetContrastDarkest();
+        [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+        [DispId(0x23)]
+        int GetContrast();
+        [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+        [DispId(0x24)]
+        void SetAntiAlias();
+        [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+        [DispId(0x25)]
+        void InvertImage();
+        [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+        [DispId(0x26)]
+        void TileModeAutomatic();
+        /// <summary>
+        /// The misspelt name must stay as it is only when code binds to the member by name. The
+        /// call itself still goes through DispId 0x27.
+        /// </summary>
+        [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+        [DispId(0x27)]
+        void TileModePaparSpace();
+        /// <summary>
+        /// Written in decimal while its neighbours are hex. 40 is 0x28, so the run from 0x1f to
+        /// 0x2e stays contiguous.
+        /// </summary>
+        [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+        [DispId(40)]
+        void TileModeModelSpace();
+        [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+        [DispId(0x29)]
+        void TileModeNoViewPorts();
+        [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+        [DispId(0x2a)]
+        void ShowLayersDlg();
+        [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+        [DispId(0x2b)]
+        void ShowBlocksDlg();
+        [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+        [DispId(0x2c)]
+        void ShowNamedViewsDlg();
+        [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+        [DispId(0x2d)]
+        void ShowXRefDlg();
+        /// <summary>
+        /// The bool result is the control's own answer to the path it was given. PreserveSig means
+        /// no COM failure HRESULT is turned into an exception here.
+        /// </summary>
+        [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+        [DispId(0x2e)]
+        bool SetLicenseFilePath([MarshalAs(UnmanagedType.BStr)] string sLicPath);
+        /// <summary>
+        /// -552 is the standard DISPID_ABOUTBOX, which containers use for the control's About
+        /// entry. It is not part of the 20–46 run.
+        /// </summary>
+        [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+        [DispId(-552)]
+        void AboutBox();
+    }
+
+    /// <summary>
+    /// Managed delegates for the event sink, one per event in _DAvCompareXEvents. ComVisible(false)
+    /// keeps them out of any exported type library. Each signature must match its event method so
+    /// arguments pass through unchanged.
+    /// </summary>
+    [ComVisible(false)]
+    public delegate void _DAvCompareXEvents_ExtentsChangedEventHandler(double ExtMinX, double ExtMinY, double ExtMaxX, double ExtMaxY);
+
+    [ComVisible(false)]
+    public delegate void _DAvCompareXEvents_FlipChangedEventHandler(short nNewFlip);
+
+    /// <summary>
+    /// The BStr marshalling mirrors the event method's szMsg, so the string arrives as a managed
+    /// string.
+    /// </summary>
+    [ComVisible(false)]
+    public delegate void _DAvCompareXEvents_HelpStringEventHandler([MarshalAs(UnmanagedType.BStr)] string szMsg);
+
+    [ComVisible(false)]
+    public delegate void _DAvCompareXEvents_PageChangedEventHandler(short nNewPage);
+
+    [ComVisible(false)]
+    public delegate void _DAvCompareXEvents_RotateChangedEventHandler(short nNewRotate);
+
+    [ComVisible(false)]
+    public delegate void _DAvCompareXEvents_StatusChangedEventHandler(short nNewStatus);
+}

@@ -1,0 +1,259 @@
+#pragma warning disable 1591
+
+#pragma warning restore 1591
+
+namespace AUTOVUEXLib {
+    
+    
+    /// <summary>
+    ///_DAutoVueXEvents_SinkHelper用于管理“_DAutoVueXEvents”的接收
+    /// </summary>
+    [System.Runtime.InteropServices.ClassInterfaceAttribute(System.Runtime.InteropServices.ClassInterfaceType.None)]
+    public sealed class _DAutoVueXEvents_SinkHelper : _DAutoVueXEvents {
+        
+        /// <summary>
+        /// Each public delegate field holds the host handler for one event. A null field means the
+        /// matching event is ignored; assigning a field replaces any handler already stored there.
+        /// </summary>
+        public _DAutoVueXEvents_BasefileHyperlinkEventEventHandler m_BasefileHyperlinkEventDelegate;
+
+        public _DAutoVueXEvents_CrossProbeEventEventHandler m_CrossProbeEventDelegate;
+
+        public _DAutoVueXEvents_OnFileLoadProgressEventHandler m_OnFileLoadProgressDelegate;
+
+        public _DAutoVueXEvents_OnNewDocumentEventHandler m_OnNewDocumentDelegate;
+
+        public _DAutoVueXEvents_OnMouseMoveEventHandler m_OnMouseMoveDelegate;
+
+        public _DAutoVueXEvents_OnMMButtonDblClkEventHandler m_OnMMButtonDblClkDelegate;
+
+        public _DAutoVueXEvents_OnMMButtonUpEventHandler m_OnMMButtonUpDelegate;
+
+        public _DAutoVueXEvents_OnMMButtonDownEventHandler m_OnMMButtonDownDelegate;
+
+        public _DAutoVueXEvents_OnRMButtonDblClkEventHandler m_OnRMButtonDblClkDelegate;
+
+        public _DAutoVueXEvents_OnRMButtonUpEventHandler m_OnRMButtonUpDelegate;
+
+        public _DAutoVueXEvents_OnRMButtonDownEventHandler m_OnRMButtonDownDelegate;
+
+        public _DAutoVueXEvents_OnLMButtonDblClkEventHandler m_OnLMButtonDblClkDelegate;
+
+        public _DAutoVueXEvents_OnLMButtonUpEventHandler m_OnLMButtonUpDelegate;
+
+        public _DAutoVueXEvents_OnLMButtonDownEventHandler m_OnLMButtonDownDelegate;
+
+        public _DAutoVueXEvents_BookmarkFiredEventHandler m_BookmarkFiredDelegate;
+
+        public _DAutoVueXEvents_FlipChangedEventHandler m_FlipChangedDelegate;
+
+        public _DAutoVueXEvents_RotateChangedEventHandler m_RotateChangedDelegate;
+
+        public _DAutoVueXEvents_PageChangedEventHandler m_PageChangedDelegate;
+
+        public _DAutoVueXEvents_ExtentsChangedEventHandler m_ExtentsChangedDelegate;
+
+        public _DAutoVueXEvents_HelpStringEventHandler m_HelpStringDelegate;
+
+        public _DAutoVueXEvents_StatusChangedEventHandler m_StatusChangedDelegate;
+
+        public _DAutoVueXEvents_ModeChangedEventHandler m_ModeChangedDelegate;
+
+        /// <summary>
+        /// Identifies this sink's connection to the control's event source; the constructor starts
+        /// it at 0, and whatever code connects the sink is expected to store the value needed to
+        /// disconnect it later.
+        /// </summary>
+        public int m_dwCookie;
+        
+        /// <summary>
+        /// Called by the control through the _DAutoVueXEvents interface. The arguments are passed
+        /// on unchanged, and any exception thrown by the handler goes back to the caller.
+        /// </summary>
+        public void BasefileHyperlinkEvent(short a, short b, string c) {
+            // Without this null test the call on the next line would throw NullReferenceException
+            // whenever the host has not attached a hyperlink handler; every method below uses the
+            // same test for the same reason.
+            if ((this.m_BasefileHyperlinkEventDelegate != null)) {
+                this.m_BasefileHyperlinkEventDelegate(a, b, c);
+            }
+        }
+        
+        public void CrossProbeEvent(short a) {
+            if ((this.m_CrossProbeEventDelegate != null)) {
+                this.m_CrossProbeEventDelegate(a);
+            }
+        }
+        
+        /// <summary>
+        /// The progress value reaches the handler exactly as the control sends it; no range check
+        /// or scaling is done here.
+        /// </summary>
+        public void OnFileLoadProgress(double a) {
+            if ((this.m_OnFileLoadProgressDelegate != null)) {
+                this.m_OnFileLoadProgressDelegate(a);
+            }
+        }
+        
+        public void OnNewDocument(string a) {
+            if ((this.m_OnNewDocumentDelegate != null)) {
+                this.m_OnNewDocumentDelegate(a);
+            }
+        }
+        
+        /// <summary>
+        /// Mouse moves can arrive very often, so a handler attached here runs on every move and its
+        /// cost directly affects how responsive the viewer is.
+        /// </summary>
+        public void OnMouseMove(double a, double b) {
+            if ((this.m_OnMouseMoveDelegate != null)) {
+                this.m_OnMouseMoveDelegate(a, b);
+            }
+        }
+        
+        /// <summary>
+        /// The nine mouse-button methods keep the same order of arguments as the interface. Button
+        /// down, up and double-click each reach a separate handler, so a host must attach all the
+        /// ones it needs.
+        /// </summary>
+        public void OnMMButtonDblClk(double a, double b) {
+            if ((this.m_OnMMButtonDblClkDelegate != null)) {
+                this.m_OnMMButtonDblClkDelegate(a, b);
+            }
+        }
+        
+        public void OnMMButtonUp(double a, double b) {
+            if ((this.m_OnMMButtonUpDelegate != null)) {
+                this.m_OnMMButtonUpDelegate(a, b);
+            }
+        }
+        
+        public void OnMMButtonDown(double a, double b) {
+            if ((this.m_OnMMButtonDownDelegate != null)) {
+                this.m_OnMMButtonDownDelegate(a, b);
+            }
+        }
+        
+        public void OnRMButtonDblClk(double a, double b) {
+            if ((this.m_OnRMButtonDblClkDelegate != null)) {
+                this.m_OnRMButtonDblClkDelegate(a, b);
+            }
+        }
+        
+        public void OnRMButtonUp(double a, double b) {
+            if ((this.m_OnRMButtonUpDelegate != null)) {
+                this.m_OnRMButtonUpDelegate(a, b);
+            }
+        }
+        
+        public void OnRMButtonDown(double a, double b) {
+            if ((this.m_OnRMButtonDownDelegate != null)) {
+                this.m_OnRMButtonDownDelegate(a, b);
+            }
+        }
+        
+        public void OnLMButtonDblClk(double a, double b) {
+            if ((this.m_OnLMButtonDblClkDelegate != null)) {
+                this.m_OnLMButtonDblClkDelegate(a, b);
+            }
+        }
+        
+        public void OnLMButtonUp(double a, double b) {
+            if ((this.m_OnLMButtonUpDelegate != null)) {
+                this.m_OnLMButtonUpDelegate(a, b);
+            }
+        }
+        
+        public void OnLMButtonDown(double a, double b) {
+            if ((this.m_OnLMButtonDownDelegate != null)) {
+                this.m_OnLMButtonDownDelegate(a, b);
+            }
+        }
+        
+        public void BookmarkFired(string a) {
+            if ((this.m_BookmarkFiredDelegate != null)) {
+                this.m_BookmarkFiredDelegate(a);
+            }
+        }
+        
+        public void FlipChanged(short a) {
+            if ((this.m_FlipChangedDelegate != null)) {
+                this.m_FlipChangedDelegate(a);
+            }
+        }
+        
+        public void RotateChanged(short a) {
+            if ((this.m_RotateChangedDelegate != null)) {
+                this.m_RotateChangedDelegate(a);
+            }
+        }
+        
+        public void PageChanged(short a) {
+            if ((this.m_PageChangedDelegate != null)) {
+                this.m_PageChangedDelegate(a);
+            }
+        }
+        
+        /// <summary>
+        /// All four extent values are passed in the order they are received; swapping them here
+        /// would silently change what the handler reads.
+        /// </summary>
+        public void ExtentsChanged(double a, double b, double c, double d) {
+            if ((this.m_ExtentsChangedDelegate != null)) {
+                this.m_ExtentsChangedDelegate(a, b, c, d);
+            }
+        }
+        
+        public void HelpString(string a) {
+            if ((this.m_HelpStringDelegate != null)) {
+                this.m_HelpStringDelegate(a);
+            }
+        }
+        
+        public void StatusChanged(short a) {
+            if ((this.m_StatusChangedDelegate != null)) {
+                this.m_StatusChangedDelegate(a);
+            }
+        }
+        
+        /// <summary>
+        /// Both short values go to the handler in the order received, with no validation.
+        /// </summary>
+        public void ModeChanged(short a, short b) {
+            if ((this.m_ModeChangedDelegate != null)) {
+                this.m_ModeChangedDelegate(a, b);
+            }
+        }
+        
+        /// <summary>
+        /// Internal, so only code in this assembly can create a sink. Every delegate starts null
+        /// and the cookie starts at 0, so events that arrive before any handler is attached are
+        /// silently dropped.
+        /// </summary>
+        internal _DAutoVueXEvents_SinkHelper() {
+            this.m_dwCookie = 0;
+            this.m_BasefileHyperlinkEventDelegate = null;
+            this.m_CrossProbeEventDelegate = null;
+            this.m_OnFileLoadProgressDelegate = null;
+            this.m_OnNewDocumentDelegate = null;
+            this.m_OnMouseMoveDelegate = null;
+            this.m_OnMMButtonDblClkDelegate = null;
+            this.m_OnMMButtonUpDelegate = null;
+            this.m_OnMMButtonDownDelegate = null;
+            this.m_OnRMButtonDblClkDelegate = null;
+            this.m_OnRMButtonUpDelegate = null;
+            this.m_OnRMButtonDownDelegate = null;
+            this.m_OnLMButtonDblClkDelegate = null;
+            this.m_OnLMButtonUpDelegate = null;
+            this.m_OnLMButtonDownDelegate = null;
+            this.m_BookmarkFiredDelegate = null;
+            this.m_FlipChangedDelegate = null;
+            this.m_RotateChangedDelegate = null;
+            this.m_PageChangedDelegate = null;
+            this.m_ExtentsChangedDelegate = null;
+            this.m_HelpStringDelegate = null;
+            this.m_StatusChangedDelegate = null;
+            this.m_ModeChangedDelegate = null;
+        }
+    }
+}

@@ -1,0 +1,10 @@
+namespace OfficeControlLIB
+{
+    using System.Runtime.InteropServices;
+
+    /// <summary>
+    /// Delegate for AfterCheckSign; hidden from COM, for managed subscribers only.
+    /// </summary>
+    [ComVisible(false)]
+    public delegate void IDOfficeCtlEvents_AfterCheckSignEventHandler();
+}

@@ -1,0 +1,10 @@
+namespace OfficeControlLIB
+{
+    using System.Runtime.InteropServices;
+
+    /// <summary>
+    /// Delegate for OnPPTSlideShowBegin; it takes no arguments, only signals the event.
+    /// </summary>
+    [ComVisible(false)]
+    public delegate void IDOfficeCtlEvents_OnPPTSlideShowBeginEventHandler();
+}
