@@ -92,7 +92,7 @@ Module mMain
 
         Cursor.Current = Cursors.WaitCursor
 
-        ipos = strPathFrom.LastIndexOf("\")
+        ipos = strPathFrom.LastIndexOfAny(New Char() {"\"c, "/"c})
         If ipos = 0 Then Exit Sub
         If Not Directory.Exists(strPathFrom) Then Exit Sub
         ' For example, "C:\Data\Docs" gives ipos 7 and 12 - 7 - 1 = 4 characters, so "Docs" is
