@@ -52,7 +52,30 @@ namespace AttachManageLIB
     /// changing parameter types, order or marshaling breaks the COM event sink.
     /// </summary>
     [System.Runtime.InteropServices.ComVisible(false)]
-    [System.Runtime.InteropServices.TypeLibTypeAttribute((short)16)]
     public delegate void IDAttachManageEvents_BeforeFileCommandEventHandler( [System.Runtime.InteropServices.In] calnonoCommandId cmdType,  [System.Runtime.InteropServices.In] bool IsServerFile,  [System.Runtime.InteropServices.In] [System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] string FilePathOrURL,  [System.Runtime.InteropServices.In] [System.Runtime.InteropServices.Optional] [System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)] object AttachFile);
+
+    [System.Runtime.InteropServices.ComVisible(false)]
+    public delegate void IDAttachManageEvents_BeforeFileOpenedEventHandler([System.Runtime.InteropServices.In] calnonoCommandId cmdType, [System.Runtime.InteropServices.In] [System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)] object AttachFile);
+
+    [System.Runtime.InteropServices.ComVisible(false)]
+    public delegate void IDAttachManageEvents_OnCustomMenuCommandEventHandler([System.Runtime.InteropServices.In] int menuIndex, [System.Runtime.InteropServices.In] [System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] string menuCaption, [System.Runtime.InteropServices.In] int myMenuID);
+
+    [System.Runtime.InteropServices.ComVisible(false)]
+    public delegate void IDAttachManageEvents_OnFileSelectededEventHandler([System.Runtime.InteropServices.In] [System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)] object AttachFile);
+
+    [System.Runtime.InteropServices.ComVisible(false)]
+    public delegate void IDAttachManageEvents_BeforeFileAddedEventHandler([System.Runtime.InteropServices.In] bool IsServerFile, [System.Runtime.InteropServices.In] [System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] string FilePathOrURL, [System.Runtime.InteropServices.In] [System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] string FileName, [System.Runtime.InteropServices.In] int FileSize);
+
+    [System.Runtime.InteropServices.ComVisible(false)]
+    public delegate void IDAttachManageEvents_OnLocalFileAddedEventHandler([System.Runtime.InteropServices.In] [System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] string FilePath, [System.Runtime.InteropServices.In] [System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] string AttachName, [System.Runtime.InteropServices.In] [System.Runtime.InteropServices.Optional] [System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)] object AttachFile);
+
+    [System.Runtime.InteropServices.ComVisible(false)]
+    public delegate void IDAttachManageEvents_OnSelectChangeEventHandler([System.Runtime.InteropServices.In] [System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)] object SelectCount);
+
+    [System.Runtime.InteropServices.ComVisible(false)]
+    public delegate void IDAttachManageEvents_OnStatusChangeEventHandler([System.Runtime.InteropServices.In] [System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] string StatusText, [System.Runtime.InteropServices.In] [System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)] object StatusCode);
+
+    [System.Runtime.InteropServices.ComVisible(false)]
+    public delegate void IDAttachManageEvents_AfterSaveToURLEventHandler([System.Runtime.InteropServices.In] [System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] string RetData, [System.Runtime.InteropServices.In] [System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)] object ErrorCode);
 }
 #pragma warning restore 1591

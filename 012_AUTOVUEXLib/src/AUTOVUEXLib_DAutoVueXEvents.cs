@@ -101,90 +101,68 @@ namespace AUTOVUEXLib
     /// handler.
     /// </summary>
     [ComVisible(false)]
-    [TypeLibType(TypeLibTypeFlags.FHidden)]
     public delegate void _DAutoVueXEvents_BasefileHyperlinkEventEventHandler(short nEventType, short nArg1, [MarshalAs(UnmanagedType.BStr)] string szArg2);
 
-    [TypeLibType(TypeLibTypeFlags.FHidden)]
     [ComVisible(false)]
     public delegate void _DAutoVueXEvents_BookmarkFiredEventHandler([MarshalAs(UnmanagedType.BStr)] string szFileName);
 
     [ComVisible(false)]
-    [TypeLibType(TypeLibTypeFlags.FHidden)]
     public delegate void _DAutoVueXEvents_CrossProbeEventEventHandler(short nEventType);
 
     [ComVisible(false)]
-    [TypeLibType(TypeLibTypeFlags.FHidden)]
     public delegate void _DAutoVueXEvents_ExtentsChangedEventHandler(double ExtMinX, double ExtMinY, double ExtMaxX, double ExtMaxY);
 
-    [TypeLibType(TypeLibTypeFlags.FHidden)]
     [ComVisible(false)]
     public delegate void _DAutoVueXEvents_FlipChangedEventHandler(short nNewFlip);
 
-    [TypeLibType(TypeLibTypeFlags.FHidden)]
     [ComVisible(false)]
     public delegate void _DAutoVueXEvents_HelpStringEventHandler([MarshalAs(UnmanagedType.BStr)] string szMsg);
 
-    [TypeLibType(TypeLibTypeFlags.FHidden)]
     [ComVisible(false)]
     public delegate void _DAutoVueXEvents_ModeChangedEventHandler(short nOldMode, short nNewMode);
 
-    [TypeLibType(TypeLibTypeFlags.FHidden)]
     [ComVisible(false)]
     public delegate void _DAutoVueXEvents_OnFileLoadProgressEventHandler(double percent);
 
     [ComVisible(false)]
-    [TypeLibType(TypeLibTypeFlags.FHidden)]
     public delegate void _DAutoVueXEvents_OnLMButtonDblClkEventHandler(double xPos, double yPos);
 
     [ComVisible(false)]
-    [TypeLibType(TypeLibTypeFlags.FHidden)]
     public delegate void _DAutoVueXEvents_OnLMButtonDownEventHandler(double xPos, double yPos);
 
     [ComVisible(false)]
-    [TypeLibType(TypeLibTypeFlags.FHidden)]
     public delegate void _DAutoVueXEvents_OnLMButtonUpEventHandler(double xPos, double yPos);
 
-    [TypeLibType(TypeLibTypeFlags.FHidden)]
     [ComVisible(false)]
     public delegate void _DAutoVueXEvents_OnMMButtonDblClkEventHandler(double xPos, double yPos);
 
     [ComVisible(false)]
-    [TypeLibType(TypeLibTypeFlags.FHidden)]
     public delegate void _DAutoVueXEvents_OnMMButtonDownEventHandler(double xPos, double yPos);
 
     [ComVisible(false)]
-    [TypeLibType(TypeLibTypeFlags.FHidden)]
     public delegate void _DAutoVueXEvents_OnMMButtonUpEventHandler(double xPos, double yPos);
 
     [ComVisible(false)]
-    [TypeLibType(TypeLibTypeFlags.FHidden)]
     public delegate void _DAutoVueXEvents_OnMouseMoveEventHandler(double xPos, double yPos);
 
     [ComVisible(false)]
-    [TypeLibType(TypeLibTypeFlags.FHidden)]
     public delegate void _DAutoVueXEvents_OnNewDocumentEventHandler([MarshalAs(UnmanagedType.BStr)] string szFileName);
 
     [ComVisible(false)]
-    [TypeLibType(TypeLibTypeFlags.FHidden)]
     public delegate void _DAutoVueXEvents_OnRMButtonDblClkEventHandler(double xPos, double yPos);
 
-    [TypeLibType(TypeLibTypeFlags.FHidden)]
     [ComVisible(false)]
     public delegate void _DAutoVueXEvents_OnRMButtonDownEventHandler(double xPos, double yPos);
 
-    [TypeLibType(TypeLibTypeFlags.FHidden)]
     [ComVisible(false)]
     public delegate void _DAutoVueXEvents_OnRMButtonUpEventHandler(double xPos, double yPos);
 
     [ComVisible(false)]
-    [TypeLibType(TypeLibTypeFlags.FHidden)]
     public delegate void _DAutoVueXEvents_PageChangedEventHandler(short nNewPage);
 
-    [TypeLibType(TypeLibTypeFlags.FHidden)]
     [ComVisible(false)]
     public delegate void _DAutoVueXEvents_RotateChangedEventHandler(short nNewRotate);
 
     [ComVisible(false)]
-    [TypeLibType(TypeLibTypeFlags.FHidden)]
     public delegate void _DAutoVueXEvents_StatusChangedEventHandler(short nNewStatus);
 }

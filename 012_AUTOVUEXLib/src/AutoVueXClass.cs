@@ -16,6 +16,66 @@ namespace AUTOVUEXLib
 	public class AutoVueXClass : _DAutoVueX, AutoVueX, _DAutoVueXEvents_Event
 	{
 		
+		[DispId(1)]
+		public virtual extern string SRC { [return: MarshalAs(UnmanagedType.BStr)] get; [param: MarshalAs(UnmanagedType.BStr)] set; }
+
+		[DispId(2)]
+		public virtual extern bool ShowScrollBars { get; set; }
+
+		[DispId(3)]
+		public virtual extern bool ShowMainToolBar { get; set; }
+
+		[DispId(4)]
+		public virtual extern bool ShowAuxiToolBar { get; set; }
+
+		[DispId(5)]
+		public virtual extern bool ShowStatusBar { get; set; }
+
+		[DispId(6)]
+		public virtual extern bool EnablePopupMenu { get; set; }
+
+		[DispId(7)]
+		public virtual extern bool MrkMainToolbar { get; set; }
+
+		[DispId(8)]
+		public virtual extern bool MrkPensToolbar { get; set; }
+
+		[DispId(9)]
+		public virtual extern bool MrkEntitiesToolbar { get; set; }
+
+		[DispId(10)]
+		public virtual extern bool MrkColorsToolbar { get; set; }
+
+		[DispId(11)]
+		public virtual extern uint BgColor { get; set; }
+
+		[DispId(12)]
+		public virtual extern short Rotate { get; set; }
+
+		[DispId(13)]
+		public virtual extern short Flip { get; set; }
+
+		[DispId(14)]
+		public virtual extern short Page { get; set; }
+
+		[DispId(15)]
+		public virtual extern short Extents { get; set; }
+
+		[DispId(16)]
+		public virtual extern double ExtMinX { get; set; }
+
+		[DispId(17)]
+		public virtual extern double ExtMinY { get; set; }
+
+		[DispId(18)]
+		public virtual extern double ExtMaxX { get; set; }
+
+		[DispId(19)]
+		public virtual extern double ExtMaxY { get; set; }
+
+		[DispId(20)]
+		public virtual extern string MrkFileLocation { [return: MarshalAs(UnmanagedType.BStr)] get; [param: MarshalAs(UnmanagedType.BStr)] set; }
+
 		/// <summary>
 		/// Every member here is an extern with InternalCall and no managed body. The runtime
 		/// forwards each call to the COM object, so adding a body or making it non-extern breaks
@@ -887,5 +947,28 @@ namespace AUTOVUEXLib
 		
 	
 		public virtual extern void AboutBox();
+
+		public virtual extern event _DAutoVueXEvents_ModeChangedEventHandler ModeChanged;
+		public virtual extern event _DAutoVueXEvents_StatusChangedEventHandler StatusChanged;
+		public virtual extern event _DAutoVueXEvents_HelpStringEventHandler HelpString;
+		public virtual extern event _DAutoVueXEvents_ExtentsChangedEventHandler ExtentsChanged;
+		public virtual extern event _DAutoVueXEvents_PageChangedEventHandler PageChanged;
+		public virtual extern event _DAutoVueXEvents_RotateChangedEventHandler RotateChanged;
+		public virtual extern event _DAutoVueXEvents_FlipChangedEventHandler FlipChanged;
+		public virtual extern event _DAutoVueXEvents_BookmarkFiredEventHandler BookmarkFired;
+		public virtual extern event _DAutoVueXEvents_OnLMButtonDownEventHandler OnLMButtonDown;
+		public virtual extern event _DAutoVueXEvents_OnLMButtonUpEventHandler OnLMButtonUp;
+		public virtual extern event _DAutoVueXEvents_OnLMButtonDblClkEventHandler OnLMButtonDblClk;
+		public virtual extern event _DAutoVueXEvents_OnRMButtonDownEventHandler OnRMButtonDown;
+		public virtual extern event _DAutoVueXEvents_OnRMButtonUpEventHandler OnRMButtonUp;
+		public virtual extern event _DAutoVueXEvents_OnRMButtonDblClkEventHandler OnRMButtonDblClk;
+		public virtual extern event _DAutoVueXEvents_OnMMButtonDownEventHandler OnMMButtonDown;
+		public virtual extern event _DAutoVueXEvents_OnMMButtonUpEventHandler OnMMButtonUp;
+		public virtual extern event _DAutoVueXEvents_OnMMButtonDblClkEventHandler OnMMButtonDblClk;
+		public virtual extern event _DAutoVueXEvents_OnMouseMoveEventHandler OnMouseMove;
+		public virtual extern event _DAutoVueXEvents_OnNewDocumentEventHandler OnNewDocument;
+		public virtual extern event _DAutoVueXEvents_OnFileLoadProgressEventHandler OnFileLoadProgress;
+		public virtual extern event _DAutoVueXEvents_CrossProbeEventEventHandler CrossProbeEvent;
+		public virtual extern event _DAutoVueXEvents_BasefileHyperlinkEventEventHandler BasefileHyperlinkEvent;
 	}
 }

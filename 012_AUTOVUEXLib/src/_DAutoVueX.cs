@@ -15,6 +15,66 @@ namespace AUTOVUEXLib {
     [System.Runtime.InteropServices.InterfaceTypeAttribute(((short)(2)))]
     public interface _DAutoVueX {
         
+        [System.Runtime.InteropServices.DispIdAttribute(1)]
+        string SRC { [return: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] get; [param: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] set; }
+        
+        [System.Runtime.InteropServices.DispIdAttribute(2)]
+        bool ShowScrollBars { get; set; }
+        
+        [System.Runtime.InteropServices.DispIdAttribute(3)]
+        bool ShowMainToolBar { get; set; }
+        
+        [System.Runtime.InteropServices.DispIdAttribute(4)]
+        bool ShowAuxiToolBar { get; set; }
+        
+        [System.Runtime.InteropServices.DispIdAttribute(5)]
+        bool ShowStatusBar { get; set; }
+        
+        [System.Runtime.InteropServices.DispIdAttribute(6)]
+        bool EnablePopupMenu { get; set; }
+        
+        [System.Runtime.InteropServices.DispIdAttribute(7)]
+        bool MrkMainToolbar { get; set; }
+        
+        [System.Runtime.InteropServices.DispIdAttribute(8)]
+        bool MrkPensToolbar { get; set; }
+        
+        [System.Runtime.InteropServices.DispIdAttribute(9)]
+        bool MrkEntitiesToolbar { get; set; }
+        
+        [System.Runtime.InteropServices.DispIdAttribute(10)]
+        bool MrkColorsToolbar { get; set; }
+        
+        [System.Runtime.InteropServices.DispIdAttribute(11)]
+        uint BgColor { get; set; }
+        
+        [System.Runtime.InteropServices.DispIdAttribute(12)]
+        short Rotate { get; set; }
+        
+        [System.Runtime.InteropServices.DispIdAttribute(13)]
+        short Flip { get; set; }
+        
+        [System.Runtime.InteropServices.DispIdAttribute(14)]
+        short Page { get; set; }
+        
+        [System.Runtime.InteropServices.DispIdAttribute(15)]
+        short Extents { get; set; }
+        
+        [System.Runtime.InteropServices.DispIdAttribute(16)]
+        double ExtMinX { get; set; }
+        
+        [System.Runtime.InteropServices.DispIdAttribute(17)]
+        double ExtMinY { get; set; }
+        
+        [System.Runtime.InteropServices.DispIdAttribute(18)]
+        double ExtMaxX { get; set; }
+        
+        [System.Runtime.InteropServices.DispIdAttribute(19)]
+        double ExtMaxY { get; set; }
+        
+        [System.Runtime.InteropServices.DispIdAttribute(20)]
+        string MrkFileLocation { [return: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] get; [param: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] set; }
+        
         /// <summary>
         /// DispIds run 21 to 115 in declaration order, with the About box as the one exception.
         /// Each number must match the control's type library. Renumbering, or reusing a number,
