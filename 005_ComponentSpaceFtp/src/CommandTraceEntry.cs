@@ -14,7 +14,19 @@ namespace ComponentSpace.Ftp
 		/// <summary>
 		/// Command response has been received.
 		/// </summary>
-		Response	=	1
+		Response	=	1,
+		/// <summary>
+		/// Command reply has been received (the same entries as Response).
+		/// </summary>
+		CommandReply	=	Response,
+		/// <summary>
+		/// The command connection's state has changed.
+		/// </summary>
+		Status		=	2,
+		/// <summary>
+		/// The data connection's state has changed.
+		/// </summary>
+		DataConnection	=	3
 	}
 
 	/// <summary>

@@ -623,7 +623,7 @@ namespace ComponentSpace.Ftp
 
 			OnCommandTraced(CommandTraceEntryType.DataConnection, "Connecting to data port " + remoteEndpoint.ToString());
 
-			ftpDataConnection.Connect(remoteEndpoint);
+			ftpDataConnection.Connect(remoteEndpoint, proxySettings);
 			
 			OnCommandTraced(CommandTraceEntryType.DataConnection, "Connected to data port " + remoteEndpoint.ToString());
 		}

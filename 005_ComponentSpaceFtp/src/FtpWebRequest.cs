@@ -95,6 +95,7 @@ namespace ComponentSpace.Ftp
 			{
 				ftpClient.RemoteFile.TransferMode = TransferMode.Binary;
 			}
+			ftpClient.RemoteFile.SetTransferMode();
 
 			// Open a data connection.
 			ftpClient.FtpCommandConnection.OpenDataConnection(ftpClient.FtpDataConnection, ftpClient.DataConnectionType);
@@ -185,6 +186,7 @@ namespace ComponentSpace.Ftp
 			{
 				ftpClient.RemoteFile.TransferMode = TransferMode.Binary;
 			}
+			ftpClient.RemoteFile.SetTransferMode();
 
 			// Open a data connection.
 			ftpClient.FtpCommandConnection.OpenDataConnection(ftpClient.FtpDataConnection, ftpClient.DataConnectionType);

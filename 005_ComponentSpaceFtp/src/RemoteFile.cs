@@ -1434,7 +1434,7 @@ namespace ComponentSpace.Ftp
 		/// Sent before every transfer so the current TransferMode value applies even if it was
 		/// changed since the last operation.
 		/// </summary>
-		private void SetTransferMode()
+		internal void SetTransferMode()
 		{
 			TypeCommand typeCommand = new TypeCommand();
 

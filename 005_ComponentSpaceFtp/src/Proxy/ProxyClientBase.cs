@@ -117,5 +117,21 @@ namespace ComponentSpace.Ftp.Proxy
 
 			return tcpClient;
 		}
+
+		/// <summary>
+		/// Reads count bytes, stopping early only at the end of the stream, and returns the number
+		/// read. A reply read to its exact length leaves the server's data that follows it in the
+		/// same segment, such as an FTP greeting, in the stream.
+		/// </summary>
+		protected static int Read(System.IO.Stream stream, byte[] buffer, int offset, int count)
+		{
+			int total = 0;
+			int read;
+
+			while (total < count && (read = stream.Read(buffer, offset + total, count - total)) > 0)
+				total += read;
+
+			return total;
+		}
 	}
 }

@@ -83,13 +83,13 @@ namespace ComponentSpace.Ftp.Proxy.Http
 			try
 			{
 				// Read the HTTP reply.
-				StreamReader reader = new StreamReader(tcpClient.GetStream());
+				Stream reader = tcpClient.GetStream();
 
 				// The HTTP reply should have the following format:
 				// HTTP/1.1 200 Connection established <CR><LF>
 				// <CR><LF>
 
-				string response = reader.ReadLine();
+				string response = ReadLine(reader);
 
 				// ReadLine returns null when the stream ends before any line arrives.
 				if (response == null)
@@ -133,7 +133,7 @@ namespace ComponentSpace.Ftp.Proxy.Http
 				// Skip the rest of the response.
 				while (true)
 				{
-					response = reader.ReadLine();
+					response = ReadLine(reader);
 
 					// The proxy closed the connection before sending the blank line that ends its
 					// headers.
@@ -173,6 +173,26 @@ namespace ComponentSpace.Ftp.Proxy.Http
 			}
 		}
 		
+		/// <summary>
+		/// Reads one line a byte at a time, so nothing after the reply's blank line is taken from
+		/// the stream. Returns null at the end of the stream.
+		/// </summary>
+		private static string ReadLine(Stream stream)
+		{
+			StringBuilder line = new StringBuilder();
+			int b;
+
+			while ((b = stream.ReadByte()) != -1)
+			{
+				if (b == '\n')
+					return line.ToString().TrimEnd('\r');
+
+				line.Append((char)b);
+			}
+
+			return line.Length > 0 ? line.ToString() : null;
+		}
+
 		#endregion
 
 		#region Public Constructors

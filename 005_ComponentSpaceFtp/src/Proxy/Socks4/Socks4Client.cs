@@ -9,10 +9,11 @@ namespace ComponentSpace.Ftp.Proxy.Socks4
 	internal class Socks4Client : ProxyClientBase
 	{
 		/// <summary>
-		/// A single read of up to this many bytes is taken as the whole reply; the proxy reply is
-		/// expected to fit in one read.
+		/// The reply buffer's size; the reply itself is read to its fixed length of replyLength
+		/// bytes.
 		/// </summary>
 		private const int maximumResponseLength		= 1024; // maximum number of bytes to receive
+		private const int replyLength				= 8;	// version, code, port and address
 		private const int defaultProxyPort			= 1080; // default SOCKS port number
 		/// <summary>
 		/// Selects the SOCKS4A encoding, where an unresolvable host name is sent to the proxy to
@@ -69,9 +70,7 @@ namespace ComponentSpace.Ftp.Proxy.Socks4
 
 				byte[] bytes = new byte[maximumResponseLength];
 
-				// Only one Read is made, so a reply split across TCP segments is parsed from
-				// whatever arrived first.
-				int byteCount = tcpClient.GetStream().Read(bytes, 0, bytes.Length);
+				int byteCount = Read(tcpClient.GetStream(), bytes, 0, replyLength);
 
 				// Zero bytes means the proxy closed the connection without replying.
 				if (byteCount <= 0)

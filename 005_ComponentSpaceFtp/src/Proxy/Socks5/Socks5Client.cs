@@ -12,8 +12,8 @@ namespace ComponentSpace.Ftp.Proxy.Socks5
 	internal class Socks5Client : ProxyClientBase
 	{
 		/// <summary>
-		/// Each reply is taken from a single Read into a buffer of this size, and only the
-		/// bytesReceived bytes are parsed.
+		/// Each reply is read into a buffer of this size, and only the bytesReceived bytes are
+		/// parsed.
 		/// </summary>
 		private const int maximumResponseLength = 1024;
 		/// <summary>
@@ -230,7 +230,17 @@ namespace ComponentSpace.Ftp.Proxy.Socks5
 			{
 				byte[] socks5CommandReplyBytes = new byte[maximumResponseLength];
 
-				int bytesReceived = tcpClient.GetStream().Read(socks5CommandReplyBytes, 0, socks5CommandReplyBytes.Length);
+				// The reply is version, code, reserved, address type, the address (4 or 16 bytes, or
+				// a length byte and a name) and the port, read to its exact length.
+				int bytesReceived = Read(tcpClient.GetStream(), socks5CommandReplyBytes, 0, 5);
+
+				if (bytesReceived == 5)
+				{
+					byte addressType = socks5CommandReplyBytes[3];
+					int addressLength = addressType == (byte)AddressType.IPv6 ? 16 :
+						addressType == (byte)AddressType.DomainName ? socks5CommandReplyBytes[4] + 1 : 4;
+					bytesReceived += Read(tcpClient.GetStream(), socks5CommandReplyBytes, 5, addressLength - 1 + 2);
+				}
 
 				if (bytesReceived <= 0)
 				{	
