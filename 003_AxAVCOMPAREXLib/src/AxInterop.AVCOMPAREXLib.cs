@@ -764,4 +764,16 @@ namespace AxAVCOMPAREXLib {
             this.nNewStatus = nNewStatus;
         }
     }
+    
+    public delegate void _DAvCompareXEvents_FlipChangedEventHandler(object sender, _DAvCompareXEvents_FlipChangedEvent e);
+    
+    public delegate void _DAvCompareXEvents_RotateChangedEventHandler(object sender, _DAvCompareXEvents_RotateChangedEvent e);
+    
+    public delegate void _DAvCompareXEvents_PageChangedEventHandler(object sender, _DAvCompareXEvents_PageChangedEvent e);
+    
+    public delegate void _DAvCompareXEvents_ExtentsChangedEventHandler(object sender, _DAvCompareXEvents_ExtentsChangedEvent e);
+    
+    public delegate void _DAvCompareXEvents_HelpStringEventHandler(object sender, _DAvCompareXEvents_HelpStringEvent e);
+    
+    public delegate void _DAvCompareXEvents_StatusChangedEventHandler(object sender, _DAvCompareXEvents_StatusChangedEvent e);
 }

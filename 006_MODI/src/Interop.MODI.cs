@@ -43,28 +43,90 @@ namespace MODI
 	/// Each delegate takes no arguments, so a handler must query the viewer itself for the new
 	/// page, scale or selection.
 	/// </summary>
-	[TypeLibType(TypeLibTypeFlags.FHidden)]
 	[ComVisible(false)]
 	public delegate void _IMiDocViewEvents_CurPageNumChangedEventHandler();
 
-	[TypeLibType(TypeLibTypeFlags.FHidden)]
 	[ComVisible(false)]
 	public delegate void _IMiDocViewEvents_FitmodeChangedEventHandler();
 
-	[ComVisible(false), TypeLibType(TypeLibTypeFlags.FHidden)]
+	[ComVisible(false)]
 	public delegate void _IMiDocViewEvents_PageChangedEventHandler();
 
-	[TypeLibType(TypeLibTypeFlags.FHidden)]
 	[ComVisible(false)]
 	public delegate void _IMiDocViewEvents_PageCountChangedEventHandler();
 
-	[ComVisible(false), TypeLibType(TypeLibTypeFlags.FHidden)]
+	[ComVisible(false)]
 	public delegate void _IMiDocViewEvents_ScaleChangedEventHandler();
 
-	[ComVisible(false), TypeLibType(TypeLibTypeFlags.FHidden)]
+	[ComVisible(false)]
 	public delegate void _IMiDocViewEvents_SelectionChangedEventHandler();
 
-	[TypeLibType(TypeLibTypeFlags.FHidden)]
 	[ComVisible(false)]
 	public delegate void _IMiDocViewEvents_VisibleRectChangedEventHandler();
+
+	public enum MiDocviewMode
+	{
+	}
+
+	public enum MiFITMODE
+	{
+	}
+
+	public enum MiActionState
+	{
+	}
+
+	public enum MiVIEWLAYER
+	{
+	}
+
+	/// <summary>
+	/// The viewer's interfaces are bound by DispId through IDispatch, so they are declared with
+	/// IDispatch's own interface ID: any automation object answers that cast, and each call is
+	/// then dispatched by the DispIds AxMiDocView carries.
+	/// </summary>
+	[Guid("00020400-0000-0000-C000-000000000046"), ComImport, InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
+	public interface IMiSelectableItem
+	{
+	}
+
+	[Guid("00020400-0000-0000-C000-000000000046"), ComImport, InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
+	public interface IMiSelectableImage
+	{
+	}
+
+	[Guid("00020400-0000-0000-C000-000000000046"), ComImport, InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
+	public interface IMiDocView
+	{
+		[DispId(1)]
+		object Document { get; set; }
+		[DispId(2)]
+		string FileName { get; set; }
+		[DispId(3)]
+		int PageNum { get; set; }
+		[DispId(4)]
+		int NumPages { get; }
+		[DispId(10)]
+		MiFITMODE FitMode { get; set; }
+		[DispId(11)]
+		MiActionState ActionState { get; set; }
+		[DispId(12)]
+		IMiSelectableItem TextSelection { get; set; }
+		[DispId(23)]
+		MiDocviewMode DocViewMode { get; set; }
+		[DispId(47)]
+		IMiSelectableImage ImageSelection { get; set; }
+		bool get_LayerVisible(MiVIEWLAYER index);
+		void set_LayerVisible(MiVIEWLAYER index, bool pfVisible);
+		void MoveSelectionToView(object pdispSelection);
+		void SelectAll(int nPage);
+		void SetScale(double dScaleX, double dScaleY);
+		void GetScale(ref double pdScaleX, ref double pdScaleY);
+		void MoveRectIntoView(int left, int top, int right, int bottom);
+		void GetVisibleRect(out int left, out int top, out int right, out int bottom);
+		void ImageToClient(int nPage, int lX, int lY, out int plSX, out int plSY);
+		void ClientToImage(int lSX, int lSY, out int pnPage, out int plX, out int plY);
+		void DocumentToClient(ref int plX, ref int plY);
+		void ClientToDocument(ref int plX, ref int plY);
+	}
 }

@@ -122,6 +122,170 @@ namespace AVCOMPAREXLib
     [global::System.Runtime.InteropServices.ComImport()]
     public class AvCompareXClass : AVCOMPAREXLib._DAvCompareX, AVCOMPAREXLib.AvCompareX, AVCOMPAREXLib._DAvCompareXEvents_Event
     {
+        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(1)))]
+        public virtual extern string File1 {
+            [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
+            get;
+            [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
+            set;
+        }
+        
+        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(2)))]
+        public virtual extern string File2 {
+            [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
+            get;
+            [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
+            set;
+        }
+        
+        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(3)))]
+        public virtual extern bool ShowMainToolBar {
+            [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
+            get;
+            [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
+            set;
+        }
+        
+        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(4)))]
+        public virtual extern bool ShowAuxiToolBar {
+            [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
+            get;
+            [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
+            set;
+        }
+        
+        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(5)))]
+        public virtual extern bool ShowStatusBar {
+            [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
+            get;
+            [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
+            set;
+        }
+        
+        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(6)))]
+        public virtual extern bool ShowScrollBar {
+            [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
+            get;
+            [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
+            set;
+        }
+        
+        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(7)))]
+        public virtual extern bool EnablePopupMenu {
+            [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
+            get;
+            [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
+            set;
+        }
+        
+        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(8)))]
+        public virtual extern uint CtlBgColor {
+            [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
+            get;
+            [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
+            set;
+        }
+        
+        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(9)))]
+        public virtual extern short Rotate {
+            [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
+            get;
+            [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
+            set;
+        }
+        
+        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(10)))]
+        public virtual extern short Flip {
+            [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
+            get;
+            [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
+            set;
+        }
+        
+        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(11)))]
+        public virtual extern short Page {
+            [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
+            get;
+            [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
+            set;
+        }
+        
+        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(12)))]
+        public virtual extern short ZoomType {
+            [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
+            get;
+            [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
+            set;
+        }
+        
+        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(13)))]
+        public virtual extern double ExtMinX {
+            [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
+            get;
+            [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
+            set;
+        }
+        
+        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(14)))]
+        public virtual extern double ExtMinY {
+            [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
+            get;
+            [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
+            set;
+        }
+        
+        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(15)))]
+        public virtual extern double ExtMaxX {
+            [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
+            get;
+            [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
+            set;
+        }
+        
+        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(16)))]
+        public virtual extern double ExtMaxY {
+            [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
+            get;
+            [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
+            set;
+        }
+        
+        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(17)))]
+        public virtual extern bool ViewAdditions {
+            [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
+            get;
+            [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
+            set;
+        }
+        
+        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(18)))]
+        public virtual extern bool ViewDeletions {
+            [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
+            get;
+            [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
+            set;
+        }
+        
+        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(19)))]
+        public virtual extern bool ViewUnchanged {
+            [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
+            get;
+            [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
+            set;
+        }
+        
+        public virtual extern event _DAvCompareXEvents_FlipChangedEventHandler FlipChanged;
+        
+        public virtual extern event _DAvCompareXEvents_RotateChangedEventHandler RotateChanged;
+        
+        public virtual extern event _DAvCompareXEvents_PageChangedEventHandler PageChanged;
+        
+        public virtual extern event _DAvCompareXEvents_ExtentsChangedEventHandler ExtentsChanged;
+        
+        public virtual extern event _DAvCompareXEvents_HelpStringEventHandler HelpString;
+        
+        public virtual extern event _DAvCompareXEvents_StatusChangedEventHandler StatusChanged;
+        
         /// <summary>
         /// InternalCall with MethodCodeType.Runtime means the runtime supplies the body as a COM
         /// call. PreserveSig means no HRESULT-to-exception translation is added in this signature.

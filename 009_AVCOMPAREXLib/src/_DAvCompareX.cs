@@ -40,6 +40,44 @@ namespace AVCOMPAREXLib
     [Guid("CF1DAA9B-4300-11D5-B7EC-00E0291BF403"), TypeLibType(TypeLibTypeFlags.FHidden | TypeLibTypeFlags.FDispatchable), InterfaceType(ComInterfaceType.InterfaceIsIDispatch), ComImport]
     public interface _DAvCompareX
     {
+        [DispId(1)]
+        string File1 { get; set; }
+        [DispId(2)]
+        string File2 { get; set; }
+        [DispId(3)]
+        bool ShowMainToolBar { get; set; }
+        [DispId(4)]
+        bool ShowAuxiToolBar { get; set; }
+        [DispId(5)]
+        bool ShowStatusBar { get; set; }
+        [DispId(6)]
+        bool ShowScrollBar { get; set; }
+        [DispId(7)]
+        bool EnablePopupMenu { get; set; }
+        [DispId(8)]
+        uint CtlBgColor { get; set; }
+        [DispId(9)]
+        short Rotate { get; set; }
+        [DispId(10)]
+        short Flip { get; set; }
+        [DispId(11)]
+        short Page { get; set; }
+        [DispId(12)]
+        short ZoomType { get; set; }
+        [DispId(13)]
+        double ExtMinX { get; set; }
+        [DispId(14)]
+        double ExtMinY { get; set; }
+        [DispId(15)]
+        double ExtMaxX { get; set; }
+        [DispId(16)]
+        double ExtMaxY { get; set; }
+        [DispId(17)]
+        bool ViewAdditions { get; set; }
+        [DispId(18)]
+        bool ViewDeletions { get; set; }
+        [DispId(19)]
+        bool ViewUnchanged { get; set; }
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
         [DispId(20)]
         void ZoomFit();
@@ -140,6 +178,30 @@ namespace AVCOMPAREXLib
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
         [DispId(-552)]
         void AboutBox();
+    }
+
+    /// <summary>
+    /// The coclass's default interface: `new AvCompareX()` creates AvCompareXClass, and its events
+    /// come from _DAvCompareXEvents_Event.
+    /// </summary>
+    [Guid("CF1DAA9B-4300-11D5-B7EC-00E0291BF403"), CoClass(typeof(AvCompareXClass)), ComImport]
+    public interface AvCompareX : _DAvCompareX, _DAvCompareXEvents_Event
+    {
+    }
+
+    /// <summary>
+    /// The events of _DAvCompareXEvents as .NET events; the runtime serves them on a COM object
+    /// through _DAvCompareXEvents_EventProvider.
+    /// </summary>
+    [ComEventInterface(typeof(_DAvCompareXEvents), typeof(_DAvCompareXEvents_EventProvider)), TypeLibType(TypeLibTypeFlags.FHidden), ComVisible(false)]
+    public interface _DAvCompareXEvents_Event
+    {
+        event _DAvCompareXEvents_FlipChangedEventHandler FlipChanged;
+        event _DAvCompareXEvents_RotateChangedEventHandler RotateChanged;
+        event _DAvCompareXEvents_PageChangedEventHandler PageChanged;
+        event _DAvCompareXEvents_ExtentsChangedEventHandler ExtentsChanged;
+        event _DAvCompareXEvents_HelpStringEventHandler HelpString;
+        event _DAvCompareXEvents_StatusChangedEventHandler StatusChanged;
     }
 
     /// <summary>

@@ -10,7 +10,7 @@ namespace OfficeControlLIB
 	/// </summary>
 
 	[ComVisible(false)]
-	internal sealed class IDOfficeCtlEvents_EventProvider : IDOfficeCtlEvents_Event,IDisposable
+	internal sealed partial class IDOfficeCtlEvents_EventProvider : IDOfficeCtlEvents_Event,IDisposable
 	{
 		//Connection point for Sinks
 		private UCOMIConnectionPointContainer m_ConnectionPointContainer; 

@@ -641,5 +641,38 @@ namespace OfficeControlLIB
         [return: MarshalAs(UnmanagedType.BStr)]
         [DispId(0x10225)]
         public virtual extern string GetDriveName([In] int index);
+        public virtual extern event IDOfficeCtlEvents_OnFileCommandEventHandler OnFileCommand;
+        public virtual extern event IDOfficeCtlEvents_OnDocumentOpenedEventHandler OnDocumentOpened;
+        public virtual extern event IDOfficeCtlEvents_OnDocumentClosedEventHandler OnDocumentClosed;
+        public virtual extern event IDOfficeCtlEvents_AfterPreviewClosedEventHandler AfterPreviewClosed;
+        public virtual extern event IDOfficeCtlEvents_OnStatusChangeEventHandler OnStatusChange;
+        public virtual extern event IDOfficeCtlEvents_OnWebGetFinishedEventHandler OnWebGetFinished;
+        public virtual extern event IDOfficeCtlEvents_OnWebExecuteFinishedEventHandler OnWebExecuteFinished;
+        public virtual extern event IDOfficeCtlEvents_OnCustomMenuCmdEventHandler OnCustomMenuCmd;
+        public virtual extern event IDOfficeCtlEvents_OnCustomFileMenuCmdEventHandler OnCustomFileMenuCmd;
+        public virtual extern event IDOfficeCtlEvents_AfterHandSignOrDrawEventHandler AfterHandSignOrDraw;
+        public virtual extern event IDOfficeCtlEvents_AfterCheckSignEventHandler AfterCheckSign;
+        public virtual extern event IDOfficeCtlEvents_OnSignSelectEventHandler OnSignSelect;
+        public virtual extern event IDOfficeCtlEvents_OnSheetSelectionChangeEventHandler OnSheetSelectionChange;
+        public virtual extern event IDOfficeCtlEvents_OnSheetBeforeDoubleClickEventHandler OnSheetBeforeDoubleClick;
+        public virtual extern event IDOfficeCtlEvents_OnSheetBeforeRightClickEventHandler OnSheetBeforeRightClick;
+        public virtual extern event IDOfficeCtlEvents_OnWordWPSSelChangeEventHandler OnWordWPSSelChange;
+        public virtual extern event IDOfficeCtlEvents_OnSheetChangeEventHandler OnSheetChange;
+        public virtual extern event IDOfficeCtlEvents_OnCustomMenuCmd2EventHandler OnCustomMenuCmd2;
+        public virtual extern event IDOfficeCtlEvents_AfterOpenFromURLEventHandler AfterOpenFromURL;
+        public virtual extern event IDOfficeCtlEvents_BeforeOriginalMenuCommandEventHandler BeforeOriginalMenuCommand;
+        public virtual extern event IDOfficeCtlEvents_BeforeAddSignEventHandler BeforeAddSign;
+        public virtual extern event IDOfficeCtlEvents_OnDocActivatedEventHandler OnDocActivated;
+        public virtual extern event IDOfficeCtlEvents_OnPrintPrnFromURLEventEventHandler OnPrintPrnFromURLEvent;
+        public virtual extern event IDOfficeCtlEvents_OnWordBeforeRightClickEventHandler OnWordBeforeRightClick;
+        public virtual extern event IDOfficeCtlEvents_OnPPTBeforeRightClickEventHandler OnPPTBeforeRightClick;
+        public virtual extern event IDOfficeCtlEvents_BeforeDocUploadedEventHandler BeforeDocUploaded;
+        public virtual extern event IDOfficeCtlEvents_OnBeforeDoSecSignEventHandler OnBeforeDoSecSign;
+        public virtual extern event IDOfficeCtlEvents_OnBeforeDoSecSignFromEkeyEventHandler OnBeforeDoSecSignFromEkey;
+        public virtual extern event IDOfficeCtlEvents_AfterPublishAsPDFToURLEventHandler AfterPublishAsPDFToURL;
+        public virtual extern event IDOfficeCtlEvents_OnPPTSlideShowBeginEventHandler OnPPTSlideShowBegin;
+        public virtual extern event IDOfficeCtlEvents_OnPPTSlideShowEndEventHandler OnPPTSlideShowEnd;
+        public virtual extern event IDOfficeCtlEvents_OnPPTSlideShowNextSlideEventHandler OnPPTSlideShowNextSlide;
+        public virtual extern event IDOfficeCtlEvents_OnSecSignSetInfoEventHandler OnSecSignSetInfo;
     }
 }

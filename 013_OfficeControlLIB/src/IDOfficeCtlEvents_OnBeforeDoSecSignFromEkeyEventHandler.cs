@@ -1,0 +1,7 @@
+namespace OfficeControlLIB
+{
+    using System.Runtime.InteropServices;
+
+    [ComVisible(false)]
+    public delegate void IDOfficeCtlEvents_OnBeforeDoSecSignFromEkeyEventHandler([In, MarshalAs(UnmanagedType.BStr)] string username, [In, MarshalAs(UnmanagedType.BStr)] string SignName, [In, MarshalAs(UnmanagedType.BStr)] string SignUser, [In, MarshalAs(UnmanagedType.BStr)] string SignSN, [In, MarshalAs(UnmanagedType.BStr)] string EkeySN, [In, Out] ref bool IsCancel);
+}

@@ -1,0 +1,7 @@
+namespace OfficeControlLIB
+{
+    using System.Runtime.InteropServices;
+
+    [ComVisible(false)]
+    public delegate void IDOfficeCtlEvents_OnCustomFileMenuCmdEventHandler([In] int menuIndex, [In, MarshalAs(UnmanagedType.BStr)] string menuCaption, [In] int myMenuID);
+}

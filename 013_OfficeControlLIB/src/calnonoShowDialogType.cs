@@ -1,0 +1,6 @@
+namespace OfficeControlLIB
+{
+    public enum calnonoShowDialogType
+    {
+    }
+}
