@@ -116,7 +116,7 @@ Public Class frmFKtrack
         Dim sqlstr As String
 
         If mAddFlag Then
-            If ReadDataOne(gstrConnACESS, "select FID from dbsetup where FID='" & SqlText(Me.TID.Text) & "'") > 0 Then
+            If ReadDataOne(gstrConnACESS, "select FID from filetrack where FID='" & SqlText(Me.TID.Text) & "'") > 0 Then
                 ShowMsgEIn("任务编号不能重复。")
                 Exit Sub
             End If

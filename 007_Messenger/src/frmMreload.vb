@@ -17,7 +17,7 @@ Public Class frmMreload
         Lh1.Text = "欢迎登录" & gstrAppName
         Lh2.Text = gstrAppCopyRight
 
-        gstrConnACESS = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Application.StartupPath & "\DBBasic.mdb;Jet OLEDB:Database Password=YOUR_DB_PASSWORD"
+        gstrConnACESS = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Application.StartupPath & "\data\DBBasic.mdb;Jet OLEDB:Database Password=YOUR_DB_PASSWORD"
         Dim ds As DataSet
         Dim dr As DataRow
         ds = GetDataFromDB(gstrConnACESS, "SELECT * FROM tzMsetsystem")
@@ -114,14 +114,13 @@ Public Class frmMreload
             Exit Do
         Loop
 
-        strSql = "update tzMsetsystem set F03='" & Replace(gJoinUser, "'", "''") & "',F04='" & Replace(gUserPass, "'", "''") & "'"
+        strSql = "update tzMsetsystem set F01='" & Replace(gJoinUser, "'", "''") & "',F02='" & Replace(gUserPass, "'", "''") & "'"
         UpdateData(gstrConnACESS, strSql)
 
         gfrmMain = New frmMain
         gfrmMain.Show()
         gfrmMain.Visible = False
         Me.Visible = False
-        Me.Finalize()
         Cursor.Current = System.Windows.Forms.Cursors.Default
     End Sub
     Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click

@@ -1,0 +1,19 @@
+-- Example content for a first run (README): the user zhang (password 123), two unread
+-- messages, a notice, a document due in two days, and the captions of the three lists.
+USE messenger;
+INSERT INTO tzMuserinfo (F01, F02, F03, F04, F05, F06, F08) VALUES ('zhang', '张三', '123', '工程师', '技术部', 'R1', '0');
+INSERT INTO tzMsystem (F30, F38) VALUES ('示例公司', 0);
+INSERT INTO tzPshort (F01, F02, F03, F04, F05, F06, F07, F08, D1, FJB) VALUES
+  ('M001', '周会通知', '张三', '0', '李四', '周五下午三点开周会。', '1', '1', NOW(), ''),
+  ('M002', '图纸审核', '张三', '1', '王五', '请审核附件中的图纸。', '1', '2', NOW(), 'A.dwg');
+INSERT INTO tzPnews (LEUSER, F01, F02, F03, F07, D1) VALUES ('admin', '放假通知', '办公室', '元旦放假一天。', 0, CURDATE());
+INSERT INTO tzFilez3 (LEUSER, F01, F02, F03, F04, F05, F06, F07, F08, F10, F11, F12, F13) VALUES
+  ('admin', 'W-001', '采购合同', '合同', '李四', '普通', '请在期限内办理采购合同。', '技术部', '张三', '0-待办', 1, 3, CURDATE() + INTERVAL 2 DAY);
+INSERT INTO tzMtablej (F01, F02, F11, F16, F20) VALUES
+  ('tzPshort', 'F05', '发送人', '1', 80), ('tzPshort', 'F02', '主题', '1', 160), ('tzPshort', 'F04', '类型', '1', 40),
+  ('tzPshort', 'D1', '时间', '1', 130), ('tzPshort', 'F01', '编号', '1', 60), ('tzPshort', 'FJB', '附件', '1', 40),
+  ('tzPshort', 'F08', '级别', '1', 40),
+  ('tzPnews', 'F01', '标题', '1', 200), ('tzPnews', 'F02', '发布部门', '1', 100), ('tzPnews', 'D1', '日期', '1', 100),
+  ('tzFilez3', 'F01', '文件编号', '1', 80), ('tzFilez3', 'F02', '文件名称', '1', 140), ('tzFilez3', 'F03', '类别', '1', 60),
+  ('tzFilez3', 'F04', '拟稿人', '1', 60), ('tzFilez3', 'F05', '密级', '1', 50), ('tzFilez3', 'F07', '部门', '1', 70),
+  ('tzFilez3', 'F13', '办理期限', '1', 90);
