@@ -114,7 +114,7 @@ Public Class frmMFirst
     '****************************************************************
     Private Sub frmMFirst_Closing(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         On Error Resume Next
-        Application.Exit()
+        Application.ExitThread()
         e.Cancel = False
     End Sub
 
@@ -261,7 +261,7 @@ Top:
         gfrmMain.Show()
         gfrmMain.Visible = False
         Me.Visible = False
-        MyBase.Finalize()
+        Me.BeginInvoke(New MethodInvoker(AddressOf Me.Hide))
 
         System.Windows.Forms.Cursor.Current = Cursors.Default
 

@@ -65,7 +65,7 @@ Public Class frmMain
 		' Closing the window ends the whole application. Hiding to the tray goes through tb5.
 		e.Cancel = False
 
-		Application.Exit()
+		Application.ExitThread()
 	End Sub
 
     Private Sub mnuClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnu1.Click, mnu2.Click, mnuAutoFolder.Click, mnuAbout.Click, mnu4.Click, mnuExit.Click

@@ -14,9 +14,25 @@ Public Class MessengerTests
         Login(Sub(main As frmMain)
                   Assert.Equal("张三", gJoinName)
                   Assert.False(main.Visible)
+                  Assert.False(Application.OpenForms.OfType(Of frmMFirst)().Any(Function(f) f.Visible))
                   Assert.True(CType(Member(main, "NoIcon"), NotifyIcon).Visible)
                   Assert.Equal("zhang|123", Local("SELECT F01 || '|' || F02 FROM tzMsetsystem"))
               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ExitOnTheToolbarEndsTheProgram()
+        If Outside(Me) Then Return
+        Reset()
+        Dim t As New Timer With {.Interval = 1000}
+        AddHandler t.Tick, Sub()
+                               If gfrmMain Is Nothing Then Return
+                               t.Stop()
+                               ClickItem(gfrmMain, "tb7")
+                           End Sub
+        t.Start()
+        ' The program's message loop ends, so its entry point returns.
+        GetType(frmMain).Assembly.EntryPoint.Invoke(Nothing, New Object() {New String() {}})
     End Sub
 
     <Fact>
