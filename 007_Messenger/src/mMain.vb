@@ -233,33 +233,20 @@ Public Module mMain
         Return Mid(strN, InStrRev(strN, ".") + 1)
     End Function
 
-    '文件类别
+    ''' <summary>
+    ''' The type recorded with a stored file (tzFile F16): its extension in lower case.
+    ''' </summary>
     Public Function gFileTypeFromFG(ByVal strExt As String) As String
-        Select Case LCase(strExt)
-            Case "dwg", "dxf", "dwf"
-                Return "图纸"
-            Case "jpg", "jpeg", "gif", "bmp", "png", "tif", "tiff"
-                Return "图片"
-            Case "doc", "docx", "xls", "xlsx", "ppt", "pptx", "txt", "rtf", "pdf"
-                Return "文档"
-            Case Else
-                Return "其它"
-        End Select
+        Return LCase(strExt)
     End Function
 
     ''' <summary>
-    ''' Expands the date and user marks of a numbering rule: $YYYY, $YY, $MM, $DD, $USER, $DEPT.
-    ''' A "$GETID(n)" mark is left for AutoGetFileID.
+    ''' Expands the date marks of a numbering rule: $YYYY, $MM, $DD. They keep their width, so
+    ''' AutoGetFileID finds the counter of a "$GETID(n)" mark, which is left as it is, at the same
+    ''' place in every ID of the folder.
     ''' </summary>
     Public Function gCreConFromSting(ByVal strRule As String) As String
-        Dim s As String = strRule & ""
-        s = Replace(s, "$YYYY", Format(Today, "yyyy"))
-        s = Replace(s, "$YY", Format(Today, "yy"))
-        s = Replace(s, "$MM", Format(Today, "MM"))
-        s = Replace(s, "$DD", Format(Today, "dd"))
-        s = Replace(s, "$USER", gJoinName & "")
-        s = Replace(s, "$DEPT", gUserDept & "")
-        Return s
+        Return Replace(Replace(Replace(strRule & "", "$YYYY", Format(Today, "yyyy")), "$MM", Format(Today, "MM")), "$DD", Format(Today, "dd"))
     End Function
 
     '文件存储的唯一键

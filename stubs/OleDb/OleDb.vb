@@ -3,7 +3,8 @@
 ' programs call. The work is handed on by the connection string's Provider:
 '   Microsoft.Jet.OLEDB.4.0  -> an SQLite file at Data Source (Mono.Data.Sqlite); like Jet, a
 '                               missing file is an error.
-'   SQLOLEDB                 -> a MariaDB server (MySqlConnector) in its MSSQL mode:
+'   SQLOLEDB                 -> a MariaDB server (MySqlConnector) in its MSSQL mode, where as in
+'                               T-SQL a backslash in a literal is plain text:
 '                               data source = host, initial catalog = database.
 Imports System.Data.Common
 Imports System.Text.RegularExpressions
@@ -54,11 +55,11 @@ Namespace Global.System.Data.OleDb
                     Inner.Open()
                 Case "SQLOLEDB"
                     Dim m As New MySqlConnectionStringBuilder With {.Server = b.Value("data source"), _
-                        .Database = b.Value("initial catalog"), .UserID = b.Value("user id"), .Password = b.Value("password")}
+                        .Database = b.Value("initial catalog"), .UserID = b.Value("user id"), .Password = b.Value("password"), .NoBackslashEscapes = True}
                     Inner = New MySqlConnection(m.ConnectionString)
                     Inner.Open()
                     Using c As DbCommand = Inner.CreateCommand()
-                        c.CommandText = "SET sql_mode='MSSQL'"
+                        c.CommandText = "SET sql_mode='MSSQL,NO_BACKSLASH_ESCAPES'"
                         c.ExecuteNonQuery()
                     End Using
                 Case Else

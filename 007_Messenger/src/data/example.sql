@@ -17,3 +17,13 @@ INSERT INTO tzMtablej (F01, F02, F11, F16, F20) VALUES
   ('tzFilez3', 'F01', '文件编号', '1', 80), ('tzFilez3', 'F02', '文件名称', '1', 140), ('tzFilez3', 'F03', '类别', '1', 60),
   ('tzFilez3', 'F04', '拟稿人', '1', 60), ('tzFilez3', 'F05', '密级', '1', 50), ('tzFilez3', 'F07', '部门', '1', 70),
   ('tzFilez3', 'F13', '办理期限', '1', 90);
+-- Folders of the automatic upload (a task's category is a folder FID): the project P01 (F02 K0,
+-- not a category) and, open to the role R1, C01 stored in the database and numbered by the rule
+-- F16, C02 moved to the share folder F17 and numbered by the tzFidsetup segments, C03 uploaded to
+-- the FTP server F22 of tzMftp.
+INSERT INTO tzFolder (FID, F01, F02, F16, F17, F22) VALUES ('P01', '技术资料', 'K0', NULL, NULL, NULL),
+  ('C01', '图纸', 'P01', 'TZ-$GETID(3)', NULL, NULL), ('C02', '合同', 'P01', NULL, '/tmp/messenger-share', NULL),
+  ('C03', '照片', 'P01', NULL, NULL, 'FTP1');
+INSERT INTO tzFolderz1 (F01, F02, F08) VALUES ('P01', 'R1', 1), ('C01', 'R1', 1), ('C02', 'R1', 1), ('C03', 'R1', 1);
+INSERT INTO tzMftp (FID, F01, F02, F03, F04) VALUES ('FTP1', '127.0.0.1', '2121', 'ftpuser', 'ftppass');
+INSERT INTO tzFidsetup (FID, F01, F02, F03, F04, F05) VALUES ('C02', 1, 2, '3', 'HT', '_'), ('C02', 3, 6, '2', '1', '');

@@ -76,7 +76,8 @@ Public Module Program
         End Using
         gstrConnACESS = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & file
         gstrConnSQL = "Provider=SQLOLEDB;data source=127.0.0.1;initial catalog=messenger;user id=msguser;password=msgpass"
-        For Each t As String In New String() {"tzMuserinfo", "tzMsystem", "tzMtablej", "tzPshort", "tzPnews", "tzPnewsz1", "tzFilez3"}
+        For Each t As String In New String() {"tzMuserinfo", "tzMsystem", "tzMtablej", "tzPshort", "tzPnews", "tzPnewsz1", "tzFilez3",
+                                               "tzFile", "tzFileBin", "tzFolder", "tzFolderz1", "tzMftp", "tzFidsetup"}
             UpdateData(gstrConnSQL, "DELETE FROM " & t)
         Next
         UpdateData(gstrConnSQL, IO.File.ReadAllText(IO.Path.Combine(Bin, "data", "example.sql")))
