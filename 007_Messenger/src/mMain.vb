@@ -64,15 +64,19 @@ Public Module mMain
     ''' </summary>
     Private Function GetDataWithValues(ByVal strConnect As String, ByVal sqlstr As String, ByVal ParamArray values() As Object) As DataTable
         Dim da As New OleDbDataAdapter(sqlstr, New OleDbConnection(strConnect))
-        For Each v As Object In values
-            Dim p As New OleDbParameter
-            p.Value = v
-            da.SelectCommand.Parameters.Add(p)
-        Next
+        AddValues(da.SelectCommand, values)
         Dim ds As New DataSet
         da.Fill(ds)
         Return ds.Tables(0)
     End Function
+
+    Private Sub AddValues(ByVal cmd As OleDbCommand, ByVal values As IEnumerable(Of Object))
+        For Each v As Object In values
+            Dim p As New OleDbParameter
+            p.Value = v
+            cmd.Parameters.Add(p)
+        Next
+    End Sub
 
     Public Function ReadDataCount(ByVal strConnect As String, ByVal sqlstr As String) As Integer
         Return GetDataFromDB(strConnect, sqlstr).Tables(0).Rows.Count
@@ -270,11 +274,7 @@ Public Module mMain
             cmd.CommandText = "UPDATE [" & strTable & "Bin] SET FTYPE=?,FDATA=? WHERE [" & strKeyField & "]=?"
         End If
         values.AddRange(New Object() {strFType, bytFile, strKey})
-        For Each v As Object In values
-            Dim p As New OleDbParameter
-            p.Value = v
-            cmd.Parameters.Add(p)
-        Next
+        AddValues(cmd, values)
         Try
             con.Open()
             Return cmd.ExecuteNonQuery() > 0

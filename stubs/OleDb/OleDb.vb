@@ -130,12 +130,6 @@ Namespace Global.System.Data.OleDb
             End Using
         End Function
 
-        Public Function ExecuteScalar() As Object
-            Using c As DbCommand = Build()
-                Return c.ExecuteScalar()
-            End Using
-        End Function
-
         Public Function ExecuteReader() As OleDbDataReader
             Return New OleDbDataReader(Build().ExecuteReader())
         End Function
