@@ -103,17 +103,18 @@ Public Module mMain
 
     '列表框：第一列
     Public Sub ReadDataFromDB(ByVal strConnect As String, ByVal sqlstr As String, ByVal lst As ListBox)
-        lst.Items.Clear()
-        For Each dr As DataRow In GetDataFromDB(strConnect, sqlstr).Tables(0).Rows
-            lst.Items.Add(dr(0) & "")
-        Next
+        FillFirstColumn(strConnect, sqlstr, lst.Items)
     End Sub
 
     '下拉框：第一列
     Public Sub ReadDataFromDBC(ByVal strConnect As String, ByVal sqlstr As String, ByVal cbo As ComboBox)
-        cbo.Items.Clear()
+        FillFirstColumn(strConnect, sqlstr, cbo.Items)
+    End Sub
+
+    Private Sub FillFirstColumn(ByVal strConnect As String, ByVal sqlstr As String, ByVal items As IList)
+        items.Clear()
         For Each dr As DataRow In GetDataFromDB(strConnect, sqlstr).Tables(0).Rows
-            cbo.Items.Add(dr(0) & "")
+            items.Add(dr(0) & "")
         Next
     End Sub
 
@@ -184,6 +185,7 @@ Public Module mMain
         Fgrid.DisplayRowNumber = True
         Fgrid.NullText = ""
         Fgrid.Column(0).Visible = False
+        Dim dtj As DataTable = GetDataWithValues(gstrConnSQL, "SELECT F02,F11,F20 FROM tzMtablej WHERE F01=?", strTable)
         For i = 0 To dt.Columns.Count - 1
             Dim strF As String = dt.Columns(i).Caption
             Fgrid.Cell(0, i + 1).Tag = strF
@@ -192,11 +194,12 @@ Public Module mMain
             If strF = "ID" Then
                 Fgrid.Column(i + 1).Width = 0
             Else
-                Dim dtj As DataTable = GetDataWithValues(gstrConnSQL, "SELECT F11,F20 FROM tzMtablej WHERE F01=? AND F02=?", strTable, strF)
-                If dtj.Rows.Count > 0 Then
-                    Fgrid.Cell(0, i + 1).Text = dtj.Rows(0)("F11") & ""
-                    If Not IsDBNull(dtj.Rows(0)("F20")) Then Fgrid.Column(i + 1).Width = dtj.Rows(0)("F20")
-                End If
+                For Each drj As DataRow In dtj.Rows
+                    If String.Compare(drj("F02") & "", strF, True) <> 0 Then Continue For
+                    Fgrid.Cell(0, i + 1).Text = drj("F11") & ""
+                    If Not IsDBNull(drj("F20")) Then Fgrid.Column(i + 1).Width = drj("F20")
+                    Exit For
+                Next
             End If
         Next
         For Each dr As DataRow In dt.Rows
