@@ -374,7 +374,7 @@ namespace ComponentSpace.Ftp
 		/// <param name="restartMarker">Position to restart download.</param>
 		public void RestartDownload(string sourcePathName, string destinationPathName, long restartMarker)
 		{
-			using (Stream destinationData = OpenFileStream(destinationPathName, false))
+			using (Stream destinationData = OpenFileStream(destinationPathName, false, true))
 			{
 				RestartDownload(sourcePathName, destinationData, restartMarker, true);
 			}
@@ -1258,7 +1258,7 @@ namespace ComponentSpace.Ftp
 			RestartDownloadCallback restartDownloadCallback = new RestartDownloadCallback(RestartDownload);
 			// The local file is opened on the calling thread and closed by the worker. This
 			// overload does not apply UseRemoteFileTime.
-			return(restartDownloadCallback.BeginInvoke(sourcePathName, OpenFileStream(destinationPathName, false), restartMarker, true, asyncCallback, stateObject));
+			return(restartDownloadCallback.BeginInvoke(sourcePathName, OpenFileStream(destinationPathName, false, true), restartMarker, true, asyncCallback, stateObject));
 		}
 
 		/// <summary>
@@ -1467,7 +1467,7 @@ namespace ComponentSpace.Ftp
 		/// Source files are opened for read and destination files for write. Both are buffered at
 		/// fileBufferSize. Open failures are wrapped in an FtpException that carries the file name.
 		/// </summary>
-		private Stream OpenFileStream(string fileName, bool readOnly)
+		private Stream OpenFileStream(string fileName, bool readOnly, bool restart = false)
 		{
 			try
 			{
@@ -1477,9 +1477,9 @@ namespace ComponentSpace.Ftp
 				}
 				else
 				{
-					// File.OpenWrite creates the file if it is missing and keeps existing content.
-					// Restart downloads depend on that.
-					return(new BufferedStream(File.OpenWrite(fileName), fileBufferSize));
+					// A download starts from an empty file; a restart download keeps the existing
+					// content before its marker.
+					return(new BufferedStream(File.Open(fileName, restart ? FileMode.OpenOrCreate : FileMode.Create, FileAccess.Write), fileBufferSize));
 				}
 			}
 			catch (Exception exception)
@@ -1899,8 +1899,8 @@ namespace ComponentSpace.Ftp
 				try
 				{
 					// Writing starts at the marker, so the bytes already held before it are kept.
-					// The path overloads open the file with File.OpenWrite, which does not
-					// truncate, so an earlier partial download stays in place.
+					// The path overloads open the file without truncating it, so an earlier
+					// partial download stays in place.
 					destinationData.Seek(restartMarker, SeekOrigin.Begin);
 					
 					ftpClient.FtpDataConnection.Accept();

@@ -37,6 +37,8 @@ public class ClientTests
     {
         string local = Path.GetTempFileName(), back = local + ".back";
         File.WriteAllBytes(local, Server.Data(100000));
+        // A longer file already at the target is replaced, not overwritten at its start.
+        File.WriteAllBytes(back, Server.Data(150000));
         using (var client = Server.Connect())
         {
             string name = Server.NewName(".bin");
@@ -87,6 +89,12 @@ public class ClientTests
             partial.Write(data, 0, 3000);
             client.RemoteFile.RestartDownload(name, partial, 3000);
             Assert.Equal(data, partial.ToArray());
+
+            // To a local file: the bytes before the marker are kept.
+            string local = Path.GetTempFileName();
+            File.WriteAllBytes(local, data.Take(3000).ToArray());
+            client.RemoteFile.RestartDownload(name, local, 3000);
+            Assert.Equal(data, File.ReadAllBytes(local));
         }
     }
 
