@@ -2,10 +2,10 @@
 ' small working grid with only the members FileBack and Messenger call. Row 0 is the fixed header
 ' row and column 0 the fixed row-number column. It holds, shows, edits, sorts and print-previews
 ' its cells (the preview as page images). A cell is edited by typing (or F2/Enter) after clicking
-' it, a check box cell by a click; a user's edit of a cell in row r marks the row with
-' Cell(r, 0).Tag = "E", the mark that gSaveEditGrid saves. A click on a header with a sort
-' indicator sorts by that column; with AllowUserReorderColumn, dragging a header onto another
-' moves the column there.
+' it, a check box cell by a click; a user's edit of a cell raises CellChange with its row and
+' column (a change made in code raises nothing). A click on a header with a sort indicator sorts
+' by that column; with AllowUserReorderColumn, dragging a header onto another moves the column
+' there.
 Imports System.Collections.Generic
 Imports System.Drawing
 Imports System.Linq
@@ -35,6 +35,19 @@ Namespace Global.FlexCell
         Public Enum SortEnum
             flexSortCustomDown
         End Enum
+
+        Public Class CellChangeEventArgs
+            Inherits EventArgs
+            Public ReadOnly Property Row As Integer
+            Public ReadOnly Property Col As Integer
+
+            Friend Sub New(ByVal row As Integer, ByVal col As Integer)
+                Me.Row = row
+                Me.Col = col
+            End Sub
+        End Class
+
+        Public Event CellChange(ByVal sender As Object, ByVal e As CellChangeEventArgs)
 
         Friend Class CellData
             Public Text As String = ""
@@ -408,10 +421,10 @@ Namespace Global.FlexCell
             End If
         End Sub
 
-        Private Sub SetEdited(ByVal row As Integer, ByVal col As Integer, ByVal text As String)
+        Friend Sub SetEdited(ByVal row As Integer, ByVal col As Integer, ByVal text As String)
             mRows(row)(col).Text = text
-            mRows(row)(0).Tag = "E"
             Invalidate()
+            RaiseEvent CellChange(Me, New CellChangeEventArgs(row, col))
         End Sub
 
     End Class

@@ -34,8 +34,6 @@ Namespace Global.System.Data.OleDb
     End Class
 
     Public Class OleDbConnection
-        Implements IDisposable
-
         Public Property ConnectionString As String
         Friend Inner As DbConnection
 
@@ -72,10 +70,6 @@ Namespace Global.System.Data.OleDb
             Inner = Nothing
         End Sub
 
-        Public Sub Dispose() Implements IDisposable.Dispose
-            Close()
-        End Sub
-
         ''' <summary>T-SQL that MariaDB lacks: DATEDIFF(D, a, b) is MariaDB's DATEDIFF(b, a).</summary>
         Friend Function Translate(ByVal sql As String) As String
             If Not TypeOf Inner Is MySqlConnection Then Return sql
@@ -93,8 +87,6 @@ Namespace Global.System.Data.OleDb
     End Class
 
     Public Class OleDbCommand
-        Implements IDisposable
-
         Public Property CommandText As String
         Public Property Connection As OleDbConnection
         Public Property CommandType As CommandType = CommandType.Text
@@ -133,14 +125,9 @@ Namespace Global.System.Data.OleDb
         Public Function ExecuteReader() As OleDbDataReader
             Return New OleDbDataReader(Build().ExecuteReader())
         End Function
-
-        Public Sub Dispose() Implements IDisposable.Dispose
-        End Sub
     End Class
 
     Public Class OleDbDataReader
-        Implements IDisposable
-
         Private ReadOnly mInner As DbDataReader
 
         Friend Sub New(ByVal inner As DbDataReader)
@@ -165,10 +152,6 @@ Namespace Global.System.Data.OleDb
 
         Public Sub Close()
             mInner.Dispose()
-        End Sub
-
-        Public Sub Dispose() Implements IDisposable.Dispose
-            Close()
         End Sub
     End Class
 

@@ -51,13 +51,12 @@ Public Class FileBackTests
         UpdateData(mConn, "INSERT INTO tzFback (F01, F02) VALUES ('\old', '\backup')")
         Using f As frmFback = OpenForm()
             With f.Grid1
-                ' The grid marks a row "E" when the user edits one of its cells.
-                .Cell(1, 2).Text = "\edited"
-                .Cell(1, 0).Tag = "E"
+                ' As the user's typing into a cell ends; the form marks the row for saving.
+                .SetEdited(1, 2, "\edited")
                 f.cmdAdd.PerformClick()
-                .Cell(2, 2).Text = "\new"
-                .Cell(2, 3).Text = "\backup2"
-                .Cell(2, 0).Tag = "E"
+                .SetEdited(2, 2, "\new")
+                .SetEdited(2, 3, "\backup2")
+                Assert.Equal("E", .Cell(2, 0).Tag)
                 f.cmdSave.PerformClick()
                 Assert.Equal("2", .Cell(2, 1).Text)
             End With
@@ -74,7 +73,8 @@ Public Class FileBackTests
     Public Sub LeavesAnEmptyNewRowUnsavedAndMarked()
         Using f As frmFback = OpenForm()
             f.cmdAdd.PerformClick()
-            f.Grid1.Cell(1, 0).Tag = "E"
+            f.Grid1.SetEdited(1, 2, "x")
+            f.Grid1.SetEdited(1, 2, "")
             Assert.True(gSaveEditGrid(f.Grid1, "tzFback"))
             Assert.Equal("E", f.Grid1.Cell(1, 0).Tag)
         End Using
@@ -82,8 +82,10 @@ Public Class FileBackTests
     End Sub
 
     <Fact>
-    Public Sub BacksUpAFolderWithItsSubfolderOverTheOldCopy()
+    Public Sub BacksUpAFolderWithItsSubfolderOverTheOldCopyAndSkipsARowWithoutATarget()
         Dim src As String = Path.Combine(mDir, "docs")
+        Dim lone As String = Path.Combine(mDir, Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(lone)
         Dim dst As String = Path.Combine(mDir, "backup")
         Directory.CreateDirectory(Path.Combine(src, "sub"))
         File.WriteAllText(Path.Combine(src, "a.txt"), "new")
@@ -94,8 +96,12 @@ Public Class FileBackTests
             f.cmdAdd.PerformClick()
             f.Grid1.Cell(1, 2).Text = src
             f.Grid1.Cell(1, 3).Text = dst
+            f.cmdAdd.PerformClick()
+            f.Grid1.Cell(2, 2).Text = lone
             f.cmdBack.PerformClick()
         End Using
+        ' An empty target would have put the copy at the root of the file system.
+        Assert.False(Directory.Exists(Path.Combine(Path.GetPathRoot(mDir), Path.GetFileName(lone))))
         Assert.Equal("new", File.ReadAllText(Path.Combine(dst, "docs", "a.txt")))
         Assert.Equal("deep", File.ReadAllText(Path.Combine(dst, "docs", "sub", "b.txt")))
     End Sub
