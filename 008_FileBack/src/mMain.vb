@@ -135,6 +135,7 @@ Module mMain
             .NullText = ""
             ' The query runs twice: once here to count rows, and again below to fill the grid.
             objDs = GetDataFromDB(strConnSQL, sqlstr)
+            If objDs Is Nothing Then MsgBox("读取数据失败：" & strConnSQL, MsgBoxStyle.Exclamation, "提示")
             rowcount = objDs.Tables(0).Rows.Count
             If objDs.Tables(0).Rows.Count > 0 Then
                 Dim objConn As OleDbConnection = New OleDbConnection
