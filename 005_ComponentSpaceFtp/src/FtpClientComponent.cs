@@ -117,6 +117,7 @@ namespace ComponentSpace.Ftp
 				// already have been finalized, so it is left alone.
 				ftpClient.Dispose();
 			}
+			base.Dispose(disposing);
 		}
 
 		#endregion

@@ -250,13 +250,18 @@ namespace ComponentSpace.Ftp
 				try
 				{
 					// A literal IP address is tried first. A FormatException means a host name,
-					// which is resolved through DNS, and its first address is used.
+					// which for a direct connection is resolved through DNS, and its first address
+					// is used. Through a proxy the proxy resolves it.
 					address = IPAddress.Parse(serverAddress);
 				}
 				catch (FormatException)
 				{			
-					hostEntry = Dns.GetHostByName(serverAddress);
-					address = hostEntry.AddressList[0];
+					address = null;
+					if (proxySettings == null || proxySettings.ProxyType == ProxyType.None)
+					{
+						hostEntry = Dns.GetHostByName(serverAddress);
+						address = hostEntry.AddressList[0];
+					}
 				}
 
 				// Ensure we are currently disconnected.
@@ -303,7 +308,9 @@ namespace ComponentSpace.Ftp
 					SocketException socketException = (SocketException)e;
 					Ftp.Trace("Socket error code - " + socketException.ErrorCode);
 				}
-                // This clears the client so Connected reports false after a failed attempt.
+                // This closes and clears the client so Connected reports false after a failed attempt.
+                if (tcpClient != null)
+                    tcpClient.Close();
                 tcpClient = null;
 				throw new FtpException(errorText, e);
 			}

@@ -187,8 +187,10 @@ namespace ComponentSpace.Ftp
 					Ftp.Trace("Socket error code - " + socketException.ErrorCode);
 				}
 				
-				// The field is cleared so Connected reports false after a failed connect, even if
-				// the proxy had returned a client.
+				// The client is closed and the field cleared so Connected reports false after a
+				// failed connect, even if the proxy had returned a client.
+				if (tcpClient != null)
+					tcpClient.Close();
 				tcpClient = null;
 				throw new FtpException(reason, exception);
 			}

@@ -61,8 +61,11 @@ namespace ComponentSpace.Ftp
 				// GetCredential is called with a null authentication type, so the credentials must
 				// answer for the URI alone.
 				NetworkCredential networkCredentials = credentials.GetCredential(uri, null);
-				userName = networkCredentials.UserName;
-				password = networkCredentials.Password;
+				if (networkCredentials != null)
+				{
+					userName = networkCredentials.UserName;
+					password = networkCredentials.Password;
+				}
 			}
 			
 			// Use anonymous if credentials were not specified.
@@ -283,6 +286,9 @@ namespace ComponentSpace.Ftp
 			}
 			catch (Exception exception)
 			{
+				// A failed request closes its session: command and data connections.
+				if (ftpClient != null)
+					ftpClient.Disconnect();
 				throw new WebException(exception.Message, exception);
 			}
 		}

@@ -161,7 +161,10 @@ namespace ComponentSpace.Ftp
 		/// </summary>
 		private void OnFileDeleted(string remotePath)
 		{
-			if (deletedHandler != null)
+			// The field is read once, so a handler removed on another thread meanwhile is not
+			// called as null.
+			MultiFileEventHandler handler = deletedHandler;
+			if (handler != null)
 			{
 				if (ftpClient.SynchronizingObject != null)
 				{
@@ -169,28 +172,29 @@ namespace ComponentSpace.Ftp
 
 					// The handler runs asynchronously, so an exception it throws does not reach
 					// the transfer loop.
-					synchronizingObject.BeginInvoke(deletedHandler, new object [] {this, new MultiFileEventArgs(remotePath)});
+					synchronizingObject.BeginInvoke(handler, new object [] {this, new MultiFileEventArgs(remotePath)});
 				}
 				else
 				{
-					deletedHandler(this, new MultiFileEventArgs(remotePath));
+					handler(this, new MultiFileEventArgs(remotePath));
 				}
 			}
 		}
 
 		private void OnDirectoryRemoved(string remotePath)
 		{
-			if (removedHandler != null)
+			MultiFileEventHandler handler = removedHandler;
+			if (handler != null)
 			{
 				if (ftpClient.SynchronizingObject != null)
 				{
 					ISynchronizeInvoke synchronizingObject = ftpClient.SynchronizingObject;
 
-					synchronizingObject.BeginInvoke(removedHandler, new object [] {this, new MultiFileEventArgs(remotePath)});
+					synchronizingObject.BeginInvoke(handler, new object [] {this, new MultiFileEventArgs(remotePath)});
 				}
 				else
 				{
-					removedHandler(this, new MultiFileEventArgs(remotePath));
+					handler(this, new MultiFileEventArgs(remotePath));
 				}
 			}
 		}
@@ -201,17 +205,18 @@ namespace ComponentSpace.Ftp
 		/// </summary>
 		private void OnRemoveCompleted(IAsyncResult asyncResult)
 		{
-			if (removeCompletedHandler != null)
+			FtpOperationCompletedEventHandler handler = removeCompletedHandler;
+			if (handler != null)
 			{
 				if (ftpClient.SynchronizingObject != null)
 				{
 					ISynchronizeInvoke synchronizingObject = ftpClient.SynchronizingObject;
 
-					synchronizingObject.BeginInvoke(removeCompletedHandler, new object [] {this, new FtpOperationCompletedEventArgs(asyncResult)});
+					synchronizingObject.BeginInvoke(handler, new object [] {this, new FtpOperationCompletedEventArgs(asyncResult)});
 				}
 				else
 				{
-					removeCompletedHandler(this, new FtpOperationCompletedEventArgs(asyncResult));
+					handler(this, new FtpOperationCompletedEventArgs(asyncResult));
 				}
 			}
 		}
@@ -588,8 +593,17 @@ namespace ComponentSpace.Ftp
 				for(int listIndex = 0; listIndex < subdirectoryListing.Length; listIndex++)
 				{
 					string remotePath = CreateFullName(destinationPathName, Path.GetFileName(subdirectoryListing[listIndex]), remoteDirectorySeparator);
-					// The child call creates its own remote directory only if it uploads a file,
-					// and a parent remote directory that was never made is not created here.
+					// The child call creates its own remote directory only if it uploads a file, so
+					// this directory is made first if no file of its own made it.
+					if (!directoryCreated)
+					{
+						if (!ftpClient.RemoteDirectory.Exists(destinationPathName))
+						{
+							ftpClient.RemoteDirectory.Make(destinationPathName);
+						}
+
+						directoryCreated = true;
+					}
 					Upload(subdirectoryListing[listIndex], remotePath, includeSubDirectories, matchRegularExpression, fileFilter);
 				}
 			}

@@ -554,12 +554,12 @@ namespace ComponentSpace.Ftp
 				fraction = "0";
 				if ((reply.Length > 15) && (reply[14] == '.'))
 				{
-					fraction = reply.Substring(15);
+					fraction = reply.Substring(15).PadRight(3, '0').Substring(0, 3);
 				}
 
-				// The fraction is passed as milliseconds. A value above 999, a reply shorter than
-				// 14 characters, or non-digit text throws, and the catch below reports it as an
-				// FtpException.
+				// The fraction of a second is passed as milliseconds, its first three digits. A
+				// reply shorter than 14 characters, or non-digit text throws, and the catch below
+				// reports it as an FtpException.
 				DateTime dateTime = new DateTime(int.Parse(yyyy), int.Parse(MM), int.Parse(dd),
 					int.Parse(hh), int.Parse(mm), int.Parse(ss), int.Parse(fraction));
 
@@ -1349,12 +1349,13 @@ namespace ComponentSpace.Ftp
 		/// End an asynchronous list operation.
 		/// </summary>
 		/// <param name="asyncResult">IAsyncResult object returned from asynchronous call.</param>
-		public void EndList(IAsyncResult asyncResult)
+		/// <returns>Directory contents.</returns>
+		public string EndList(IAsyncResult asyncResult)
 		{
 			// The delegate result is obtained through EndInvoke. Exceptions from the listing are
 			// rethrown here.
 			ListCallback listCallback = (ListCallback)((System.Runtime.Remoting.Messaging.AsyncResult)asyncResult).AsyncDelegate;
-			listCallback.EndInvoke(asyncResult);
+			return(listCallback.EndInvoke(asyncResult));
 		}
 		#endregion
 		#region Begin/End GetModificationTime Methods

@@ -37,9 +37,9 @@ namespace ComponentSpace.Ftp.Commands
 		/// <param name="reply">The command reply string.</param>
 		public FtpCommandReply(string reply)
 		{
-			// The first run of digits is taken as the reply code, wherever it appears; a reply
-			// containing no digits throws.
-			Regex re = new Regex(@"\d+");
+			// The run of digits that starts the reply is taken as the reply code; a reply that
+			// does not start with a digit throws.
+			Regex re = new Regex(@"^\d+");
 			Match match = re.Match(reply);
 
 			if (!match.Success)
@@ -153,8 +153,9 @@ namespace ComponentSpace.Ftp.Commands
 		/// <returns>The command reply string.</returns>
 		public override string ToString()
 		{
-			// The code and text are joined by a space and ended with CRLF.
-			return replyCode.ToString() + " " + text + FtpCommand.lineTerminator;
+			// The text keeps the separator that followed the code, so code and text are joined
+			// as they came and ended with CRLF.
+			return replyCode.ToString() + text + FtpCommand.lineTerminator;
 		}
 
 		/// <summary>

@@ -1,7 +1,7 @@
 namespace ComponentSpace.Ftp.Commands
 {
 	/// <summary>
-	/// The noop command encapsultes an FTP SYST command.
+	/// The noop command encapsultes an FTP NOOP command.
 	/// </summary>
 	public class NoopCommand : FtpCommand
 	{

@@ -1,8 +1,11 @@
 using System;
 using System.Collections.Generic;
+using System.ComponentModel;
 using System.IO;
 using System.Linq;
 using System.Net;
+using System.Net.Sockets;
+using System.Reflection;
 using System.Text;
 using System.Text.RegularExpressions;
 using System.Threading;
@@ -197,6 +200,21 @@ public class ClientTests
     }
 
     [Fact]
+    public void MultiFile_upload_makes_a_folder_that_holds_only_a_subfolder_with_files()
+    {
+        string local = Path.Combine(Path.GetTempPath(), Server.NewName());
+        Directory.CreateDirectory(Path.Combine(local, "sub"));
+        File.WriteAllText(Path.Combine(local, "sub", "d.txt"), "d");
+        using (var client = Server.Connect())
+        {
+            string dir = Server.NewName();
+            client.MultiFile.Upload(local, dir, true, null, null);
+            Assert.Equal(Encoding.ASCII.GetBytes("d"), Server.Download(client, dir + "/sub/d.txt"));
+            client.MultiFile.Remove(dir);
+        }
+    }
+
+    [Fact]
     public void BeginConnect_raises_ConnectCompleted_and_EndConnect_finishes()
     {
         using (var client = new FtpClient())
@@ -208,6 +226,18 @@ public class ClientTests
             Assert.True(done.WaitOne(30000));
             Assert.Equal("state", state);
             Assert.True(client.Connected);
+        }
+    }
+
+    [Fact]
+    public void BeginList_and_EndList_return_the_listing()
+    {
+        using (var client = Server.Connect())
+        {
+            string name = Server.NewName();
+            client.RemoteFile.Upload(new MemoryStream(new byte[] { 1 }), name);
+            IAsyncResult result = client.RemoteFile.BeginList(name, null, null);
+            Assert.Contains(name, client.RemoteFile.EndList(result));
         }
     }
 
@@ -251,6 +281,30 @@ public class ClientTests
     }
 
     [Fact]
+    public void Socks5_proxy_connects_to_an_IPv6_address()
+    {
+        // No FTP server listens on ::1 here, so a listener stands for it and sends a greeting.
+        var listener = new TcpListener(IPAddress.IPv6Loopback, 0);
+        listener.Start();
+        try
+        {
+            var accepted = listener.AcceptTcpClientAsync();
+            var proxy = new ProxySettings { ProxyType = ProxyType.Socks5, ProxyAddress = Server.Host, ProxyPort = Server.SocksAuthPort, UserName = Server.ProxyUser, Password = Server.ProxyPassword };
+            using (var connection = new FtpCommandConnection { ProxySettings = proxy })
+            {
+                connection.Connect("::1", ((IPEndPoint)listener.LocalEndpoint).Port);
+                using (var server = accepted.Result)
+                    server.GetStream().Write(Encoding.ASCII.GetBytes("220 ready\r\n"), 0, 11);
+                Assert.Equal(220, connection.Receive().ReplyCode);
+            }
+        }
+        finally
+        {
+            listener.Stop();
+        }
+    }
+
+    [Fact]
     public void FtpWebRequest_stores_and_retrieves_through_WebRequest_Create()
     {
         string prefix = "ftp://" + Server.Host + ":" + Server.Port + "/";
@@ -274,6 +328,19 @@ public class ClientTests
         response.GetResponseStream().CopyTo(data);
         response.Close();
         Assert.Equal(Server.Data(5000), data.ToArray());
+    }
+
+    [Fact]
+    public void FtpWebRequest_for_a_missing_file_throws_and_closes_its_session()
+    {
+        string prefix = "ftp://" + Server.Host + ":" + Server.Port + "/";
+        WebRequest.RegisterPrefix(prefix, new FtpWebRequestCreator());
+        var retrieve = WebRequest.Create(prefix + Server.NewName());
+        retrieve.Credentials = new NetworkCredential(Server.User, Server.Password);
+        Assert.Throws<WebException>(() => retrieve.GetRequestStream());
+        // The request's client is internal: the failed request must not leave it connected.
+        var client = (FtpClient)typeof(ComponentSpace.Ftp.FtpWebRequest).GetProperty("FtpClient", BindingFlags.Instance | BindingFlags.NonPublic).GetValue(retrieve);
+        Assert.False(client.Connected);
     }
 
     [Fact]
@@ -308,6 +375,21 @@ public class ClientTests
             var data = new MemoryStream();
             component.Download(name, data);
             Assert.Equal(Server.Data(70000), data.ToArray());
+        }
+    }
+
+    [Fact]
+    public void FtpClientComponent_dispose_leaves_its_container_and_raises_Disposed()
+    {
+        using (var container = new Container())
+        {
+            var component = new FtpClientComponent();
+            container.Add(component);
+            bool disposed = false;
+            component.Disposed += (s, e) => disposed = true;
+            component.Dispose();
+            Assert.True(disposed);
+            Assert.Empty(container.Components);
         }
     }
 }

@@ -90,6 +90,7 @@ public class RuleTests
             Assert.Contains(Environment.NewLine, status);
             Assert.StartsWith("211", status.Split('\n').Last().TrimStart());
             Assert.Contains("UNIX", client.GetRemoteSystemInfo());
+            Assert.StartsWith("200", client.SendQuoteCommand(new NoopCommand().ToString()));
             string help = client.SendQuoteCommand("HELP\r\n");
             Assert.StartsWith("214-", help);
             Assert.StartsWith("214 ", help.Split('\n').Last());

@@ -34,8 +34,11 @@ namespace ComponentSpace.Ftp.Proxy.Http
 				// Send an HTTP connect request.
 				StreamWriter writer = new StreamWriter(tcpClient.GetStream());
 
-				// Send a connect request to the target server.
-				string resolvedServerAddress = Proxy.ResolveAddress(serverAddress, serverPort).ToString();
+				// Send a connect request to the target server. A host name is sent for the proxy
+				// to resolve.
+				System.Net.IPAddress ipAddress;
+				string resolvedServerAddress = System.Net.IPAddress.TryParse(serverAddress, out ipAddress) ?
+					new System.Net.IPEndPoint(ipAddress, serverPort).ToString() : serverAddress + ":" + serverPort;
 
 				if (Proxy.TraceEnabled)
 				{

@@ -199,6 +199,10 @@ namespace ComponentSpace.Ftp.Proxy.Socks5
 				// connection on the client's behalf.
 				socks5ConnectCommand.DestinationAddress	= serverAddress;
 				socks5ConnectCommand.DestinationPort	= serverPort;
+				// A literal address is sent under its own type, a host name for the proxy to resolve.
+				System.Net.IPAddress ipAddress;
+				socks5ConnectCommand.AddressType = !System.Net.IPAddress.TryParse(serverAddress, out ipAddress) ? AddressType.DomainName :
+					ipAddress.AddressFamily == AddressFamily.InterNetworkV6 ? AddressType.IPv6 : AddressType.IPv4;
 
 				byte[] socks5ConnectCommandBytes = socks5ConnectCommand.ToByteArray();
 

@@ -23,7 +23,7 @@ namespace ComponentSpace.Ftp.Proxy.Socks5
 			{
 				case AddressType.IPv4:
 				{
-					// Resolution may return an IPv6 address, giving 16 bytes under an IPv4 type.
+					// The client chooses this type for a literal IPv4 address only.
 					return Proxy.ResolveAddress(destinationAddress).GetAddressBytes();
 				}
 
