@@ -74,6 +74,9 @@ namespace AVCOMPAREXLib
             {
                 System.Threading.Monitor.Enter(this);
                 try {
+                    if ((m_aEventSinkHelpers == null)) {
+                        return;
+                    }
                     // len is the count before removal, so len equal to 1 means this removal
                     // empties the list.
                     int len = m_aEventSinkHelpers.Count;
@@ -138,6 +141,9 @@ namespace AVCOMPAREXLib
             {
                 System.Threading.Monitor.Enter(this);
                 try {
+                    if ((m_aEventSinkHelpers == null)) {
+                        return;
+                    }
                     int len = m_aEventSinkHelpers.Count;
                     int i = 0;
                     for (
@@ -193,6 +199,9 @@ namespace AVCOMPAREXLib
             {
                 System.Threading.Monitor.Enter(this);
                 try {
+                    if ((m_aEventSinkHelpers == null)) {
+                        return;
+                    }
                     int len = m_aEventSinkHelpers.Count;
                     int i = 0;
                     for (
@@ -248,6 +257,9 @@ namespace AVCOMPAREXLib
             {
                 System.Threading.Monitor.Enter(this);
                 try {
+                    if ((m_aEventSinkHelpers == null)) {
+                        return;
+                    }
                     int len = m_aEventSinkHelpers.Count;
                     int i = 0;
                     for (
@@ -303,6 +315,9 @@ namespace AVCOMPAREXLib
             {
                 System.Threading.Monitor.Enter(this);
                 try {
+                    if ((m_aEventSinkHelpers == null)) {
+                        return;
+                    }
                     int len = m_aEventSinkHelpers.Count;
                     int i = 0;
                     for (
@@ -358,6 +373,9 @@ namespace AVCOMPAREXLib
             {
                 System.Threading.Monitor.Enter(this);
                 try {
+                    if ((m_aEventSinkHelpers == null)) {
+                        return;
+                    }
                     int len = m_aEventSinkHelpers.Count;
                     int i = 0;
                     for (
@@ -395,8 +413,26 @@ namespace AVCOMPAREXLib
             m_ConnectionPointContainer = ((System.Runtime.InteropServices.UCOMIConnectionPointContainer)(container));
         }
         
+        /// <summary>
+        /// Unadvises every helper still attached and releases the connection point, as the last
+        /// remove does.
+        /// </summary>
         public void Dispose()
         {
+            System.Threading.Monitor.Enter(this);
+            try {
+                if ((m_ConnectionPoint != null)) {
+                    foreach (_DAvCompareXEvents_SinkHelper helper in m_aEventSinkHelpers) {
+                        m_ConnectionPoint.Unadvise(helper.m_dwCookie);
+                    }
+                    System.Runtime.InteropServices.Marshal.ReleaseComObject(m_ConnectionPoint);
+                    m_ConnectionPoint = null;
+                    m_aEventSinkHelpers = null;
+                }
+            }
+            finally {
+                System.Threading.Monitor.Exit(this);
+            }
         }
     }
 }

@@ -87,6 +87,9 @@ namespace AUTOVUEXLib {
         /// </summary>
         public void remove_BasefileHyperlinkEvent(_DAutoVueXEvents_BasefileHyperlinkEventEventHandler TempDelegate) {
             lock (this) {
+                if ((this.m_aEventSinkHelpers == null)) {
+                    return;
+                }
                 // Count is read once. This holds up only because every path that calls RemoveAt
                 // leaves the loop with break right after, so the index never passes the end of the
                 // shortened list.
@@ -148,6 +151,9 @@ namespace AUTOVUEXLib {
         /// </summary>
         public void remove_CrossProbeEvent(_DAutoVueXEvents_CrossProbeEventEventHandler TempDelegate) {
             lock (this) {
+                if ((this.m_aEventSinkHelpers == null)) {
+                    return;
+                }
                 int Count = this.m_aEventSinkHelpers.Count;
                 for (int i = 0; (i < Count); i = (i + 1)) {
                     _DAutoVueXEvents_SinkHelper TempSinkHelper = ((_DAutoVueXEvents_SinkHelper)(this.m_aEventSinkHelpers[i]));
@@ -191,6 +197,9 @@ namespace AUTOVUEXLib {
         /// </summary>
         public void remove_OnFileLoadProgress(_DAutoVueXEvents_OnFileLoadProgressEventHandler TempDelegate) {
             lock (this) {
+                if ((this.m_aEventSinkHelpers == null)) {
+                    return;
+                }
                 int Count = this.m_aEventSinkHelpers.Count;
                 for (int i = 0; (i < Count); i = (i + 1)) {
                     _DAutoVueXEvents_SinkHelper TempSinkHelper = ((_DAutoVueXEvents_SinkHelper)(this.m_aEventSinkHelpers[i]));
@@ -233,6 +242,9 @@ namespace AUTOVUEXLib {
         /// </summary>
         public void remove_OnNewDocument(_DAutoVueXEvents_OnNewDocumentEventHandler TempDelegate) {
             lock (this) {
+                if ((this.m_aEventSinkHelpers == null)) {
+                    return;
+                }
                 int Count = this.m_aEventSinkHelpers.Count;
                 for (int i = 0; (i < Count); i = (i + 1)) {
                     _DAutoVueXEvents_SinkHelper TempSinkHelper = ((_DAutoVueXEvents_SinkHelper)(this.m_aEventSinkHelpers[i]));
@@ -275,6 +287,9 @@ namespace AUTOVUEXLib {
         /// </summary>
         public void remove_OnMouseMove(_DAutoVueXEvents_OnMouseMoveEventHandler TempDelegate) {
             lock (this) {
+                if ((this.m_aEventSinkHelpers == null)) {
+                    return;
+                }
                 int Count = this.m_aEventSinkHelpers.Count;
                 for (int i = 0; (i < Count); i = (i + 1)) {
                     _DAutoVueXEvents_SinkHelper TempSinkHelper = ((_DAutoVueXEvents_SinkHelper)(this.m_aEventSinkHelpers[i]));
@@ -316,6 +331,9 @@ namespace AUTOVUEXLib {
         /// </summary>
         public void remove_OnMMButtonDblClk(_DAutoVueXEvents_OnMMButtonDblClkEventHandler TempDelegate) {
             lock (this) {
+                if ((this.m_aEventSinkHelpers == null)) {
+                    return;
+                }
                 int Count = this.m_aEventSinkHelpers.Count;
                 for (int i = 0; (i < Count); i = (i + 1)) {
                     _DAutoVueXEvents_SinkHelper TempSinkHelper = ((_DAutoVueXEvents_SinkHelper)(this.m_aEventSinkHelpers[i]));
@@ -357,6 +375,9 @@ namespace AUTOVUEXLib {
         /// </summary>
         public void remove_OnMMButtonUp(_DAutoVueXEvents_OnMMButtonUpEventHandler TempDelegate) {
             lock (this) {
+                if ((this.m_aEventSinkHelpers == null)) {
+                    return;
+                }
                 int Count = this.m_aEventSinkHelpers.Count;
                 for (int i = 0; (i < Count); i = (i + 1)) {
                     _DAutoVueXEvents_SinkHelper TempSinkHelper = ((_DAutoVueXEvents_SinkHelper)(this.m_aEventSinkHelpers[i]));
@@ -398,6 +419,9 @@ namespace AUTOVUEXLib {
         /// </summary>
         public void remove_OnMMButtonDown(_DAutoVueXEvents_OnMMButtonDownEventHandler TempDelegate) {
             lock (this) {
+                if ((this.m_aEventSinkHelpers == null)) {
+                    return;
+                }
                 int Count = this.m_aEventSinkHelpers.Count;
                 for (int i = 0; (i < Count); i = (i + 1)) {
                     _DAutoVueXEvents_SinkHelper TempSinkHelper = ((_DAutoVueXEvents_SinkHelper)(this.m_aEventSinkHelpers[i]));
@@ -439,6 +463,9 @@ namespace AUTOVUEXLib {
         /// </summary>
         public void remove_OnRMButtonDblClk(_DAutoVueXEvents_OnRMButtonDblClkEventHandler TempDelegate) {
             lock (this) {
+                if ((this.m_aEventSinkHelpers == null)) {
+                    return;
+                }
                 int Count = this.m_aEventSinkHelpers.Count;
                 for (int i = 0; (i < Count); i = (i + 1)) {
                     _DAutoVueXEvents_SinkHelper TempSinkHelper = ((_DAutoVueXEvents_SinkHelper)(this.m_aEventSinkHelpers[i]));
@@ -480,6 +507,9 @@ namespace AUTOVUEXLib {
         /// </summary>
         public void remove_OnRMButtonUp(_DAutoVueXEvents_OnRMButtonUpEventHandler TempDelegate) {
             lock (this) {
+                if ((this.m_aEventSinkHelpers == null)) {
+                    return;
+                }
                 int Count = this.m_aEventSinkHelpers.Count;
                 for (int i = 0; (i < Count); i = (i + 1)) {
                     _DAutoVueXEvents_SinkHelper TempSinkHelper = ((_DAutoVueXEvents_SinkHelper)(this.m_aEventSinkHelpers[i]));
@@ -521,6 +551,9 @@ namespace AUTOVUEXLib {
         /// </summary>
         public void remove_OnRMButtonDown(_DAutoVueXEvents_OnRMButtonDownEventHandler TempDelegate) {
             lock (this) {
+                if ((this.m_aEventSinkHelpers == null)) {
+                    return;
+                }
                 int Count = this.m_aEventSinkHelpers.Count;
                 for (int i = 0; (i < Count); i = (i + 1)) {
                     _DAutoVueXEvents_SinkHelper TempSinkHelper = ((_DAutoVueXEvents_SinkHelper)(this.m_aEventSinkHelpers[i]));
@@ -562,6 +595,9 @@ namespace AUTOVUEXLib {
         /// </summary>
         public void remove_OnLMButtonDblClk(_DAutoVueXEvents_OnLMButtonDblClkEventHandler TempDelegate) {
             lock (this) {
+                if ((this.m_aEventSinkHelpers == null)) {
+                    return;
+                }
                 int Count = this.m_aEventSinkHelpers.Count;
                 for (int i = 0; (i < Count); i = (i + 1)) {
                     _DAutoVueXEvents_SinkHelper TempSinkHelper = ((_DAutoVueXEvents_SinkHelper)(this.m_aEventSinkHelpers[i]));
@@ -603,6 +639,9 @@ namespace AUTOVUEXLib {
         /// </summary>
         public void remove_OnLMButtonUp(_DAutoVueXEvents_OnLMButtonUpEventHandler TempDelegate) {
             lock (this) {
+                if ((this.m_aEventSinkHelpers == null)) {
+                    return;
+                }
                 int Count = this.m_aEventSinkHelpers.Count;
                 for (int i = 0; (i < Count); i = (i + 1)) {
                     _DAutoVueXEvents_SinkHelper TempSinkHelper = ((_DAutoVueXEvents_SinkHelper)(this.m_aEventSinkHelpers[i]));
@@ -644,6 +683,9 @@ namespace AUTOVUEXLib {
         /// </summary>
         public void remove_OnLMButtonDown(_DAutoVueXEvents_OnLMButtonDownEventHandler TempDelegate) {
             lock (this) {
+                if ((this.m_aEventSinkHelpers == null)) {
+                    return;
+                }
                 int Count = this.m_aEventSinkHelpers.Count;
                 for (int i = 0; (i < Count); i = (i + 1)) {
                     _DAutoVueXEvents_SinkHelper TempSinkHelper = ((_DAutoVueXEvents_SinkHelper)(this.m_aEventSinkHelpers[i]));
@@ -686,6 +728,9 @@ namespace AUTOVUEXLib {
         /// </summary>
         public void remove_BookmarkFired(_DAutoVueXEvents_BookmarkFiredEventHandler TempDelegate) {
             lock (this) {
+                if ((this.m_aEventSinkHelpers == null)) {
+                    return;
+                }
                 int Count = this.m_aEventSinkHelpers.Count;
                 for (int i = 0; (i < Count); i = (i + 1)) {
                     _DAutoVueXEvents_SinkHelper TempSinkHelper = ((_DAutoVueXEvents_SinkHelper)(this.m_aEventSinkHelpers[i]));
@@ -727,6 +772,9 @@ namespace AUTOVUEXLib {
         /// </summary>
         public void remove_FlipChanged(_DAutoVueXEvents_FlipChangedEventHandler TempDelegate) {
             lock (this) {
+                if ((this.m_aEventSinkHelpers == null)) {
+                    return;
+                }
                 int Count = this.m_aEventSinkHelpers.Count;
                 for (int i = 0; (i < Count); i = (i + 1)) {
                     _DAutoVueXEvents_SinkHelper TempSinkHelper = ((_DAutoVueXEvents_SinkHelper)(this.m_aEventSinkHelpers[i]));
@@ -768,6 +816,9 @@ namespace AUTOVUEXLib {
         /// </summary>
         public void remove_RotateChanged(_DAutoVueXEvents_RotateChangedEventHandler TempDelegate) {
             lock (this) {
+                if ((this.m_aEventSinkHelpers == null)) {
+                    return;
+                }
                 int Count = this.m_aEventSinkHelpers.Count;
                 for (int i = 0; (i < Count); i = (i + 1)) {
                     _DAutoVueXEvents_SinkHelper TempSinkHelper = ((_DAutoVueXEvents_SinkHelper)(this.m_aEventSinkHelpers[i]));
@@ -809,6 +860,9 @@ namespace AUTOVUEXLib {
         /// </summary>
         public void remove_PageChanged(_DAutoVueXEvents_PageChangedEventHandler TempDelegate) {
             lock (this) {
+                if ((this.m_aEventSinkHelpers == null)) {
+                    return;
+                }
                 int Count = this.m_aEventSinkHelpers.Count;
                 for (int i = 0; (i < Count); i = (i + 1)) {
                     _DAutoVueXEvents_SinkHelper TempSinkHelper = ((_DAutoVueXEvents_SinkHelper)(this.m_aEventSinkHelpers[i]));
@@ -850,6 +904,9 @@ namespace AUTOVUEXLib {
         /// </summary>
         public void remove_ExtentsChanged(_DAutoVueXEvents_ExtentsChangedEventHandler TempDelegate) {
             lock (this) {
+                if ((this.m_aEventSinkHelpers == null)) {
+                    return;
+                }
                 int Count = this.m_aEventSinkHelpers.Count;
                 for (int i = 0; (i < Count); i = (i + 1)) {
                     _DAutoVueXEvents_SinkHelper TempSinkHelper = ((_DAutoVueXEvents_SinkHelper)(this.m_aEventSinkHelpers[i]));
@@ -891,6 +948,9 @@ namespace AUTOVUEXLib {
         /// </summary>
         public void remove_HelpString(_DAutoVueXEvents_HelpStringEventHandler TempDelegate) {
             lock (this) {
+                if ((this.m_aEventSinkHelpers == null)) {
+                    return;
+                }
                 int Count = this.m_aEventSinkHelpers.Count;
                 for (int i = 0; (i < Count); i = (i + 1)) {
                     _DAutoVueXEvents_SinkHelper TempSinkHelper = ((_DAutoVueXEvents_SinkHelper)(this.m_aEventSinkHelpers[i]));
@@ -932,6 +992,9 @@ namespace AUTOVUEXLib {
         /// </summary>
         public void remove_StatusChanged(_DAutoVueXEvents_StatusChangedEventHandler TempDelegate) {
             lock (this) {
+                if ((this.m_aEventSinkHelpers == null)) {
+                    return;
+                }
                 int Count = this.m_aEventSinkHelpers.Count;
                 for (int i = 0; (i < Count); i = (i + 1)) {
                     _DAutoVueXEvents_SinkHelper TempSinkHelper = ((_DAutoVueXEvents_SinkHelper)(this.m_aEventSinkHelpers[i]));
@@ -974,6 +1037,9 @@ namespace AUTOVUEXLib {
         /// </summary>
         public void remove_ModeChanged(_DAutoVueXEvents_ModeChangedEventHandler TempDelegate) {
             lock (this) {
+                if ((this.m_aEventSinkHelpers == null)) {
+                    return;
+                }
                 int Count = this.m_aEventSinkHelpers.Count;
                 for (int i = 0; (i < Count); i = (i + 1)) {
                     _DAutoVueXEvents_SinkHelper TempSinkHelper = ((_DAutoVueXEvents_SinkHelper)(this.m_aEventSinkHelpers[i]));

@@ -79,6 +79,8 @@ namespace OfficeControlLIB
 			//Serialize removing event sinks
 			lock(this)
 			{
+				if(null == m_aEventSinkHelpers)
+					return;
 				//see how many sinks we have
 				int intSinkCount = m_aEventSinkHelpers.Count;
 
@@ -173,6 +175,8 @@ namespace OfficeControlLIB
 			//Serialize removing event sinks
 			lock(this)
 			{
+				if(null == m_aEventSinkHelpers)
+					return;
 				//see how many sinks we have
 				int intSinkCount = m_aEventSinkHelpers.Count;
 
@@ -260,6 +264,8 @@ namespace OfficeControlLIB
 			//Serialize removing event sinks
 			lock(this)
 			{
+				if(null == m_aEventSinkHelpers)
+					return;
 				//see how many sinks we have
 				int intSinkCount = m_aEventSinkHelpers.Count;
 
@@ -345,6 +351,8 @@ namespace OfficeControlLIB
 			//Serialize removing event sinks
 			lock(this)
 			{
+				if(null == m_aEventSinkHelpers)
+					return;
 				//see how many sinks we have
 				int intSinkCount = m_aEventSinkHelpers.Count;
 
@@ -430,6 +438,8 @@ namespace OfficeControlLIB
 			//Serialize removing event sinks
 			lock(this)
 			{
+				if(null == m_aEventSinkHelpers)
+					return;
 				//see how many sinks we have
 				int intSinkCount = m_aEventSinkHelpers.Count;
 
@@ -515,6 +525,8 @@ namespace OfficeControlLIB
 			//Serialize removing event sinks
 			lock(this)
 			{
+				if(null == m_aEventSinkHelpers)
+					return;
 				//see how many sinks we have
 				int intSinkCount = m_aEventSinkHelpers.Count;
 
@@ -600,6 +612,8 @@ namespace OfficeControlLIB
 			//Serialize removing event sinks
 			lock(this)
 			{
+				if(null == m_aEventSinkHelpers)
+					return;
 				//see how many sinks we have
 				int intSinkCount = m_aEventSinkHelpers.Count;
 
@@ -685,6 +699,8 @@ namespace OfficeControlLIB
 			//Serialize removing event sinks
 			lock(this)
 			{
+				if(null == m_aEventSinkHelpers)
+					return;
 				//see how many sinks we have
 				int intSinkCount = m_aEventSinkHelpers.Count;
 
@@ -769,6 +785,8 @@ namespace OfficeControlLIB
 			//Serialize removing event sinks
 			lock(this)
 			{
+				if(null == m_aEventSinkHelpers)
+					return;
 				//see how many sinks we have
 				int intSinkCount = m_aEventSinkHelpers.Count;
 
@@ -853,6 +871,8 @@ namespace OfficeControlLIB
 			//Serialize removing event sinks
 			lock(this)
 			{
+				if(null == m_aEventSinkHelpers)
+					return;
 				//see how many sinks we have
 				int intSinkCount = m_aEventSinkHelpers.Count;
 
@@ -936,6 +956,8 @@ namespace OfficeControlLIB
 			//Serialize removing event sinks
 			lock(this)
 			{
+				if(null == m_aEventSinkHelpers)
+					return;
 				//see how many sinks we have
 				int intSinkCount = m_aEventSinkHelpers.Count;
 
@@ -1019,6 +1041,8 @@ namespace OfficeControlLIB
 			//Serialize removing event sinks
 			lock(this)
 			{
+				if(null == m_aEventSinkHelpers)
+					return;
 				//see how many sinks we have
 				int intSinkCount = m_aEventSinkHelpers.Count;
 
@@ -1104,6 +1128,8 @@ namespace OfficeControlLIB
 			//Serialize removing event sinks
 			lock(this)
 			{
+				if(null == m_aEventSinkHelpers)
+					return;
 				//see how many sinks we have
 				int intSinkCount = m_aEventSinkHelpers.Count;
 
@@ -1186,6 +1212,8 @@ namespace OfficeControlLIB
 			//Serialize removing event sinks
 			lock(this)
 			{
+				if(null == m_aEventSinkHelpers)
+					return;
 				//see how many sinks we have
 				int intSinkCount = m_aEventSinkHelpers.Count;
 
@@ -1269,6 +1297,8 @@ namespace OfficeControlLIB
 			//Serialize removing event sinks
 			lock(this)
 			{
+				if(null == m_aEventSinkHelpers)
+					return;
 				//see how many sinks we have
 				int intSinkCount = m_aEventSinkHelpers.Count;
 
@@ -1351,6 +1381,8 @@ namespace OfficeControlLIB
 			//Serialize removing event sinks
 			lock(this)
 			{
+				if(null == m_aEventSinkHelpers)
+					return;
 				//see how many sinks we have
 				int intSinkCount = m_aEventSinkHelpers.Count;
 
@@ -1434,6 +1466,8 @@ namespace OfficeControlLIB
 			//Serialize removing event sinks
 			lock(this)
 			{
+				if(null == m_aEventSinkHelpers)
+					return;
 				//see how many sinks we have
 				int intSinkCount = m_aEventSinkHelpers.Count;
 
@@ -1516,6 +1550,8 @@ namespace OfficeControlLIB
 			//Serialize removing event sinks
 			lock(this)
 			{
+				if(null == m_aEventSinkHelpers)
+					return;
 				//see how many sinks we have
 				int intSinkCount = m_aEventSinkHelpers.Count;
 
@@ -1598,6 +1634,8 @@ namespace OfficeControlLIB
 			//Serialize removing event sinks
 			lock(this)
 			{
+				if(null == m_aEventSinkHelpers)
+					return;
 				//see how many sinks we have
 				int intSinkCount = m_aEventSinkHelpers.Count;
 
@@ -1681,6 +1719,8 @@ namespace OfficeControlLIB
 			//Serialize removing event sinks
 			lock(this)
 			{
+				if(null == m_aEventSinkHelpers)
+					return;
 				//see how many sinks we have
 				int intSinkCount = m_aEventSinkHelpers.Count;
 
@@ -1764,6 +1804,8 @@ namespace OfficeControlLIB
 			//Serialize removing event sinks
 			lock(this)
 			{
+				if(null == m_aEventSinkHelpers)
+					return;
 				//see how many sinks we have
 				int intSinkCount = m_aEventSinkHelpers.Count;
 
@@ -1847,6 +1889,8 @@ namespace OfficeControlLIB
 			//Serialize removing event sinks
 			lock(this)
 			{
+				if(null == m_aEventSinkHelpers)
+					return;
 				//see how many sinks we have
 				int intSinkCount = m_aEventSinkHelpers.Count;
 
@@ -1930,6 +1974,8 @@ namespace OfficeControlLIB
 			//Serialize removing event sinks
 			lock(this)
 			{
+				if(null == m_aEventSinkHelpers)
+					return;
 				//see how many sinks we have
 				int intSinkCount = m_aEventSinkHelpers.Count;
 
@@ -2013,6 +2059,8 @@ namespace OfficeControlLIB
 			//Serialize removing event sinks
 			lock(this)
 			{
+				if(null == m_aEventSinkHelpers)
+					return;
 				//see how many sinks we have
 				int intSinkCount = m_aEventSinkHelpers.Count;
 
@@ -2095,6 +2143,8 @@ namespace OfficeControlLIB
 			//Serialize removing event sinks
 			lock(this)
 			{
+				if(null == m_aEventSinkHelpers)
+					return;
 				//see how many sinks we have
 				int intSinkCount = m_aEventSinkHelpers.Count;
 
@@ -2178,6 +2228,8 @@ namespace OfficeControlLIB
 			//Serialize removing event sinks
 			lock(this)
 			{
+				if(null == m_aEventSinkHelpers)
+					return;
 				//see how many sinks we have
 				int intSinkCount = m_aEventSinkHelpers.Count;
 
@@ -2261,6 +2313,8 @@ namespace OfficeControlLIB
 			//Serialize removing event sinks
 			lock(this)
 			{
+				if(null == m_aEventSinkHelpers)
+					return;
 				//see how many sinks we have
 				int intSinkCount = m_aEventSinkHelpers.Count;
 
@@ -2343,6 +2397,8 @@ namespace OfficeControlLIB
 			//Serialize removing event sinks
 			lock(this)
 			{
+				if(null == m_aEventSinkHelpers)
+					return;
 				//see how many sinks we have
 				int intSinkCount = m_aEventSinkHelpers.Count;
 
@@ -2425,6 +2481,8 @@ namespace OfficeControlLIB
 			//Serialize removing event sinks
 			lock(this)
 			{
+				if(null == m_aEventSinkHelpers)
+					return;
 				//see how many sinks we have
 				int intSinkCount = m_aEventSinkHelpers.Count;
 
@@ -2507,6 +2565,8 @@ namespace OfficeControlLIB
 			//Serialize removing event sinks
 			lock(this)
 			{
+				if(null == m_aEventSinkHelpers)
+					return;
 				//see how many sinks we have
 				int intSinkCount = m_aEventSinkHelpers.Count;
 
@@ -2589,6 +2649,8 @@ namespace OfficeControlLIB
 			//Serialize removing event sinks
 			lock(this)
 			{
+				if(null == m_aEventSinkHelpers)
+					return;
 				//see how many sinks we have
 				int intSinkCount = m_aEventSinkHelpers.Count;
 
@@ -2671,6 +2733,8 @@ namespace OfficeControlLIB
 			//Serialize removing event sinks
 			lock(this)
 			{
+				if(null == m_aEventSinkHelpers)
+					return;
 				//see how many sinks we have
 				int intSinkCount = m_aEventSinkHelpers.Count;
 
@@ -2753,6 +2817,8 @@ namespace OfficeControlLIB
 			//Serialize removing event sinks
 			lock(this)
 			{
+				if(null == m_aEventSinkHelpers)
+					return;
 				//see how many sinks we have
 				int intSinkCount = m_aEventSinkHelpers.Count;
 
@@ -2807,11 +2873,22 @@ namespace OfficeControlLIB
 		}
 
 		/// <summary>
-		/// Dispose only suppresses finalization. Sinks stay advised until each handler is removed
-		/// through its remove method.
+		/// Dispose unadvises every sink still listed and releases the connection point, as the
+		/// last remove does, then suppresses finalization.
 		/// </summary>
 		public void Dispose()
 		{
+			lock(this)
+			{
+				if(null != m_ConnectionPoint)
+				{
+					foreach(IDOfficeCtlEvents_SinkHelper oSinkHelper in m_aEventSinkHelpers)
+						m_ConnectionPoint.Unadvise(oSinkHelper.m_dwCookie);
+					Marshal.ReleaseComObject(m_ConnectionPoint);
+					m_ConnectionPoint=null;
+					m_aEventSinkHelpers = null;
+				}
+			}
 			GC.SuppressFinalize(this);
 		}
 

@@ -96,7 +96,7 @@ namespace OfficeControlLIB
         /// caller reads the result from the same variable after the call returns.
         /// </summary>
         [DispId(0x10046)]
-        void SaveToVariant([In, MarshalAs(UnmanagedType.Struct)] ref object pvarValue);
+        void SaveToVariant([In, Out, MarshalAs(UnmanagedType.Struct)] ref object pvarValue);
         /// <summary>
         /// pvarValue is by reference, and DocSize is passed next to it as a plain 32-bit int. Keep
         /// the two consistent with each other when feeding back data taken from SaveToVariant.

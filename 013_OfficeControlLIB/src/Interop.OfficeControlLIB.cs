@@ -155,7 +155,7 @@ namespace OfficeControlLIB
         /// </summary>
         [MethodImpl(MethodImplOptions.InternalCall)]
         [DispId(0x10046)]
-        public virtual extern void SaveToVariant([In, MarshalAs(UnmanagedType.Struct)] ref object pvarValue);
+        public virtual extern void SaveToVariant([In, Out, MarshalAs(UnmanagedType.Struct)] ref object pvarValue);
         /// <summary>
         /// DocSize travels separately from the variant. It has to agree with the byte length held
         /// in pvarValue, because the control is given both.

@@ -47,6 +47,7 @@ namespace AxAttachManageLIB.Tests
             var container = new ManagedConnectionPoint(typeof(IDAttachManageEvents));
             var events = Provider(container);
             AttachManageLIB.IDAttachManageEvents_OnStatusChangeEventHandler status = (text, code) => { };
+            events.OnStatusChange -= status; // before any add: nothing to remove
             events.OnStatusChange += status;
             events.AfterSaveToURL += (data, code) => { };
             Assert.Equal(new[] { 1, 2 }, container.Sinks.Keys);

@@ -43,6 +43,7 @@ namespace AxAUTOVUEXLib.Tests
             var container = new ManagedConnectionPoint(typeof(_DAutoVueXEvents));
             var events = Provider(container);
             AUTOVUEXLib._DAutoVueXEvents_PageChangedEventHandler page = nNewPage => { };
+            events.PageChanged -= page; // before any add: nothing to remove
             events.PageChanged += page;
             events.ModeChanged += (nOldMode, nNewMode) => { };
             Assert.Equal(new[] { 1, 2 }, container.Sinks.Keys);

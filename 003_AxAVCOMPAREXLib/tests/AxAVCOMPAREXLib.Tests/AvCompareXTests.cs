@@ -44,6 +44,7 @@ public class AvCompareXTests
         var events = (_DAvCompareXEvents_Event)Activator.CreateInstance(providerType, container);
         short page = 0;
         AVCOMPAREXLib._DAvCompareXEvents_PageChangedEventHandler first = p => page = p, second = p => { };
+        events.PageChanged -= first; // before any add: nothing to remove
         events.PageChanged += first;
         events.PageChanged += second;
         Assert.Equal(2, container.Sinks.Count);

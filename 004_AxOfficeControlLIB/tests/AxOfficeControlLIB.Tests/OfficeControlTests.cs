@@ -25,6 +25,7 @@ public class OfficeControlTests
         var events = (IDOfficeCtlEvents_Event)Activator.CreateInstance(providerType, container);
         string opened = null;
         IDOfficeCtlEvents_OnDocumentOpenedEventHandler first = (file, document) => opened = file, second = (file, document) => { };
+        events.OnDocumentOpened -= first; // before any add: nothing to remove
         events.OnDocumentOpened += first;
         events.OnDocumentOpened += second;
         Assert.Equal(2, container.Sinks.Count);
