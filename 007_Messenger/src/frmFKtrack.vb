@@ -116,7 +116,7 @@ Public Class frmFKtrack
         Dim sqlstr As String
 
         If mAddFlag Then
-            If ReadDataOne(gstrConnACESS, "select FID from filetrack where FID='" & SqlText(Me.TID.Text) & "'") > 0 Then
+            If ReadDataCount(gstrConnACESS, "select FID from filetrack where FID='" & SqlText(Me.TID.Text) & "'") > 0 Then
                 ShowMsgEIn("任务编号不能重复。")
                 Exit Sub
             End If
@@ -227,6 +227,7 @@ Public Class frmFKtrack
             ' A category whose F02 is K0 is rejected and T4 keeps its old value.
             If ReadDataOne(gstrConnSQL, mySQL) = "K0" Then
                 ShowMsgEIn("这是一个文档项目，不可往此添加文件。")
+                fd.Dispose()
                 Exit Sub
             End If
             mEditFlag = True

@@ -75,6 +75,9 @@ Public Class frmMFirst
 
         gJoinUser = MyRowGet("F01") & ""
         gUserPass = MyRowGet("F02") & ""
+        ' F02 holds the password protected for this Windows user; a plain one from an older file fails
+        ' here and is kept as it is.
+        gUserPass = System.Text.Encoding.UTF8.GetString(ProtectedData.Unprotect(Convert.FromBase64String(gUserPass), Nothing, DataProtectionScope.CurrentUser))
         gLoginName = MyRowGet("F03") & ""
         gLoginPass = MyRowGet("F04") & ""
         gDatabase = MyRowGet("F05") & ""
@@ -104,8 +107,10 @@ Public Class frmMFirst
     Protected Overrides Function ProcessCmdKey(ByRef msg As System.Windows.Forms.Message, ByVal keyData As System.Windows.Forms.Keys) As Boolean
         If keyData = Keys.Enter Then
             SendKeys.Send("{TAB}")
+            ' Enter in the user name only moves on to the password; elsewhere it also presses OK.
+            Return txtUser.Focused
         Else
-
+            Return MyBase.ProcessCmdKey(msg, keyData)
         End If
     End Function
 
@@ -243,8 +248,10 @@ Top:
                 Dim frmSet As New frmSeldetiaServer
                 frmSet.ShowDialog()
                 If frmSet.DialogResult = Windows.Forms.DialogResult.OK Then
+                    frmSet.Dispose()
                     GoTo Top
                 Else
+                    frmSet.Dispose()
                     System.Windows.Forms.Cursor.Current = Cursors.Default
                     Me.Visible = True
                     Exit Sub
@@ -253,7 +260,7 @@ Top:
 
         End Try
 
-        strSQL = "update tzMsetsystem set F01='" & Replace(gJoinUser, "'", "''") & "',F02='" & Replace(gUserPass, "'", "''") & "'"
+        strSQL = "update tzMsetsystem set F01='" & Replace(gJoinUser, "'", "''") & "',F02='" & Convert.ToBase64String(ProtectedData.Protect(System.Text.Encoding.UTF8.GetBytes(gUserPass), Nothing, DataProtectionScope.CurrentUser)) & "'"
         UpdateData(gstrConnACESS, strSQL)
 
 

@@ -743,6 +743,7 @@ Public Class frmMain
 	''' returns True and leaves the file alone.
 	''' </summary>
 	Private Function WriteFile(ByVal fileName As String, ByVal strFLi As String, ByVal strSaveType As String, ByVal strFileType As String) As Boolean
+		Dim myFileOpen As System.IO.FileStream
 		Try
 			Dim strFileN As String
 			Dim strFileFK As String
@@ -766,7 +767,6 @@ Public Class frmMain
 			If strSaveType = "0" Then
 				'access数据文件
 				If System.IO.File.Exists(fileName) Then
-					Dim myFileOpen As System.IO.FileStream
 					Dim bytIN() As Byte
 					Dim Flen As Long
 
@@ -777,11 +777,9 @@ Public Class frmMain
 					myFileOpen.Read(bytIN, 0, Flen)
 					'写入数据库，更新提醒表
 					strFV = gGetFileID()
-					' The local file is deleted only after the database write reports success. On
-					' failure it stays and is picked up on the next pass.
-					If UpdateFileByFType(bytIN, "tzFile", strFLi, "F13", strFV, strFType, 1) Then
-
-						insertFile(strFLi, strFileFK, strFV, gFileTypeFromFG(strFType))
+					' The local file is deleted only after the database write and the record insert report
+					' success. On failure it stays and is picked up on the next pass.
+					If UpdateFileByFType(bytIN, "tzFile", strFLi, "F13", strFV, strFType, 1) AndAlso insertFile(strFLi, strFileFK, strFV, gFileTypeFromFG(strFType)) Then
 
 						myFileOpen.Close()
 						'删除文件
@@ -817,7 +815,11 @@ Public Class frmMain
 					System.IO.File.Move(fileName, strFN)
 
 					'计入数据库
-					insertFile(strFLi, strFileFK, strFN, gFileTypeFromFG(strFType))
+					If insertFile(strFLi, strFileFK, strFN, gFileTypeFromFG(strFType)) = False Then
+						' Without its record the file goes back to the watched folder for the next pass.
+						System.IO.File.Move(strFN, fileName)
+						Return False
+					End If
 
 				End If
 
@@ -865,7 +867,9 @@ Public Class frmMain
 				strFNAME = strFNAME & "/" & strFileN
 
 				'计入数据库
-				insertFile(strFLi, strFileFK, strFNAME, gFileTypeFromFG(strFType))
+				If insertFile(strFLi, strFileFK, strFNAME, gFileTypeFromFG(strFType)) = False Then
+					Return False
+				End If
 
 				' The local file is removed only after the upload and the record insert.
 				System.IO.File.Delete(fileName)
@@ -877,6 +881,7 @@ Public Class frmMain
 
 		Catch ex As Exception
 			' Any exception returns False and leaves the local file for the next pass.
+			If myFileOpen IsNot Nothing Then myFileOpen.Close()
 			Return False
 		End Try
 	End Function
@@ -887,6 +892,7 @@ Public Class frmMain
     ''' </summary>
     Private Function UpdateFile(ByVal fileName As String, ByVal strFV As String, ByVal strFLi As String, ByVal strSaveType As String, ByVal strFileType As String) As Boolean
         '更新数据
+        Dim myFileOpen As System.IO.FileStream
         Try
             Dim strFileN As String
             Dim strFileFK As String
@@ -907,7 +913,6 @@ Public Class frmMain
                 'access数据文件
 
                 If System.IO.File.Exists(fileName) Then
-                    Dim myFileOpen As System.IO.FileStream
                     Dim bytIN() As Byte
                     Dim Flen As Long
 
@@ -995,11 +1000,11 @@ Public Class frmMain
             End If
 
         Catch ex As Exception
-
+            If myFileOpen IsNot Nothing Then myFileOpen.Close()
             Return False
         End Try
     End Function
-    Private Sub insertFile(ByVal strFileL As String, ByVal strFileName As String, ByVal strFileV As String, ByVal strType As String)
+    Private Function insertFile(ByVal strFileL As String, ByVal strFileName As String, ByVal strFileV As String, ByVal strType As String) As Boolean
         On Error Resume Next
         Dim ds As New DataSet
         Dim strFid, strsql, strYz As String
@@ -1048,9 +1053,9 @@ Public Class frmMain
         End If
 
         strsql = "INSERT INTO tzFile (F01,F02,F03,F04,F05,F06,F07,F09,F10,F11,F12,F13,F14,F16,F18,F22,F30,F31,D1,LEuser,LEtime) VALUES ('" & SqlText(strFid) & "','" & SqlText(strFileName) & "','" & SqlText(strFileName) & "','" & SqlText(strFileL) & "','" & SqlText(strNewID) & "','" & SqlText(FPath) & "','" & SqlText(FYX) & "','" & SqlText(gUserDept) & "','" & SqlText(gJoinName) & "','" & SqlText(FYXS) & "','" & SqlText(strFLevel) & "','" & SqlText(strFileV) & "','" & SqlText(strFWeight) & "','" & SqlText(strType) & "','" & strMyID & "','" & strYz & "','" & SqlText(strMyZz) & "','" & SqlText(strMyDept) & "','" & Today.Date & "','" & SqlText(gJoinName) & "','" & Now & "')"
-        UpdateData(gstrConnSQL, strsql)
+        Return UpdateData(gstrConnSQL, strsql)
 
-    End Sub
+    End Function
     '根据规则自动生成文件唯一编号
     Private Function AutoGetFileID(ByVal strGZ As String, ByVal strFL As String) As String
         On Error Resume Next

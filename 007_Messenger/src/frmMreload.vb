@@ -41,7 +41,10 @@ Public Class frmMreload
         Select Case keyData
             Case Keys.Enter
                 System.Windows.Forms.SendKeys.Send("{TAB}")
+                ' Enter in the user name only moves on to the password; elsewhere it also presses OK.
+                Return txtUser.Focused
             Case Else
+                Return MyBase.ProcessCmdKey(msg, keyData)
         End Select
     End Function
 
@@ -104,8 +107,10 @@ Public Class frmMreload
                 Dim myfrm2 As New frmSeldetiaServer
                 myfrm2.ShowDialog()
                 If myfrm2.DialogResult = Windows.Forms.DialogResult.OK Then
+                    myfrm2.Dispose()
                     Continue Do
                 Else
+                    myfrm2.Dispose()
                     Cursor.Current = System.Windows.Forms.Cursors.Default
                     Me.Visible = True
                     Exit Sub
@@ -114,7 +119,7 @@ Public Class frmMreload
             Exit Do
         Loop
 
-        strSql = "update tzMsetsystem set F01='" & Replace(gJoinUser, "'", "''") & "',F02='" & Replace(gUserPass, "'", "''") & "'"
+        strSql = "update tzMsetsystem set F01='" & Replace(gJoinUser, "'", "''") & "',F02='" & Convert.ToBase64String(ProtectedData.Protect(System.Text.Encoding.UTF8.GetBytes(gUserPass), Nothing, DataProtectionScope.CurrentUser)) & "'"
         UpdateData(gstrConnACESS, strSql)
 
         gfrmMain = New frmMain

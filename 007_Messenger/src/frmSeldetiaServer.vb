@@ -111,6 +111,9 @@ Partial Public Class frmSeldetiaServer
                     gLoginName = T1.Text
                     gLoginPass = T2.Text
                     ShowMsgEIN(mMsg(9))
+                Else
+                    ShowMsgEIN(mMsg(10))
+                    Exit Sub
                 End If
             End If
 
@@ -149,7 +152,10 @@ Partial Public Class frmSeldetiaServer
             ds = GetDataFromDB(gstrConnSQL, SQL)
             If ds.Tables(0).Rows.Count > 0 Then
                 SQL = "update tzMsetsystem set F03='" & Replace(gLoginName, "'", "''") & "',F04='" & Replace(gLoginPass, "'", "''") & "',F05='" & Replace(gDatabase, "'", "''") & "',F06='" & Replace(gServerName, "'", "''") & "'"
-                UpdateData(gstrConnACESS, SQL)
+                If Not UpdateData(gstrConnACESS, SQL) Then
+                    ShowMsgEIN(mMsg(10))
+                    Exit Sub
+                End If
                 gLoginName = T1.Text
                 gLoginPass = T2.Text
                 ShowMsgEIN(mMsg(9))

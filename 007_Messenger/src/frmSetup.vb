@@ -40,7 +40,14 @@ Public Class frmSetup
         strsql = "UPDATE tzMsetsystem SET F31='" & gtimes & "'," & _
             "F32='" & Math.Abs(CInt(Ch41.Checked)) & "'," & _
             "F33='" & Math.Abs(CInt(Ch42.Checked)) & "'"
-        UpdateData(gstrConnACESS, strsql)
+        ' A file that cannot be opened also lands in this block, as On Error Resume Next goes on
+        ' inside it; the dialog then stays open.
+        If Not UpdateData(gstrConnACESS, strsql) Then
+            ShowMsgEIn("保存失败。")
+            Exit Sub
+        End If
+        gts1 = Math.Abs(CInt(Ch41.Checked))
+        gts2 = Math.Abs(CInt(Ch42.Checked))
         Me.DialogResult = DialogResult.OK
     End Sub
 

@@ -16,7 +16,16 @@ Public Class MessengerTests
                   Assert.False(main.Visible)
                   Assert.False(Application.OpenForms.OfType(Of frmMFirst)().Any(Function(f) f.Visible))
                   Assert.True(CType(Member(main, "NoIcon"), NotifyIcon).Visible)
-                  Assert.Equal("zhang|123", Local("SELECT F01 || '|' || F02 FROM tzMsetsystem"))
+                  Assert.Equal("zhang|123", StoredLogin())
+              End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub StartLogsInWithThePasswordStoredProtected()
+        If Outside(Me) Then Return
+        Reset("UPDATE tzMsetsystem SET F01='zhang',F02='" & Convert.ToBase64String(ProtectedData.Protect(Text.Encoding.UTF8.GetBytes("123"), Nothing, DataProtectionScope.CurrentUser)) & "'")
+        Login(Sub(main As frmMain)
+                  Assert.Equal("张三", gJoinName)
               End Sub)
     End Sub
 
@@ -55,6 +64,22 @@ Public Class MessengerTests
             Assert.Equal(2, Member(f, "mintLogin"))
             Ctl(Of TextBox)(f, "txtPassword").Text = "bad"
             Ctl(Of Button)(f, "cmdOK").PerformClick()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub EnterInTheUserNameDoesNotStartTheLogin()
+        If Outside(Me) Then Return
+        Reset("UPDATE tzMsetsystem SET F01='zhang',F02=''")
+        Using d As New Dialogs
+            For Each f As Form In New Form() {New frmMFirst, New frmMreload}
+                f.Show()
+                Dim user As TextBox = Ctl(Of TextBox)(f, "txtUser")
+                user.Focus()
+                Dim seen As Integer = d.Messages.Count
+                user.PreProcessMessage(Message.Create(user.Handle, &H100, New IntPtr(Keys.Enter), IntPtr.Zero))
+                Assert.Equal(seen, d.Messages.Count)
+            Next
         End Using
     End Sub
 
@@ -143,6 +168,38 @@ Public Class MessengerTests
     End Sub
 
     <Fact>
+    Public Sub SettingsDialogReopensWithTheSavedFlagsAndStaysOpenWhenTheFileCannotBeSaved()
+        If Outside(Me) Then Return
+        Reset()
+        Login(Sub(main As frmMain)
+                  Dim file As String = IO.Path.Combine(Bin, "data", "DBBasic.mdb")
+                  Dim reopened As Boolean
+                  Dim result As DialogResult
+                  Using d As New Dialogs(Sub(f As Form)
+                                             Dim box As CheckBox = Ctl(Of CheckBox)(f, "Ch41")
+                                             If box.Checked Then
+                                                 box.Checked = False
+                                                 Ctl(Of Button)(f, "cmdOK").PerformClick()
+                                                 Return
+                                             End If
+                                             reopened = True
+                                             IO.File.Move(file, file & ".away")
+                                             Ctl(Of Button)(f, "cmdOK").PerformClick()
+                                             result = f.DialogResult
+                                             IO.File.Move(file & ".away", file)
+                                             Ctl(Of Button)(f, "cmdNO").PerformClick()
+                                         End Sub)
+                      ClickItem(main, "tb2")
+                      Assert.Equal(0, gts1)
+                      ClickItem(main, "tb2")
+                      Assert.True(reopened)
+                      Assert.Equal(DialogResult.None, result)
+                      Assert.Equal({"保存失败。"}, d.Messages)
+                  End Using
+              End Sub)
+    End Sub
+
+    <Fact>
     Public Sub ToolbarHidesTrayRestoresAboutShowsAndReloginSavesTheUser()
         If Outside(Me) Then Return
         Reset()
@@ -172,7 +229,8 @@ Public Class MessengerTests
                   Assert.Contains("soft@vendor-a.example", seen(0))
                   Assert.Equal("x", seen(1))
                   Assert.NotSame(main, gfrmMain)
-                  Assert.Equal("zhang|123|msguser|msgpass", Local("SELECT F01 || '|' || F02 || '|' || F03 || '|' || F04 FROM tzMsetsystem"))
+                  Assert.Equal("zhang|123", StoredLogin())
+                  Assert.Equal("msguser|msgpass", Local("SELECT F03 || '|' || F04 FROM tzMsetsystem"))
               End Sub)
     End Sub
 
@@ -200,7 +258,7 @@ Public Class MessengerTests
         Login(Sub(main As frmMain)
                   Assert.Equal("O'Neil", gJoinName)
                   Assert.Equal("Hi", Grid(main).Cell(1, 3).Text)
-                  Assert.Equal("o'neil|it's", Local("SELECT F01 || '|' || F02 FROM tzMsetsystem"))
+                  Assert.Equal("o'neil|it's", StoredLogin())
               End Sub)
     End Sub
 

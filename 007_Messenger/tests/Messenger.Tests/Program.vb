@@ -123,6 +123,12 @@ Public Module Program
         Return ReadDataOne(gstrConnACESS, sql) & ""
     End Function
 
+    ''' <summary>The stored user and password, F02 unprotected for this user as the program keeps it.</summary>
+    Public Function StoredLogin() As String
+        Dim pass() As Byte = ProtectedData.Unprotect(Convert.FromBase64String(Local("SELECT F02 FROM tzMsetsystem")), Nothing, DataProtectionScope.CurrentUser)
+        Return Local("SELECT F01 FROM tzMsetsystem") & "|" & Text.Encoding.UTF8.GetString(pass)
+    End Function
+
     Public Function Server(ByVal sql As String) As String
         Return ReadDataOne(gstrConnSQL, sql) & ""
     End Function

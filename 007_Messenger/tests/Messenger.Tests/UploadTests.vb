@@ -113,6 +113,26 @@ Public Class UploadTests
     End Sub
 
     <Fact>
+    Public Sub FilesStayInTheirFolderWhenTheirRecordCannotBeInserted()
+        If Outside(Me) Then Return
+        ResetWithTasks()
+        Dim files() As String = {Put("db/plan.dwg", "plan"), Put("share/buy.doc", "contract"), Put("ftp/photo-" & Guid.NewGuid().ToString("N") & ".jpg", "photo")}
+        ' The database refuses every new file record.
+        UpdateData(gstrConnSQL, "CREATE TRIGGER tzFileFull BEFORE INSERT ON tzFile FOR EACH ROW SIGNAL SQLSTATE '45000' SET MESSAGE_TEXT='full'")
+        Login(Sub(main As frmMain)
+                  DismissFtpNotice()
+                  Try
+                      Tick(main)
+                  Finally
+                      UpdateData(gstrConnSQL, "DROP TRIGGER tzFileFull")
+                  End Try
+                  Assert.Equal("0", Server("SELECT COUNT(*) FROM tzFile"))
+                  Assert.DoesNotContain(False, files.Select(AddressOf File.Exists))
+                  Assert.False(File.Exists(Share & "/buy.doc"))
+              End Sub)
+    End Sub
+
+    <Fact>
     Public Sub AFileAlreadyRecordedIsReplacedWithoutANewRecord()
         If Outside(Me) Then Return
         ResetWithTasks()
@@ -196,6 +216,23 @@ Public Class UploadTests
                   CType(Member(main, "mnuAutoFolder"), MenuItem).PerformClick()
                   Assert.Equal({"有空出未填项。", "这是一个文档项目，不可往此添加文件。", "保存成功。", "任务编号不能重复。", "保存成功。", "确定要删除当前记录吗？", "数据已修改，是否放弃修改？"}, d.Messages)
               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TaskNumberZeroIsRefusedWhenItExists()
+        If Outside(Me) Then Return
+        Reset("UPDATE tzMsetsystem SET F01='zhang',F02='123';INSERT INTO filetrack (FID,F03,F04,F12) VALUES ('0','" & Work & "','C01',1)")
+        Using d As New Dialogs
+            Dim f As New frmFKtrack
+            f.Show()
+            Ctl(Of Button)(f, "cmdAdd").PerformClick()
+            Ctl(Of TextBox)(f, "TID").Text = "0"
+            Ctl(Of TextBox)(f, "T3").Text = Work
+            Ctl(Of Control)(f, "T4").Text = "C01"
+            Ctl(Of Button)(f, "cmdSave").PerformClick()
+            Assert.Equal({"任务编号不能重复。"}, d.Messages)
+        End Using
+        Assert.Equal("1", Local("SELECT COUNT(*) FROM filetrack"))
     End Sub
 
     <Fact>
