@@ -534,47 +534,40 @@ namespace AxMODI
 		{
 			// The viewer's notifications have no arguments, so handlers get an empty EventArgs and
 			// must read state such as PageNum or GetScale from the control.
-			EventArgs e = new EventArgs();
 			// The wrapper control is passed as sender, so handlers see the AxMiDocView and not the
 			// COM object.
-			parent.RaiseOnVisibleRectChanged(parent, e);
+			parent.RaiseOnVisibleRectChanged(parent, new EventArgs());
 		}
 
 		public virtual void CurPageNumChanged() 
 		{
-			EventArgs e = new EventArgs();
-			parent.RaiseOnCurPageNumChanged(parent, e);
+			parent.RaiseOnCurPageNumChanged(parent, new EventArgs());
 		}
 
 
 		public virtual void PageCountChanged() 
 		{
-			EventArgs e = new EventArgs();
-			parent.RaiseOnPageCountChanged(parent, e);
+			parent.RaiseOnPageCountChanged(parent, new EventArgs());
 		}
 
 		public virtual void PageChanged() 
 		{
-			EventArgs e = new EventArgs();
-			parent.RaiseOnPageChanged(parent, e);
+			parent.RaiseOnPageChanged(parent, new EventArgs());
 		}
 
 		public virtual void SelectionChanged() 
 		{
-			EventArgs e = new EventArgs();
-			parent.RaiseOnSelectionChanged(parent, e);
+			parent.RaiseOnSelectionChanged(parent, new EventArgs());
 		}
 
 		public virtual void ScaleChanged() 
 		{
-			EventArgs e = new EventArgs();
-			parent.RaiseOnScaleChanged(parent, e);
+			parent.RaiseOnScaleChanged(parent, new EventArgs());
 		}
 
 		public virtual void FitmodeChanged() 
 		{
-			EventArgs e = new EventArgs();
-			parent.RaiseOnFitmodeChanged(parent, e);
+			parent.RaiseOnFitmodeChanged(parent, new EventArgs());
 		}
 
 	}
