@@ -197,10 +197,10 @@ Module mMain
                                 '组记录字段名字符串
                                 sField = sField & _
                                 .Cell(0, mCol).Tag & ","
-                                ' For Mask 6 or CellType 2 columns, an empty cell is set to 0 in
+                                ' For Mask 6 or check-box columns, an empty cell is set to 0 in
                                 ' the grid itself before it is sent.
                                 If .Column(mCol).Mask = 6 Or _
-                                 .Column(mCol).CellType = 2 Then
+                                 .Column(mCol).CellType = FlexCell.Grid.CellTypeEnum.flexCellTypeCheckBox Then
                                     If .Cell(mRows, mCol).Text = "" Then
                                         .Cell(mRows, mCol).Text = 0
                                     End If
@@ -237,7 +237,7 @@ Module mMain
                             For mCol = 2 To .Cols - 1
                                 objValue = .Cell(0, mCol).Tag
                                 If .Column(mCol).Mask = 6 Or _
-                                .Column(mCol).CellType = 2 Then
+                                .Column(mCol).CellType = FlexCell.Grid.CellTypeEnum.flexCellTypeCheckBox Then
                                     If .Cell(mRows, mCol).Text = "" Then
                                         .Cell(mRows, mCol).Text = 0
                                     End If
