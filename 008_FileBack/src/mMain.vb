@@ -169,7 +169,7 @@ Module mMain
         Try
             Dim sSQL, sSQLF, sField As String
             Dim mRows, mCol, mID As Long
-            Dim objValue, mvaule As Object
+            Dim objValue, mValue As Object
             Dim LetDate As DateTime
             Dim mValueStr As String
             Dim mValues As System.Collections.ArrayList
@@ -241,12 +241,12 @@ Module mMain
                                     If .Cell(mRows, mCol).Text = "" Then
                                         .Cell(mRows, mCol).Text = 0
                                     End If
-                                    mvaule = .Cell(mRows, mCol).Text
+                                    mValue = .Cell(mRows, mCol).Text
                                 Else
-                                    mvaule = .Cell(mRows, mCol).Text
+                                    mValue = .Cell(mRows, mCol).Text
                                 End If
                                 sSQL = sSQL & objValue & "=?,"
-                                mValues.Add(mvaule)
+                                mValues.Add(mValue)
                             Next
                             Dim sMark As String = .Cell(mRows, 1).Tag & ""
                             sSQL = sSQL & "LEtime='" & Now & "' WHERE ID=" & mID
