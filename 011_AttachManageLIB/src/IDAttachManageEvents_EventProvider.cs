@@ -260,7 +260,7 @@ namespace AttachManageLIB
         private void Init()
         {
             UCOMIConnectionPoint point = null;
-            Guid riid = new Guid(new byte[] { 0x39, 0xd8, 0x70, 0x13, 0x6b, 0x84, 0xa4, 0x41, 150, 0xef, 0xde, 0xb0, 30, 0xf2, 13, 0x88 });
+            Guid riid = typeof(IDAttachManageEvents).GUID;
             // The connection point comes from the container given to the constructor, found by the
             // event interface id in riid.
             this.m_ConnectionPointContainer.FindConnectionPoint(ref riid, out point);
