@@ -25,11 +25,9 @@ namespace AttachManageLIB
                 // Each subscription gets its own sink and its own Advise call, so one sink never
                 // serves two handlers.
                 IDAttachManageEvents_SinkHelper sink = new IDAttachManageEvents_SinkHelper();
-                int pdwCookie = 0;
-                this.m_ConnectionPoint.Advise(sink, out pdwCookie);
                 // The cookie is kept on the sink because removal needs it to Unadvise this one
                 // connection.
-                sink.m_dwCookie = pdwCookie;
+                this.m_ConnectionPoint.Advise(sink, out sink.m_dwCookie);
                 sink.m_BeforeFileOpenedDelegate = handler;
                 this.m_aEventSinkHelpers.Add(sink);
             }
@@ -53,9 +51,7 @@ namespace AttachManageLIB
                     this.Init();
                 }
                 IDAttachManageEvents_SinkHelper sink = new IDAttachManageEvents_SinkHelper();
-                int pdwCookie = 0;
-                this.m_ConnectionPoint.Advise(sink, out pdwCookie);
-                sink.m_dwCookie = pdwCookie;
+                this.m_ConnectionPoint.Advise(sink, out sink.m_dwCookie);
                 sink.m_BeforeFileAddedDelegate = handler;
                 this.m_aEventSinkHelpers.Add(sink);
             }
@@ -79,9 +75,7 @@ namespace AttachManageLIB
                     this.Init();
                 }
                 IDAttachManageEvents_SinkHelper sink = new IDAttachManageEvents_SinkHelper();
-                int pdwCookie = 0;
-                this.m_ConnectionPoint.Advise(sink, out pdwCookie);
-                sink.m_dwCookie = pdwCookie;
+                this.m_ConnectionPoint.Advise(sink, out sink.m_dwCookie);
                 sink.m_BeforeFileCommandDelegate = handler;
                 this.m_aEventSinkHelpers.Add(sink);
             }
@@ -105,9 +99,7 @@ namespace AttachManageLIB
                     this.Init();
                 }
                 IDAttachManageEvents_SinkHelper sink = new IDAttachManageEvents_SinkHelper();
-                int pdwCookie = 0;
-                this.m_ConnectionPoint.Advise(sink, out pdwCookie);
-                sink.m_dwCookie = pdwCookie;
+                this.m_ConnectionPoint.Advise(sink, out sink.m_dwCookie);
                 sink.m_OnCustomMenuCommandDelegate = handler;
                 this.m_aEventSinkHelpers.Add(sink);
             }
@@ -131,9 +123,7 @@ namespace AttachManageLIB
                     this.Init();
                 }
                 IDAttachManageEvents_SinkHelper sink = new IDAttachManageEvents_SinkHelper();
-                int pdwCookie = 0;
-                this.m_ConnectionPoint.Advise(sink, out pdwCookie);
-                sink.m_dwCookie = pdwCookie;
+                this.m_ConnectionPoint.Advise(sink, out sink.m_dwCookie);
                 sink.m_OnFileSelectededDelegate = handler;
                 this.m_aEventSinkHelpers.Add(sink);
             }
@@ -157,9 +147,7 @@ namespace AttachManageLIB
                     this.Init();
                 }
                 IDAttachManageEvents_SinkHelper sink = new IDAttachManageEvents_SinkHelper();
-                int pdwCookie = 0;
-                this.m_ConnectionPoint.Advise(sink, out pdwCookie);
-                sink.m_dwCookie = pdwCookie;
+                this.m_ConnectionPoint.Advise(sink, out sink.m_dwCookie);
                 sink.m_OnLocalFileAddedDelegate = handler;
                 this.m_aEventSinkHelpers.Add(sink);
             }
@@ -182,9 +170,7 @@ namespace AttachManageLIB
                     this.Init();
                 }
                 IDAttachManageEvents_SinkHelper sink = new IDAttachManageEvents_SinkHelper();
-                int pdwCookie = 0;
-                this.m_ConnectionPoint.Advise(sink, out pdwCookie);
-                sink.m_dwCookie = pdwCookie;
+                this.m_ConnectionPoint.Advise(sink, out sink.m_dwCookie);
                 sink.m_OnSelectChangeDelegate = handler;
                 this.m_aEventSinkHelpers.Add(sink);
             }
@@ -207,9 +193,7 @@ namespace AttachManageLIB
                     this.Init();
                 }
                 IDAttachManageEvents_SinkHelper sink = new IDAttachManageEvents_SinkHelper();
-                int pdwCookie = 0;
-                this.m_ConnectionPoint.Advise(sink, out pdwCookie);
-                sink.m_dwCookie = pdwCookie;
+                this.m_ConnectionPoint.Advise(sink, out sink.m_dwCookie);
                 sink.m_OnStatusChangeDelegate = handler;
                 this.m_aEventSinkHelpers.Add(sink);
             }
@@ -232,9 +216,7 @@ namespace AttachManageLIB
                     this.Init();
                 }
                 IDAttachManageEvents_SinkHelper sink = new IDAttachManageEvents_SinkHelper();
-                int pdwCookie = 0;
-                this.m_ConnectionPoint.Advise(sink, out pdwCookie);
-                sink.m_dwCookie = pdwCookie;
+                this.m_ConnectionPoint.Advise(sink, out sink.m_dwCookie);
                 sink.m_AfterSaveToURLDelegate = handler;
                 this.m_aEventSinkHelpers.Add(sink);
             }
@@ -259,12 +241,10 @@ namespace AttachManageLIB
 
         private void Init()
         {
-            UCOMIConnectionPoint point = null;
             Guid riid = typeof(IDAttachManageEvents).GUID;
             // The connection point comes from the container given to the constructor, found by the
             // event interface id in riid.
-            this.m_ConnectionPointContainer.FindConnectionPoint(ref riid, out point);
-            this.m_ConnectionPoint = (UCOMIConnectionPoint)point;
+            this.m_ConnectionPointContainer.FindConnectionPoint(ref riid, out this.m_ConnectionPoint);
             // A new list is made each time, so it stays in step with the connection point just
             // found.
             this.m_aEventSinkHelpers = new ArrayList();
