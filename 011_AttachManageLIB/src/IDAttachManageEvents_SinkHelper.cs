@@ -71,44 +71,44 @@ namespace AttachManageLIB
         /// Values arrive from the control unchanged. fileSize is an int, so any limit on it depends
         /// on what the control sends.
         /// </summary>
-        public void BeforeFileAdded(bool isLocal, string fileName, string filePath, int fileSize)
+        public void BeforeFileAdded(bool isServerFile, string filePathOrURL, string fileName, int fileSize)
         {
             if (m_BeforeFileAddedDelegate != null)
-                m_BeforeFileAddedDelegate(isLocal, fileName, filePath, fileSize);
+                m_BeforeFileAddedDelegate(isServerFile, filePathOrURL, fileName, fileSize);
         }
 
-        public void BeforeFileCommand(calnonoCommandId commandId, bool isLocal, string fileName, object file)
+        public void BeforeFileCommand(calnonoCommandId commandId, bool isServerFile, string filePathOrURL, object file)
         {
             if (m_BeforeFileCommandDelegate != null)
-                m_BeforeFileCommandDelegate(commandId, isLocal, fileName, file);
+                m_BeforeFileCommandDelegate(commandId, isServerFile, filePathOrURL, file);
         }
 
-        public void OnLocalFileAdded(string fileName, string filePath, object file)
+        public void OnLocalFileAdded(string filePath, string attachName, object file)
         {
             if (m_OnLocalFileAddedDelegate != null)
-                m_OnLocalFileAddedDelegate(fileName, filePath, file);
+                m_OnLocalFileAddedDelegate(filePath, attachName, file);
         }
 
-        public void OnSelectChange(object selection)
+        public void OnSelectChange(object selectCount)
         {
             if (m_OnSelectChangeDelegate != null)
-                m_OnSelectChangeDelegate(selection);
+                m_OnSelectChangeDelegate(selectCount);
         }
 
-        public void OnStatusChange(string status, object file)
+        public void OnStatusChange(string status, object statusCode)
         {
             if (m_OnStatusChangeDelegate != null)
-                m_OnStatusChangeDelegate(status, file);
+                m_OnStatusChangeDelegate(status, statusCode);
         }
 
         /// <summary>
         /// An exception thrown by a handler is not caught here and goes back to the control that
         /// raised the event.
         /// </summary>
-        public void AfterSaveToURL(string response, object result)
+        public void AfterSaveToURL(string response, object errorCode)
         {
             if (m_AfterSaveToURLDelegate != null)
-                m_AfterSaveToURLDelegate(response, result);
+                m_AfterSaveToURLDelegate(response, errorCode);
         }
 
         #endregion
