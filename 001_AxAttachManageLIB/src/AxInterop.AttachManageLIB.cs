@@ -970,22 +970,22 @@ namespace AxAttachManageLIB
         /// Only the address is required. The other arguments are forwarded untouched and may be
         /// missing.
         /// </summary>
-        public virtual IAttachFile AddServerFile(object uRL, [Optional] object fileName, [Optional] object fileSize, [Optional] object modifyTimeStr, [Optional] object isAllowEdit)
+        public virtual IAttachFile AddServerFile(object url, [Optional] object fileName, [Optional] object fileSize, [Optional] object modifyTimeStr, [Optional] object isAllowEdit)
         {
             if (ocx == null)
                 throw new AxHost.InvalidActiveXStateException("AddServerFile", AxHost.ActiveXInvokeKind.MethodInvoke);
-            return ocx.AddServerFile(uRL, fileName, fileSize, modifyTimeStr, isAllowEdit);
+            return ocx.AddServerFile(url, fileName, fileSize, modifyTimeStr, isAllowEdit);
         }
 
         /// <summary>
         /// The name begins a save. Completion is reported through AfterSaveToURL, the default event
         /// of this class, rather than by a return value.
         /// </summary>
-        public virtual void BeginSaveToURL(object uRL, object fileFieldName, [Optional] object cPARA, [Optional] object hTMLForm, [Optional] object maxWaitSeconds)
+        public virtual void BeginSaveToURL(object url, object fileFieldName, [Optional] object cpara, [Optional] object htmlForm, [Optional] object maxWaitSeconds)
         {
             if (ocx == null)
                 throw new AxHost.InvalidActiveXStateException("BeginSaveToURL", AxHost.ActiveXInvokeKind.MethodInvoke);
-            ocx.BeginSaveToURL(uRL, fileFieldName, cPARA, hTMLForm, maxWaitSeconds);
+            ocx.BeginSaveToURL(url, fileFieldName, cpara, htmlForm, maxWaitSeconds);
         }
 
         /// <summary>
