@@ -338,7 +338,7 @@ namespace ComponentSpace.Ftp
     {
       // Port 21 is the standard FTP control port. Anonymous login sends the fixed user name and
       // password constants.
-      Connect(serverAddress, 21, anonymousUserName, anonymousPassword);
+      Connect(serverAddress, FtpCommandConnection.defaultCommandPort, anonymousUserName, anonymousPassword);
     }
 
     /// <summary>
@@ -349,7 +349,7 @@ namespace ComponentSpace.Ftp
     /// <param name="password">The password.</param>
     public void Connect(string serverAddress, string userName, string password)
     {
-      Connect(serverAddress, 21, userName, password);
+      Connect(serverAddress, FtpCommandConnection.defaultCommandPort, userName, password);
     }
 
     /// <summary>
@@ -550,7 +550,7 @@ namespace ComponentSpace.Ftp
       // below. Any other reply throws.
       if (!reply.IsPositiveCompletionReply())
       {
-        if (reply.ReplyCode == 426)
+        if (reply.ReplyCode == FtpCommandReply.transferAbortedReplyCode)
         {
           //
           // The server cannot immediately abort the transfer so it has closed the
@@ -670,7 +670,7 @@ namespace ComponentSpace.Ftp
     {
       // The asynchronous overloads use the same defaults as the synchronous ones: port 21 and the
       // anonymous credentials.
-      return BeginConnect(serverAddress, 21, anonymousUserName, anonymousPassword);
+      return BeginConnect(serverAddress, FtpCommandConnection.defaultCommandPort, anonymousUserName, anonymousPassword);
     }
 
     /// <summary>
@@ -683,7 +683,7 @@ namespace ComponentSpace.Ftp
     /// <returns>An IAsyncResult that references the asynchronous connect.</returns>
     public IAsyncResult BeginConnect(string serverAddress, string userName, string password)
     {
-      return BeginConnect(serverAddress, 21, userName, password);
+      return BeginConnect(serverAddress, FtpCommandConnection.defaultCommandPort, userName, password);
     }
 
     /// <summary>
@@ -697,7 +697,7 @@ namespace ComponentSpace.Ftp
     /// <returns>An IAsyncResult that references the asynchronous connect.</returns>
     public IAsyncResult BeginConnect(string serverAddress, string userName, string password, object stateObject)
     {
-      return BeginConnect(serverAddress, 21, userName, password, stateObject);
+      return BeginConnect(serverAddress, FtpCommandConnection.defaultCommandPort, userName, password, stateObject);
     }
 
     /// <summary>
@@ -713,7 +713,7 @@ namespace ComponentSpace.Ftp
     {
       // Passing a custom callback replaces the built-in one. ConnectCompleted is then not raised,
       // and the callback must call EndConnect itself.
-      return BeginConnect(serverAddress, 21, userName, password, stateObject, asyncCallback);
+      return BeginConnect(serverAddress, FtpCommandConnection.defaultCommandPort, userName, password, stateObject, asyncCallback);
     }
 
     /// <summary>

@@ -25,10 +25,10 @@ namespace ComponentSpace.Ftp
 		/// </summary>
 		string			serverAddress;
 		/// <summary>
-		/// This must stay equal to the DefaultValue(21) attribute on Port. The designer compares
+		/// This must stay equal to the DefaultValue attribute on Port. The designer compares
 		/// the two to decide whether the value needs serializing.
 		/// </summary>
-		int				port = 21;
+		int				port = FtpCommandConnection.defaultCommandPort;
 		string			userName;
 		string			password;
 		/// <summary>
@@ -150,7 +150,7 @@ namespace ComponentSpace.Ftp
 		[
 		Category("Command Connection"),
 		Description("The FTP server port number (eg. 21)."),
-		DefaultValue(21)
+		DefaultValue(FtpCommandConnection.defaultCommandPort)
 		]
 		public int Port
 		{
