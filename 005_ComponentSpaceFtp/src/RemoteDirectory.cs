@@ -57,11 +57,11 @@ namespace ComponentSpace.Ftp
 
             if (!reply.IsPositiveCompletionReply())
             {
-				string s = "Change working directory failed - " + reply.ToString();
+				string message = "Change working directory failed - " + reply.ToString();
  
-				Ftp.Trace(s);
+				Ftp.Trace(message);
 
-				throw new FtpException(s, reply);
+				throw new FtpException(message, reply);
             }
         }
 
@@ -75,11 +75,11 @@ namespace ComponentSpace.Ftp
 
             if (!reply.IsPositiveCompletionReply())
             {
-				string s = "Change to parent directory failed - " + reply.ToString();
+				string message = "Change to parent directory failed - " + reply.ToString();
  
-				Ftp.Trace(s);
+				Ftp.Trace(message);
 
-				throw new FtpException(s, reply);
+				throw new FtpException(message, reply);
             }
         }
 
@@ -94,11 +94,11 @@ namespace ComponentSpace.Ftp
 
             if (!reply.IsPositiveCompletionReply())
             {
-				string s = "Remove directory failed - " + reply.ToString();
+				string message = "Remove directory failed - " + reply.ToString();
  
-				Ftp.Trace(s);
+				Ftp.Trace(message);
 
-				throw new FtpException(s, reply);
+				throw new FtpException(message, reply);
             }
         }
 
@@ -113,11 +113,11 @@ namespace ComponentSpace.Ftp
 
             if (!reply.IsPositiveCompletionReply())
             {
-				string s = "Make directory failed - " + reply.ToString();
+				string message = "Make directory failed - " + reply.ToString();
  
-				Ftp.Trace(s);
+				Ftp.Trace(message);
 
-				throw new FtpException(s, reply);
+				throw new FtpException(message, reply);
             }
         }
 
@@ -131,11 +131,11 @@ namespace ComponentSpace.Ftp
 
             if (!reply.IsPositiveCompletionReply())
             {
-				string s = "Get current directory failed - " + reply.ToString();
+				string message = "Get current directory failed - " + reply.ToString();
  
-				Ftp.Trace(s);
+				Ftp.Trace(message);
 
-				throw new FtpException(s, reply);
+				throw new FtpException(message, reply);
             }
 
             // Takes the text between the first and the last double quote of the reply. For a reply
@@ -147,11 +147,11 @@ namespace ComponentSpace.Ftp
             // A successful reply with no quoted path cannot be parsed and is treated as a failure.
             if (!match.Success)
             {
-				string s = "Badly formed current directory response - " + reply.ToString();
+				string message = "Badly formed current directory response - " + reply.ToString();
  
-				Ftp.Trace(s);
+				Ftp.Trace(message);
 
-				throw new FtpException(s, reply);				
+				throw new FtpException(message, reply);				
             }
 
             return match.Value;
@@ -185,11 +185,11 @@ namespace ComponentSpace.Ftp
                 // here means no data will follow.
                 if (!reply.IsPositivePreliminaryReply())
                 {
-					string s = "Failed to list directory - " + reply.ToString();
+					string message = "Failed to list directory - " + reply.ToString();
  
-					Ftp.Trace(s);
+					Ftp.Trace(message);
 
-                    throw new FtpException(s, reply);
+                    throw new FtpException(message, reply);
                 }
 
                 Exception exception = null;
@@ -227,11 +227,11 @@ namespace ComponentSpace.Ftp
 
                 if (!reply.IsPositiveCompletionReply())
                 {
-					string s = "Failed to list directory - " + reply.ToString();
+					string message = "Failed to list directory - " + reply.ToString();
  
-					Ftp.Trace(s);
+					Ftp.Trace(message);
 
-                    throw new FtpException(s, reply);
+                    throw new FtpException(message, reply);
                 }
 
                 if (exception != null)
@@ -272,9 +272,9 @@ namespace ComponentSpace.Ftp
 
                 if (!reply.IsPositivePreliminaryReply())
                 {
-					string s = "Failed to list directory - " + reply.ToString();
+					string message = "Failed to list directory - " + reply.ToString();
  
-					Ftp.Trace(s);
+					Ftp.Trace(message);
 
                     return false;
                 }
@@ -308,9 +308,9 @@ namespace ComponentSpace.Ftp
 
                 if (!reply.IsPositiveCompletionReply())
                 {
-					string s = "Failed to list directory - " + reply.ToString();
+					string message = "Failed to list directory - " + reply.ToString();
  
-					Ftp.Trace(s);
+					Ftp.Trace(message);
 
                     return false;
                 }

@@ -61,9 +61,9 @@ namespace ComponentSpace.Ftp.Proxy
 				// Reached for ProxyType.None as well as for unknown values.
 				default:
 				{
-					string exception = "The proxy type is unknown.";
-					Proxy.Trace(exception);
-					throw new ProxyException(exception);
+					string message = "The proxy type is unknown.";
+					Proxy.Trace(message);
+					throw new ProxyException(message);
 				}
 			}
 		}

@@ -75,8 +75,8 @@ namespace ComponentSpace.Ftp.Proxy.Socks4
 				// Zero bytes means the proxy closed the connection without replying.
 				if (byteCount <= 0)
 				{
-					string exception = "No response was received from the proxy server.";
-					throw new ProxyException(exception);
+					string message = "No response was received from the proxy server.";
+					throw new ProxyException(message);
 				}
 
 				if (Proxy.TraceEnabled)
@@ -86,8 +86,8 @@ namespace ComponentSpace.Ftp.Proxy.Socks4
 
 				if (socksReply.ReplyCode != ReplyCode.RequestGranted)
 				{
-					string exception = "The proxy server returned the error code - " + socksReply.ReplyCode;
-					throw new ProxyException(exception);
+					string message = "The proxy server returned the error code - " + socksReply.ReplyCode;
+					throw new ProxyException(message);
 				}
 			}
 			catch (Exception exception)

@@ -28,8 +28,8 @@ namespace ComponentSpace.Ftp.Proxy.Socks4
 		{
 			if (count < minimumReplyLength)
 			{
-				string exception = "The command reply is too short.";
-				throw new ProxyException(exception);
+				string message = "The command reply is too short.";
+				throw new ProxyException(message);
 			}
 
 			using (BinaryReader binaryReader = new System.IO.BinaryReader(new System.IO.MemoryStream(bytes, index, count)))

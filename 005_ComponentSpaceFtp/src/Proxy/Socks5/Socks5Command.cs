@@ -50,9 +50,9 @@ namespace ComponentSpace.Ftp.Proxy.Socks5
 
 				default:
 				{
-					string exception = "The address type is unknown.";
-					Proxy.Trace(exception);
-					throw new ProxyException(exception);
+					string message = "The address type is unknown.";
+					Proxy.Trace(message);
+					throw new ProxyException(message);
 				}
 			}
 		}

@@ -31,8 +31,8 @@ namespace ComponentSpace.Ftp.Proxy.Socks5
 		{
 			if (count < minimumReplyLength)
 			{
-				string exception = "The command reply is too short.";
-				throw new ProxyException(exception);
+				string message = "The command reply is too short.";
+				throw new ProxyException(message);
 			}
 
 			using (BinaryReader binaryReader = new BinaryReader(new System.IO.MemoryStream(bytes, index, count)))
@@ -75,9 +75,9 @@ namespace ComponentSpace.Ftp.Proxy.Socks5
 
 						default:
 						{
-							string exception = "The address type is unknown.";
-							Proxy.Trace(exception);
-							throw new ProxyException(exception);
+							string message = "The address type is unknown.";
+							Proxy.Trace(message);
+							throw new ProxyException(message);
 						}
 					}
 

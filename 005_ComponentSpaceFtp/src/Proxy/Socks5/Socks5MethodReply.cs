@@ -25,9 +25,9 @@ namespace ComponentSpace.Ftp.Proxy.Socks5
 		{
 			if (count < fixedLength)
 			{
-				string exception = "The method reply is too short.";
-				Proxy.Trace(exception);
-				throw new ProxyException(exception);
+				string message = "The method reply is too short.";
+				Proxy.Trace(message);
+				throw new ProxyException(message);
 			}
 
 			using (BinaryReader binaryReader = new BinaryReader(new System.IO.MemoryStream(bytes, index, count)))
