@@ -48,13 +48,13 @@ namespace ComponentSpace.Ftp.Proxy.Socks4
 			}
 			catch (Exception exception)
 			{
-				string diagnositic = "An error occurred sending the SOCKS 4 connect request.";
+				string diagnostic = "An error occurred sending the SOCKS 4 connect request.";
 				if (Proxy.TraceEnabled)
 				{
-					Proxy.Trace(diagnositic);
+					Proxy.Trace(diagnostic);
 					Proxy.Trace(exception.ToString());
 				}
-				throw new ProxyException(diagnositic, exception);
+				throw new ProxyException(diagnostic, exception);
 			}
 		}
 
@@ -94,13 +94,13 @@ namespace ComponentSpace.Ftp.Proxy.Socks4
 			{
 				// Every failure, including the ones thrown above, is wrapped again, so callers see
 				// one ProxyException whose inner exception holds the cause.
-				string diagnositic = "An error occurred receiving the SOCKS 4 reply.";
+				string diagnostic = "An error occurred receiving the SOCKS 4 reply.";
 				if (Proxy.TraceEnabled)
 				{
-					Proxy.Trace(diagnositic);
+					Proxy.Trace(diagnostic);
 					Proxy.Trace(exception.ToString());
 				}
-				throw new ProxyException(diagnositic, exception);
+				throw new ProxyException(diagnostic, exception);
 			}
 		}
 
@@ -195,14 +195,14 @@ namespace ComponentSpace.Ftp.Proxy.Socks4
 				if (tcpClient != null)
 					tcpClient.Close();
 
-				string diagnositic = "An error occurred connecting to the SOCKS 4 proxy server.";
+				string diagnostic = "An error occurred connecting to the SOCKS 4 proxy server.";
 				if (Proxy.TraceEnabled)
 				{
-					Proxy.Trace(diagnositic);
+					Proxy.Trace(diagnostic);
 					Proxy.Trace(exception.ToString());
 				}
 
-				throw new ProxyException(diagnositic, exception);
+				throw new ProxyException(diagnostic, exception);
 			}
 		}
 	}

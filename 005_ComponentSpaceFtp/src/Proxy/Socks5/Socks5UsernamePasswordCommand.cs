@@ -94,15 +94,15 @@ namespace ComponentSpace.Ftp.Proxy.Socks5
 			}
 			catch (Exception exception)
 			{
-				string diagnositic = "Failed to convert the SOCK5 username/password command to a byte array.";
+				string diagnostic = "Failed to convert the SOCK5 username/password command to a byte array.";
 
 				if (Proxy.TraceEnabled)
 				{
-					Proxy.Trace(diagnositic);
+					Proxy.Trace(diagnostic);
 					Proxy.Trace(exception.ToString());
 				}
 
-				throw new ProxyException(diagnositic, exception);
+				throw new ProxyException(diagnostic, exception);
 			}
 		}
 	}
