@@ -1424,8 +1424,8 @@ namespace ComponentSpace.Ftp
 		public DateTime EndGetModificationTime(IAsyncResult asyncResult)
 		{
 			// Any parse failure in GetModificationTime is rethrown here as an FtpException.
-			GetModificationTimeCallback listCallback = (GetModificationTimeCallback)((System.Runtime.Remoting.Messaging.AsyncResult)asyncResult).AsyncDelegate;
-			return(listCallback.EndInvoke(asyncResult));
+			GetModificationTimeCallback getModificationTimeCallback = (GetModificationTimeCallback)((System.Runtime.Remoting.Messaging.AsyncResult)asyncResult).AsyncDelegate;
+			return(getModificationTimeCallback.EndInvoke(asyncResult));
 		}
 		#endregion
 		#endregion
