@@ -37,22 +37,22 @@ namespace ComponentSpace.Ftp.Proxy.Http
 				// Send a connect request to the target server. A host name is sent for the proxy
 				// to resolve.
 				System.Net.IPAddress ipAddress;
-				string resolvedServerAddress = System.Net.IPAddress.TryParse(serverAddress, out ipAddress) ?
+				string serverHostAndPort = System.Net.IPAddress.TryParse(serverAddress, out ipAddress) ?
 					new System.Net.IPEndPoint(ipAddress, serverPort).ToString() : serverAddress + ":" + serverPort;
 
 				if (Proxy.TraceEnabled)
 				{
-					Proxy.Trace("Sending connect request to HTTP proxy: " + resolvedServerAddress);
+					Proxy.Trace("Sending connect request to HTTP proxy: " + serverHostAndPort);
 				}
 
 				StringBuilder request = new StringBuilder();
 			
-				request.AppendFormat("CONNECT {0} HTTP/1.0", resolvedServerAddress);
+				request.AppendFormat("CONNECT {0} HTTP/1.0", serverHostAndPort);
 
 				writer.WriteLine(request.ToString());
 
 				request = new StringBuilder();
-				request.AppendFormat("HOST {0}", resolvedServerAddress);
+				request.AppendFormat("HOST {0}", serverHostAndPort);
 				writer.WriteLine(request.ToString());
 
 				// The empty line ends the request headers; the proxy does not act on CONNECT until
