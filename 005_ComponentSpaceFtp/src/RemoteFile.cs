@@ -609,7 +609,7 @@ namespace ComponentSpace.Ftp
 		/// <returns>IAsyncResult object.</returns>
 		public IAsyncResult BeginRename(string oldPathName, string newPathName)
 		{
-			return(BeginRename(oldPathName, newPathName, (object)null));
+			return(BeginRename(oldPathName, newPathName, null));
 		}
 
 		/// <summary>
@@ -683,7 +683,7 @@ namespace ComponentSpace.Ftp
 		/// <returns>IAsyncResult object.</returns>
 		public IAsyncResult BeginDelete(string pathName)
 		{
-			return(BeginDelete(pathName, (object)null));
+			return(BeginDelete(pathName, null));
 		}
 
 		/// <summary>
@@ -752,7 +752,7 @@ namespace ComponentSpace.Ftp
 		/// <returns>IAsyncResult object.</returns>
 		public IAsyncResult BeginAppend(string sourcePathName, string destinationPathName)
 		{
-			return(BeginAppend(sourcePathName, destinationPathName, (object)null));
+			return(BeginAppend(sourcePathName, destinationPathName, null));
 		}
 
 		/// <summary>
@@ -763,7 +763,7 @@ namespace ComponentSpace.Ftp
 		/// <returns>IAsyncResult object.</returns>
 		public IAsyncResult BeginAppend(Stream sourceData, string destinationPathName)
 		{
-			return(BeginAppend(sourceData, destinationPathName, (object)null));
+			return(BeginAppend(sourceData, destinationPathName, null));
 		}
 
 		/// <summary>
@@ -862,7 +862,7 @@ namespace ComponentSpace.Ftp
 		/// <returns>IAsyncResult object.</returns>
 		public IAsyncResult BeginUpload(string sourcePathName, string destinationPathName)
 		{
-			return(BeginUpload(sourcePathName, destinationPathName, (object)null));
+			return(BeginUpload(sourcePathName, destinationPathName, null));
 		}
 
 		/// <summary>
@@ -873,7 +873,7 @@ namespace ComponentSpace.Ftp
 		/// <returns>IAsyncResult object.</returns>
 		public IAsyncResult BeginUpload(Stream sourceData, string destinationPathName)
 		{
-			return(BeginUpload(sourceData, destinationPathName, (object)null));
+			return(BeginUpload(sourceData, destinationPathName, null));
 		}
 
 		/// <summary>
@@ -976,7 +976,7 @@ namespace ComponentSpace.Ftp
 		/// <returns>IAsyncResult object.</returns>
 		public IAsyncResult BeginRestartUpload(string sourcePathName, string destinationPathName, long restartMarker)
 		{
-			return(BeginRestartUpload(sourcePathName, destinationPathName, restartMarker, (object)null));
+			return(BeginRestartUpload(sourcePathName, destinationPathName, restartMarker, null));
 		}
 
 		/// <summary>
@@ -988,7 +988,7 @@ namespace ComponentSpace.Ftp
 		/// <returns>IAsyncResult object.</returns>
 		public IAsyncResult BeginRestartUpload(Stream sourceData, string destinationPathName, long restartMarker)
 		{
-			return(BeginRestartUpload(sourceData, destinationPathName, restartMarker, (object)null));
+			return(BeginRestartUpload(sourceData, destinationPathName, restartMarker, null));
 		}
 
 		/// <summary>
@@ -1091,7 +1091,7 @@ namespace ComponentSpace.Ftp
 		/// <returns>IAsyncResult object.</returns>
 		public IAsyncResult BeginDownload(string sourcePathName, string destinationPathName)
 		{
-			return(BeginDownload(sourcePathName, destinationPathName, (object)null));
+			return(BeginDownload(sourcePathName, destinationPathName, null));
 		}
 
 		/// <summary>
@@ -1102,7 +1102,7 @@ namespace ComponentSpace.Ftp
 		/// <returns>IAsyncResult object.</returns>
 		public IAsyncResult BeginDownload(string sourcePathName, Stream destinationData)
 		{
-			return(BeginDownload(sourcePathName, destinationData, (object)null));
+			return(BeginDownload(sourcePathName, destinationData, null));
 		}
 
 		/// <summary>
@@ -1203,7 +1203,7 @@ namespace ComponentSpace.Ftp
 		/// <returns>IAsyncResult object.</returns>
 		public IAsyncResult BeginRestartDownload(string sourcePathName, string destinationPathName, long restartMarker)
 		{
-			return(BeginRestartDownload(sourcePathName, destinationPathName, restartMarker, (object)null));
+			return(BeginRestartDownload(sourcePathName, destinationPathName, restartMarker, null));
 		}
 
 		/// <summary>
@@ -1215,7 +1215,7 @@ namespace ComponentSpace.Ftp
 		/// <returns>IAsyncResult object.</returns>
 		public IAsyncResult BeginRestartDownload(string sourcePathName, Stream destinationData, long restartMarker)
 		{
-			return(BeginRestartDownload(sourcePathName, destinationData, restartMarker, (object)null));
+			return(BeginRestartDownload(sourcePathName, destinationData, restartMarker, null));
 		}
 
 		/// <summary>
@@ -1318,7 +1318,7 @@ namespace ComponentSpace.Ftp
 		/// <returns>IAsyncResult object.</returns>
 		public IAsyncResult BeginList(string pathName)
 		{
-			return(BeginList(pathName, (object)null));
+			return(BeginList(pathName, null));
 		}
 
 		/// <summary>
@@ -1389,7 +1389,7 @@ namespace ComponentSpace.Ftp
 		/// <returns>IAsyncResult object.</returns>
 		public IAsyncResult BeginGetModificationTime(string pathName)
 		{
-			return(BeginGetModificationTime(pathName, (object)null));
+			return(BeginGetModificationTime(pathName, null));
 		}
 
 		/// <summary>
