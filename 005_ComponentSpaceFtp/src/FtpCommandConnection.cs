@@ -480,8 +480,7 @@ namespace ComponentSpace.Ftp
 					}
 				}
 
-				string reply = replyStringBuilder.ToString();
-				return reply;
+				return replyStringBuilder.ToString();
 			}
 				// Handle socket related exceptions.
 			catch (Exception e)

@@ -1,5 +1,4 @@
 using System;
-using System.ComponentModel;
 using System.Runtime.CompilerServices;
 using System.IO;
 using System.Text;
@@ -168,11 +167,9 @@ namespace ComponentSpace.Ftp
 			{
 				if (ftpClient.SynchronizingObject != null)
 				{
-					ISynchronizeInvoke synchronizingObject = ftpClient.SynchronizingObject;
-
 					// The handler runs asynchronously, so an exception it throws does not reach
 					// the transfer loop.
-					synchronizingObject.BeginInvoke(handler, new object [] {this, new MultiFileEventArgs(remotePath)});
+					ftpClient.SynchronizingObject.BeginInvoke(handler, new object [] {this, new MultiFileEventArgs(remotePath)});
 				}
 				else
 				{
@@ -188,9 +185,7 @@ namespace ComponentSpace.Ftp
 			{
 				if (ftpClient.SynchronizingObject != null)
 				{
-					ISynchronizeInvoke synchronizingObject = ftpClient.SynchronizingObject;
-
-					synchronizingObject.BeginInvoke(handler, new object [] {this, new MultiFileEventArgs(remotePath)});
+					ftpClient.SynchronizingObject.BeginInvoke(handler, new object [] {this, new MultiFileEventArgs(remotePath)});
 				}
 				else
 				{
@@ -210,9 +205,7 @@ namespace ComponentSpace.Ftp
 			{
 				if (ftpClient.SynchronizingObject != null)
 				{
-					ISynchronizeInvoke synchronizingObject = ftpClient.SynchronizingObject;
-
-					synchronizingObject.BeginInvoke(handler, new object [] {this, new FtpOperationCompletedEventArgs(asyncResult)});
+					ftpClient.SynchronizingObject.BeginInvoke(handler, new object [] {this, new FtpOperationCompletedEventArgs(asyncResult)});
 				}
 				else
 				{
@@ -227,9 +220,7 @@ namespace ComponentSpace.Ftp
 			{
 				if (ftpClient.SynchronizingObject != null)
 				{
-					ISynchronizeInvoke synchronizingObject = ftpClient.SynchronizingObject;
-
-					synchronizingObject.BeginInvoke(downloadedHandler, new object [] {this, new MultiFileEventArgs(remotePath)});
+					ftpClient.SynchronizingObject.BeginInvoke(downloadedHandler, new object [] {this, new MultiFileEventArgs(remotePath)});
 				}
 				else
 				{
@@ -244,9 +235,7 @@ namespace ComponentSpace.Ftp
 			{
 				if (ftpClient.SynchronizingObject != null)
 				{
-					ISynchronizeInvoke synchronizingObject = ftpClient.SynchronizingObject;
-
-					synchronizingObject.BeginInvoke(downloadCompletedHandler, new object [] {this, new FtpOperationCompletedEventArgs(asyncResult)});
+					ftpClient.SynchronizingObject.BeginInvoke(downloadCompletedHandler, new object [] {this, new FtpOperationCompletedEventArgs(asyncResult)});
 				}
 				else
 				{
@@ -261,9 +250,7 @@ namespace ComponentSpace.Ftp
 			{
 				if (ftpClient.SynchronizingObject != null)
 				{
-					ISynchronizeInvoke synchronizingObject = ftpClient.SynchronizingObject;
-					
-					synchronizingObject.BeginInvoke(uploadedHandler, new object [] {this, new MultiFileEventArgs(remotePath)});
+					ftpClient.SynchronizingObject.BeginInvoke(uploadedHandler, new object [] {this, new MultiFileEventArgs(remotePath)});
 				}
 				else
 				{
@@ -278,9 +265,7 @@ namespace ComponentSpace.Ftp
 			{
 				if (ftpClient.SynchronizingObject != null)
 				{
-					ISynchronizeInvoke synchronizingObject = ftpClient.SynchronizingObject;
-					
-					synchronizingObject.BeginInvoke(uploadCompletedHandler, new object[] {this, new FtpOperationCompletedEventArgs(asyncResult)});
+					ftpClient.SynchronizingObject.BeginInvoke(uploadCompletedHandler, new object[] {this, new FtpOperationCompletedEventArgs(asyncResult)});
 				}
 				else
 				{

@@ -560,10 +560,8 @@ namespace ComponentSpace.Ftp
 				// The fraction of a second is passed as milliseconds, its first three digits. A
 				// reply shorter than 14 characters, or non-digit text throws, and the catch below
 				// reports it as an FtpException.
-				DateTime dateTime = new DateTime(int.Parse(yyyy), int.Parse(MM), int.Parse(dd),
-					int.Parse(hh), int.Parse(mm), int.Parse(ss), int.Parse(fraction));
-
-				return(dateTime);
+				return(new DateTime(int.Parse(yyyy), int.Parse(MM), int.Parse(dd),
+					int.Parse(hh), int.Parse(mm), int.Parse(ss), int.Parse(fraction)));
 			}
 			catch (Exception exception)
 			{
@@ -1485,9 +1483,7 @@ namespace ComponentSpace.Ftp
 			}
 			catch (Exception exception)
 			{
-				string message;
-
-				message = "Failed to open file " + fileName + " - " + exception.ToString();
+				string message = "Failed to open file " + fileName + " - " + exception.ToString();
 				Ftp.Trace(message);
 				throw new FtpException(message, exception);
 			}

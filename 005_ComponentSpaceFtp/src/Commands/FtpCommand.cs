@@ -193,9 +193,7 @@ namespace ComponentSpace.Ftp.Commands
 				}
 			}
 
-			IPEndPoint hostPort = new IPEndPoint(hostAddress, portNumber);
-
-			return hostPort;
+			return new IPEndPoint(hostAddress, portNumber);
 		}
 
 		/// <summary>
