@@ -527,7 +527,7 @@ namespace ComponentSpace.Ftp
 				{
 					string errorText = "Cannot receive command response as end of stream";
 					Ftp.Trace(errorText);
-					throw new FtpException("errorText");
+					throw new FtpException(errorText);
 				}
 
 				// Check for a multi-line reply.
