@@ -110,13 +110,13 @@ namespace ComponentSpace.Ftp
 			// name.
 			if (remoteFilePath != null && remoteFilePath.Length > 0)
 			{
-				ComponentSpace.Ftp.Commands.StoreCommand storeCommand = new ComponentSpace.Ftp.Commands.StoreCommand();
+				StoreCommand storeCommand = new StoreCommand();
 				storeCommand.PathName = remoteFilePath;
 				ftpClient.FtpCommandConnection.Send(storeCommand);
 			}
 			else
 			{
-				ComponentSpace.Ftp.Commands.StoreUniqueCommand storeUniqueCommand = new ComponentSpace.Ftp.Commands.StoreUniqueCommand();
+				StoreUniqueCommand storeUniqueCommand = new StoreUniqueCommand();
 				ftpClient.FtpCommandConnection.Send(storeUniqueCommand);
 			}
 			
