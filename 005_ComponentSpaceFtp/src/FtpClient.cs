@@ -830,8 +830,8 @@ namespace ComponentSpace.Ftp
       // The cast succeeds only for an IAsyncResult returned by BeginConnect on a delegate.
       // EndInvoke then rethrows any exception from the background Connect, such as an FtpException
       // for a refused login.
-      ConnectCallback asyncCallback = (ConnectCallback) ((System.Runtime.Remoting.Messaging.AsyncResult) asyncResult).AsyncDelegate;
-      asyncCallback.EndInvoke(asyncResult);
+      ConnectCallback connectCallback = (ConnectCallback) ((System.Runtime.Remoting.Messaging.AsyncResult) asyncResult).AsyncDelegate;
+      connectCallback.EndInvoke(asyncResult);
     }
 
 
@@ -881,8 +881,8 @@ namespace ComponentSpace.Ftp
     {
       // EndAbort must be given the IAsyncResult from BeginAbort, or the delegate cast fails.
       // Failures from the server's abort reply surface here as FtpException.
-      AbortCallback asyncCallback = (AbortCallback) ((System.Runtime.Remoting.Messaging.AsyncResult) asyncResult).AsyncDelegate;
-      asyncCallback.EndInvoke(asyncResult);
+      AbortCallback abortCallback = (AbortCallback) ((System.Runtime.Remoting.Messaging.AsyncResult) asyncResult).AsyncDelegate;
+      abortCallback.EndInvoke(asyncResult);
     }
 
     /// <summary>
@@ -932,8 +932,8 @@ namespace ComponentSpace.Ftp
     {
       // EndInvoke returns the system text, or rethrows the FtpException raised on the worker
       // thread.
-      GetRemoteSystemInfoCallback asyncCallback = (GetRemoteSystemInfoCallback) ((System.Runtime.Remoting.Messaging.AsyncResult) asyncResult).AsyncDelegate;
-      return asyncCallback.EndInvoke(asyncResult);
+      GetRemoteSystemInfoCallback getRemoteSystemInfoCallback = (GetRemoteSystemInfoCallback) ((System.Runtime.Remoting.Messaging.AsyncResult) asyncResult).AsyncDelegate;
+      return getRemoteSystemInfoCallback.EndInvoke(asyncResult);
     }
 
     /// <summary>
@@ -981,8 +981,8 @@ namespace ComponentSpace.Ftp
     public string EndGetRemoteStatus(IAsyncResult asyncResult)
     {
       // EndInvoke returns the status text or rethrows the worker's exception.
-      GetRemoteStatusCallback asyncCallback = (GetRemoteStatusCallback) ((System.Runtime.Remoting.Messaging.AsyncResult) asyncResult).AsyncDelegate;
-      return asyncCallback.EndInvoke(asyncResult);
+      GetRemoteStatusCallback getRemoteStatusCallback = (GetRemoteStatusCallback) ((System.Runtime.Remoting.Messaging.AsyncResult) asyncResult).AsyncDelegate;
+      return getRemoteStatusCallback.EndInvoke(asyncResult);
     }
 
     /// <summary>
@@ -1033,8 +1033,8 @@ namespace ComponentSpace.Ftp
     public string EndSendSiteCommand(IAsyncResult asyncResult)
     {
       // EndInvoke returns the SITE reply text or rethrows the FtpException from a non-2xx reply.
-      SendSiteCommandCallback asyncCallback = (SendSiteCommandCallback) ((System.Runtime.Remoting.Messaging.AsyncResult) asyncResult).AsyncDelegate;
-      return asyncCallback.EndInvoke(asyncResult);
+      SendSiteCommandCallback sendSiteCommandCallback = (SendSiteCommandCallback) ((System.Runtime.Remoting.Messaging.AsyncResult) asyncResult).AsyncDelegate;
+      return sendSiteCommandCallback.EndInvoke(asyncResult);
     }
 
     /// <summary>
@@ -1086,8 +1086,8 @@ namespace ComponentSpace.Ftp
     {
       // EndInvoke returns the raw reply string. Only connection-level failures surface as
       // exceptions here.
-      SendQuoteCommandCallback asyncCallback = (SendQuoteCommandCallback) ((System.Runtime.Remoting.Messaging.AsyncResult) asyncResult).AsyncDelegate;
-      return asyncCallback.EndInvoke(asyncResult);
+      SendQuoteCommandCallback sendQuoteCommandCallback = (SendQuoteCommandCallback) ((System.Runtime.Remoting.Messaging.AsyncResult) asyncResult).AsyncDelegate;
+      return sendQuoteCommandCallback.EndInvoke(asyncResult);
     }
 
     /// <summary>
