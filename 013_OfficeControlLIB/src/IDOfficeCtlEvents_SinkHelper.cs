@@ -16,7 +16,7 @@ namespace OfficeControlLIB
         /// <summary>
         /// There is one public field per event, each holding a single delegate value. A delegate
         /// combined with Delegate.Combine calls its targets in order. With ref parameters each
-        /// target sees the Cancel value left by the one before, so the last target to write it
+        /// target sees the IsCancel value left by the one before, so the last target to write it
         /// decides.
         /// </summary>
         public OfficeControlLIB.IDOfficeCtlEvents_OnSecSignSetInfoEventHandler m_OnSecSignSetInfoDelegate;
@@ -91,11 +91,11 @@ namespace OfficeControlLIB
         /// </summary>
         public int m_dwCookie = 0;
         
-        public void OnSecSignSetInfo(string CertID, int Pos, object Image)
+        public void OnSecSignSetInfo(string username, int signType, object SecSignObject)
         {
             if ((m_OnSecSignSetInfoDelegate != null))
             {
-                m_OnSecSignSetInfoDelegate(CertID, Pos, Image);
+                m_OnSecSignSetInfoDelegate(username, signType, SecSignObject);
                 return;
             }
         }
@@ -127,75 +127,75 @@ namespace OfficeControlLIB
             }
         }
         
-        public void AfterPublishAsPDFToURL(string FileName, object HttpResponse)
+        public void AfterPublishAsPDFToURL(string RetData, object ErrorCode)
         {
             if ((m_AfterPublishAsPDFToURLDelegate != null))
             {
-                m_AfterPublishAsPDFToURLDelegate(FileName, HttpResponse);
+                m_AfterPublishAsPDFToURLDelegate(RetData, ErrorCode);
                 return;
             }
         }
         
         /// <summary>
-        /// Cancel is passed by ref so that a value set by the handler reaches the component when
-        /// this method returns. With no handler, Cancel goes back exactly as the component sent it,
+        /// IsCancel is passed by ref so that a value set by the handler reaches the component when
+        /// this method returns. With no handler, IsCancel goes back exactly as the component sent it,
         /// so the component's own default decides whether the action goes ahead. Every method here
-        /// that takes ref bool Cancel behaves the same way.
+        /// that takes ref bool IsCancel behaves the same way.
         /// </summary>
-        public void OnBeforeDoSecSignFromEkey(string ssl, string certID, string certInfo, string certSn, string pluginInfo, ref bool Cancel)
+        public void OnBeforeDoSecSignFromEkey(string username, string SignName, string SignUser, string SignSN, string EkeySN, ref bool IsCancel)
         {
             if ((m_OnBeforeDoSecSignFromEkeyDelegate != null))
             {
-                m_OnBeforeDoSecSignFromEkeyDelegate(ssl, certID, certInfo, certSn, pluginInfo, ref Cancel);
+                m_OnBeforeDoSecSignFromEkeyDelegate(username, SignName, SignUser, SignSN, EkeySN, ref IsCancel);
                 return;
             }
         }
         
-        public void OnBeforeDoSecSign(string Cert, string CertID, string Image, string Signature, ref bool Cancel)
+        public void OnBeforeDoSecSign(string username, string SignName, string SignUser, string SignSN, ref bool IsCancel)
         {
             if ((m_OnBeforeDoSecSignDelegate != null))
             {
-                m_OnBeforeDoSecSignDelegate(Cert, CertID, Image, Signature, ref Cancel);
+                m_OnBeforeDoSecSignDelegate(username, SignName, SignUser, SignSN, ref IsCancel);
                 return;
             }
         }
         
         /// <summary>
-        /// There is no Cancel parameter here, so a handler cannot stop the upload through this
-        /// call. It only receives HttpPostData.
+        /// There is no IsCancel parameter here, so a handler cannot stop the upload through this
+        /// call. It only receives ControlFileData.
         /// </summary>
-        public void BeforeDocUploaded(object HttpPostData)
+        public void BeforeDocUploaded(object ControlFileData)
         {
             if ((m_BeforeDocUploadedDelegate != null))
             {
-                m_BeforeDocUploadedDelegate(HttpPostData);
+                m_BeforeDocUploadedDelegate(ControlFileData);
                 return;
             }
         }
         
-        public void OnPPTBeforeRightClick(object slideSel, ref bool Cancel)
+        public void OnPPTBeforeRightClick(object Selection, ref bool IsCancel)
         {
             if ((m_OnPPTBeforeRightClickDelegate != null))
             {
-                m_OnPPTBeforeRightClickDelegate(slideSel, ref Cancel);
+                m_OnPPTBeforeRightClickDelegate(Selection, ref IsCancel);
                 return;
             }
         }
         
-        public void OnWordBeforeRightClick(object selection, ref bool Cancel)
+        public void OnWordBeforeRightClick(object Selection, ref bool IsCancel)
         {
             if ((m_OnWordBeforeRightClickDelegate != null))
             {
-                m_OnWordBeforeRightClickDelegate(selection, ref Cancel);
+                m_OnWordBeforeRightClickDelegate(Selection, ref IsCancel);
                 return;
             }
         }
         
-        public void OnPrintPrnFromURLEvent(int action, string fileName, string prnDll, string prnFlag)
+        public void OnPrintPrnFromURLEvent(int StatusCode, string URL, string DocName, string MoreInfo)
         {
             if ((m_OnPrintPrnFromURLEventDelegate != null))
             {
-                m_OnPrintPrnFromURLEventDelegate(action, fileName, prnDll, prnFlag);
+                m_OnPrintPrnFromURLEventDelegate(StatusCode, URL, DocName, MoreInfo);
                 return;
             }
         }
@@ -209,95 +209,92 @@ namespace OfficeControlLIB
             }
         }
         
-        public void BeforeAddSign(string OldFileName, string NewFileName, ref bool Cancel)
+        public void BeforeAddSign(string SignName, string SignUser, ref bool IsCancel)
         {
             if ((m_BeforeAddSignDelegate != null))
             {
-                m_BeforeAddSignDelegate(OldFileName, NewFileName, ref Cancel);
+                m_BeforeAddSignDelegate(SignName, SignUser, ref IsCancel);
                 return;
             }
         }
         
-        public void BeforeOriginalMenuCommand(string MenuCaption, ref bool Cancel)
+        public void BeforeOriginalMenuCommand(string menuTitle, ref bool IsCancel)
         {
             if ((m_BeforeOriginalMenuCommandDelegate != null))
             {
-                m_BeforeOriginalMenuCommandDelegate(MenuCaption, ref Cancel);
+                m_BeforeOriginalMenuCommandDelegate(menuTitle, ref IsCancel);
                 return;
             }
         }
         
-        public void AfterOpenFromURL(object HttpResponse, object extraInfo)
+        public void AfterOpenFromURL(object Document, object StatusCode)
         {
             if ((m_AfterOpenFromURLDelegate != null))
             {
-                m_AfterOpenFromURLDelegate(HttpResponse, extraInfo);
+                m_AfterOpenFromURLDelegate(Document, StatusCode);
                 return;
             }
         }
         
-        /// <summary>
-        /// hWndActiveDoc arrives as a 32-bit int and is handed on without conversion to IntPtr.
-        /// </summary>
-        public void OnCustomMenuCmd2(int cmdID, int flags, int hWndActiveDoc, string caption, int actionResult)
+        public void OnCustomMenuCmd2(int menuPos, int subMenuPos, int subsubMenuPos, string menuCaption, int myMenuID)
         {
             if ((m_OnCustomMenuCmd2Delegate != null))
             {
-                m_OnCustomMenuCmd2Delegate(cmdID, flags, hWndActiveDoc, caption, actionResult);
+                m_OnCustomMenuCmd2Delegate(menuPos, subMenuPos, subsubMenuPos, menuCaption, myMenuID);
                 return;
             }
         }
         
-        public void OnSheetChange(string shtName, int oldRow, int oldCol)
+        public void OnSheetChange(string SheetName, int row, int col)
         {
             if ((m_OnSheetChangeDelegate != null))
             {
-                m_OnSheetChangeDelegate(shtName, oldRow, oldCol);
+                m_OnSheetChangeDelegate(SheetName, row, col);
                 return;
             }
         }
         
-        public void OnWordWPSSelChange(object selection)
+        public void OnWordWPSSelChange(object Selection)
         {
             if ((m_OnWordWPSSelChangeDelegate != null))
             {
-                m_OnWordWPSSelChangeDelegate(selection);
+                m_OnWordWPSSelChangeDelegate(Selection);
                 return;
             }
         }
         
-        public void OnSheetBeforeRightClick(string shtName, int Row, int Col, ref bool Cancel)
+        public void OnSheetBeforeRightClick(string SheetName, int row, int col, ref bool IsCancel)
         {
             if ((m_OnSheetBeforeRightClickDelegate != null))
             {
-                m_OnSheetBeforeRightClickDelegate(shtName, Row, Col, ref Cancel);
+                m_OnSheetBeforeRightClickDelegate(SheetName, row, col, ref IsCancel);
                 return;
             }
         }
         
-        public void OnSheetBeforeDoubleClick(string shtName, int Row, int Col, ref bool Cancel)
+        public void OnSheetBeforeDoubleClick(string SheetName, int row, int col, ref bool IsCancel)
         {
             if ((m_OnSheetBeforeDoubleClickDelegate != null))
             {
-                m_OnSheetBeforeDoubleClickDelegate(shtName, Row, Col, ref Cancel);
+                m_OnSheetBeforeDoubleClickDelegate(SheetName, row, col, ref IsCancel);
                 return;
             }
         }
         
-        public void OnSheetSelectionChange(string shtName, int newRow, int newCol)
+        public void OnSheetSelectionChange(string SheetName, int row, int col)
         {
             if ((m_OnSheetSelectionChangeDelegate != null))
             {
-                m_OnSheetSelectionChangeDelegate(shtName, newRow, newCol);
+                m_OnSheetSelectionChangeDelegate(SheetName, row, col);
                 return;
             }
         }
         
-        public void OnSignSelect(bool selected, string pszCertID)
+        public void OnSignSelect(bool IsValidSign, string SignInfo)
         {
             if ((m_OnSignSelectDelegate != null))
             {
-                m_OnSignSelectDelegate(selected, pszCertID);
+                m_OnSignSelectDelegate(IsValidSign, SignInfo);
                 return;
             }
         }
@@ -311,56 +308,56 @@ namespace OfficeControlLIB
             }
         }
         
-        public void AfterHandSignOrDraw(int dwKind, bool bHandSign)
+        public void AfterHandSignOrDraw(int DrawOrSign, bool IsCanceled)
         {
             if ((m_AfterHandSignOrDrawDelegate != null))
             {
-                m_AfterHandSignOrDrawDelegate(dwKind, bHandSign);
+                m_AfterHandSignOrDrawDelegate(DrawOrSign, IsCanceled);
                 return;
             }
         }
         
-        public void OnCustomFileMenuCmd(int cmdID, string caption, int actionResult)
+        public void OnCustomFileMenuCmd(int menuIndex, string menuCaption, int myMenuID)
         {
             if ((m_OnCustomFileMenuCmdDelegate != null))
             {
-                m_OnCustomFileMenuCmdDelegate(cmdID, caption, actionResult);
+                m_OnCustomFileMenuCmdDelegate(menuIndex, menuCaption, myMenuID);
                 return;
             }
         }
         
-        public void OnCustomMenuCmd(int cmdID, string caption, int actionResult)
+        public void OnCustomMenuCmd(int menuIndex, string menuCaption, int myMenuID)
         {
             if ((m_OnCustomMenuCmdDelegate != null))
             {
-                m_OnCustomMenuCmdDelegate(cmdID, caption, actionResult);
+                m_OnCustomMenuCmdDelegate(menuIndex, menuCaption, myMenuID);
                 return;
             }
         }
         
-        public void OnWebExecuteFinished(string bstrEvtData)
+        public void OnWebExecuteFinished(string RetData)
         {
             if ((m_OnWebExecuteFinishedDelegate != null))
             {
-                m_OnWebExecuteFinishedDelegate(bstrEvtData);
+                m_OnWebExecuteFinishedDelegate(RetData);
                 return;
             }
         }
         
-        public void OnWebGetFinished(string bstrEvtData)
+        public void OnWebGetFinished(string RetData)
         {
             if ((m_OnWebGetFinishedDelegate != null))
             {
-                m_OnWebGetFinishedDelegate(bstrEvtData);
+                m_OnWebGetFinishedDelegate(RetData);
                 return;
             }
         }
         
-        public void OnStatusChange(string bstrEventType, object Data)
+        public void OnStatusChange(string StatusText, object StatusCode)
         {
             if ((m_OnStatusChangeDelegate != null))
             {
-                m_OnStatusChangeDelegate(bstrEventType, Data);
+                m_OnStatusChangeDelegate(StatusText, StatusCode);
                 return;
             }
         }
@@ -383,24 +380,24 @@ namespace OfficeControlLIB
             }
         }
         
-        public void OnDocumentOpened(string url, object extraInfo)
+        public void OnDocumentOpened(string File, object Document)
         {
             if ((m_OnDocumentOpenedDelegate != null))
             {
-                m_OnDocumentOpenedDelegate(url, extraInfo);
+                m_OnDocumentOpenedDelegate(File, Document);
                 return;
             }
         }
         
         /// <summary>
-        /// Lets a handler veto the file command given by cmd. Leaving Cancel untouched keeps the
+        /// Lets a handler veto the file command given by Item. Leaving IsCancel untouched keeps the
         /// value the component sent.
         /// </summary>
-        public void OnFileCommand(OfficeControlLIB.calnonoFileCommandType cmd, ref bool Cancel)
+        public void OnFileCommand(OfficeControlLIB.calnonoFileCommandType Item, ref bool IsCancel)
         {
             if ((m_OnFileCommandDelegate != null))
             {
-                m_OnFileCommandDelegate(cmd, ref Cancel);
+                m_OnFileCommandDelegate(Item, ref IsCancel);
                 return;
             }
         }
