@@ -2865,11 +2865,11 @@ namespace OfficeControlLIB
 		}
 
 		//Called to initialize this instance, saving the connection point container of the event source
-		public IDOfficeCtlEvents_EventProvider(Object connectionPoint)
+		public IDOfficeCtlEvents_EventProvider(Object connectionPointContainer)
 		{
 			// The cast throws at construction if the source does not expose a connection point
 			// container. No connection is made until the first handler is added.
-			m_ConnectionPointContainer = (UCOMIConnectionPointContainer)connectionPoint;
+			m_ConnectionPointContainer = (UCOMIConnectionPointContainer)connectionPointContainer;
 		}
 
 		/// <summary>
