@@ -34,7 +34,7 @@ namespace OfficeControlLIB
 			// null, and the sink list is not created either, because creating it comes after this
 			// call.
 			m_ConnectionPointContainer.FindConnectionPoint(ref guid,out pCP);
-			m_ConnectionPoint = (UCOMIConnectionPoint)pCP;
+			m_ConnectionPoint = pCP;
 
 			//inialize our sink list
 			m_aEventSinkHelpers = new System.Collections.ArrayList();
