@@ -27,9 +27,9 @@ namespace OfficeControlLIB
 			// Init runs lazily from the first add, and again from the first add after the last
 			// sink is removed.
 			UCOMIConnectionPoint pCP = null;
-			// This 16-byte array identifies the outgoing event interface whose connection point is
-			// looked up. It must stay paired with the sink type passed to Advise.
-			Guid guid = new Guid(new byte[] { 0x02, 0x4e, 0xbc, 0xc9, 0x48, 0x42, 0x3c, 0x4a, 0x8a, 0x49, 0x63, 0xa7, 0xd3, 0x17, 0xf4, 0x04 });
+			// The id of the outgoing event interface whose connection point is looked up. It must
+			// stay paired with the sink type passed to Advise.
+			Guid guid = typeof(IDOfficeCtlEvents).GUID;
 			// A failing lookup surfaces as an exception. In that case m_ConnectionPoint stays
 			// null, and the sink list is not created either, because creating it comes after this
 			// call.
