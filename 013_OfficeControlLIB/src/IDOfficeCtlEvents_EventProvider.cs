@@ -26,15 +26,15 @@ namespace OfficeControlLIB
 		{
 			// Init runs lazily from the first add, and again from the first add after the last
 			// sink is removed.
-			UCOMIConnectionPoint pCP = null;
+			UCOMIConnectionPoint connectionPoint = null;
 			// The id of the outgoing event interface whose connection point is looked up. It must
 			// stay paired with the sink type passed to Advise.
 			Guid guid = typeof(IDOfficeCtlEvents).GUID;
 			// A failing lookup surfaces as an exception. In that case m_ConnectionPoint stays
 			// null, and the sink list is not created either, because creating it comes after this
 			// call.
-			m_ConnectionPointContainer.FindConnectionPoint(ref guid,out pCP);
-			m_ConnectionPoint = pCP;
+			m_ConnectionPointContainer.FindConnectionPoint(ref guid,out connectionPoint);
+			m_ConnectionPoint = connectionPoint;
 
 			//inialize our sink list
 			m_aEventSinkHelpers = new System.Collections.ArrayList();
