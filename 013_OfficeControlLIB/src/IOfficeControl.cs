@@ -105,19 +105,19 @@ namespace OfficeControlLIB
         void OpenFromVariant([In, MarshalAs(UnmanagedType.Struct)] ref object pvarValue, [In] int DocSize, [In, Optional, MarshalAs(UnmanagedType.Struct)] object ReadOnly, [In, Optional, MarshalAs(UnmanagedType.Struct)] object ProgId);
         /// <summary>
         /// The get/put pair share DispId 0x10048, which makes Data a single COM property rather
-        /// than two methods. TypeLibFunc 0x34 combines FBindable, FDisplayBind and FDefaultBind,
-        /// marking Data as the control's default bindable property. Changing either DispId splits
+        /// than two methods. TypeLibFunc's FBindable, FDisplayBind and FDefaultBind mark Data as
+        /// the control's default bindable property. Changing either DispId splits
         /// the property for late-bound callers.
         /// </summary>
         [DispId(0x10048)]
-        [TypeLibFunc(0x34)]
+        [TypeLibFunc(TypeLibFuncFlags.FBindable | TypeLibFuncFlags.FDisplayBind | TypeLibFuncFlags.FDefaultBind)]
         [return: MarshalAs(UnmanagedType.Struct)]
         object get_Data();
         /// <summary>
         /// The put accessor takes its value by reference to match the native put signature. The
         /// getter must stay directly above it so the vtable slots keep their order.
         /// </summary>
-        [TypeLibFunc(0x34)]
+        [TypeLibFunc(TypeLibFuncFlags.FBindable | TypeLibFuncFlags.FDisplayBind | TypeLibFuncFlags.FDefaultBind)]
         [DispId(0x10048)]
         void set_Data([In, MarshalAs(UnmanagedType.Struct)] ref object pvarValue);
         /// <summary>

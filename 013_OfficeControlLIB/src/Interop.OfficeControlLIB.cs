@@ -169,7 +169,7 @@ namespace OfficeControlLIB
         /// get_Data below. Otherwise late-bound callers would see two unrelated members.
         /// </summary>
         [MethodImpl(MethodImplOptions.InternalCall), SpecialName]
-        [DispId(0x10048), TypeLibFunc((short)0x34)]
+        [DispId(0x10048), TypeLibFunc(TypeLibFuncFlags.FBindable | TypeLibFuncFlags.FDisplayBind | TypeLibFuncFlags.FDefaultBind)]
         public virtual extern void set_Data([In, MarshalAs(UnmanagedType.Struct)] ref object pvarValue);
         /// <summary>
         /// Getter half of the Data property. It returns a VARIANT, so the caller must cast the
@@ -178,7 +178,7 @@ namespace OfficeControlLIB
         /// </summary>
         [MethodImpl(MethodImplOptions.InternalCall), SpecialName]
         [return: MarshalAs(UnmanagedType.Struct)]
-        [DispId(0x10048), TypeLibFunc((short)0x34)]
+        [DispId(0x10048), TypeLibFunc(TypeLibFuncFlags.FBindable | TypeLibFuncFlags.FDisplayBind | TypeLibFuncFlags.FDefaultBind)]
         public virtual extern object get_Data();
         [MethodImpl(MethodImplOptions.InternalCall)]
         [DispId(0x1004a)]
