@@ -3,16 +3,16 @@ namespace AUTOVUEXLib {
     
     
     /// <summary>
-    /// Dispatch-only binding to the viewer control. InterfaceType 2 is InterfaceIsIDispatch, so
+    /// Dispatch-only binding to the viewer control. InterfaceIsIDispatch means that
     /// every call goes through IDispatch::Invoke and is matched by DispId, not by the order of
-    /// members in this file. TypeLibType 4112 keeps the type library flags the binding was
+    /// members in this file. TypeLibType keeps the type library flags the binding was
     /// generated from. The GUID must stay identical to the control's dispinterface, or the cast
     /// from the control object to this interface fails.
     /// </summary>
     [System.Runtime.InteropServices.GuidAttribute("B6FCC213-D303-11D1-BC6C-0000C078797F")]
     [System.Runtime.InteropServices.ComImportAttribute()]
-    [System.Runtime.InteropServices.TypeLibTypeAttribute(((short)(4112)))]
-    [System.Runtime.InteropServices.InterfaceTypeAttribute(((short)(2)))]
+    [System.Runtime.InteropServices.TypeLibTypeAttribute(System.Runtime.InteropServices.TypeLibTypeFlags.FHidden | System.Runtime.InteropServices.TypeLibTypeFlags.FDispatchable)]
+    [System.Runtime.InteropServices.InterfaceTypeAttribute(System.Runtime.InteropServices.ComInterfaceType.InterfaceIsIDispatch)]
     public interface _DAutoVueX {
         
         [System.Runtime.InteropServices.DispIdAttribute(1)]
