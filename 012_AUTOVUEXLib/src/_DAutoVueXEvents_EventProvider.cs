@@ -29,25 +29,9 @@ namespace AUTOVUEXLib {
         /// </summary>
         private void Init() {
             System.Runtime.InteropServices.UCOMIConnectionPoint pCP;
-            // Identifier of the event interface, given as 16 raw bytes. It must match the
+            // Identifier of the event interface. It must match the
             // interface the control raises events on, or no connection point is found.
-            System.Guid TempGUID = new System.Guid(new byte[] {
-                        20,
-                        194,
-                        252,
-                        182,
-                        3,
-                        211,
-                        209,
-                        17,
-                        188,
-                        108,
-                        0,
-                        0,
-                        192,
-                        120,
-                        121,
-                        127});
+            System.Guid TempGUID = typeof(_DAutoVueXEvents).GUID;
             // A failing HRESULT from the lookup surfaces as an exception. In that case neither
             // field is assigned, and the next add tries again.
             this.m_ConnectionPointContainer.FindConnectionPoint(ref TempGUID, out pCP);
