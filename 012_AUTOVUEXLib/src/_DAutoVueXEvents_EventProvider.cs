@@ -28,14 +28,14 @@ namespace AUTOVUEXLib {
         /// after the last subscription was removed.
         /// </summary>
         private void Init() {
-            System.Runtime.InteropServices.UCOMIConnectionPoint pCP;
+            System.Runtime.InteropServices.UCOMIConnectionPoint connectionPoint;
             // Identifier of the event interface. It must match the
             // interface the control raises events on, or no connection point is found.
-            System.Guid TempGUID = typeof(_DAutoVueXEvents).GUID;
+            System.Guid eventsInterfaceId = typeof(_DAutoVueXEvents).GUID;
             // A failing HRESULT from the lookup surfaces as an exception. In that case neither
             // field is assigned, and the next add tries again.
-            this.m_ConnectionPointContainer.FindConnectionPoint(ref TempGUID, out pCP);
-            this.m_ConnectionPoint = ((System.Runtime.InteropServices.UCOMIConnectionPoint)(pCP));
+            this.m_ConnectionPointContainer.FindConnectionPoint(ref eventsInterfaceId, out connectionPoint);
+            this.m_ConnectionPoint = ((System.Runtime.InteropServices.UCOMIConnectionPoint)(connectionPoint));
             // Each Init starts a new, empty list. Helpers from a torn-down connection are never
             // carried over.
             this.m_aEventSinkHelpers = new System.Collections.ArrayList();
