@@ -35,7 +35,7 @@ namespace AUTOVUEXLib {
             // A failing HRESULT from the lookup surfaces as an exception. In that case neither
             // field is assigned, and the next add tries again.
             this.m_ConnectionPointContainer.FindConnectionPoint(ref eventsInterfaceId, out connectionPoint);
-            this.m_ConnectionPoint = ((System.Runtime.InteropServices.UCOMIConnectionPoint)(connectionPoint));
+            this.m_ConnectionPoint = connectionPoint;
             // Each Init starts a new, empty list. Helpers from a torn-down connection are never
             // carried over.
             this.m_aEventSinkHelpers = new System.Collections.ArrayList();
