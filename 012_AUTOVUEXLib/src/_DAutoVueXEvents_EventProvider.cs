@@ -85,7 +85,7 @@ namespace AUTOVUEXLib {
                     // method, so a separately created delegate for the same method and object also
                     // matches.
                     if (((TempSinkHelper.m_BasefileHyperlinkEventDelegate != null) 
-                                && ((TempSinkHelper.m_BasefileHyperlinkEventDelegate.Equals(TempDelegate) == true) && (1 != 0)))) {
+                                && TempSinkHelper.m_BasefileHyperlinkEventDelegate.Equals(TempDelegate))) {
                         // Only the first matching helper is removed. A delegate added twice has
                         // two helpers and two cookies, and needs two removes.
                         this.m_aEventSinkHelpers.RemoveAt(i);
@@ -142,7 +142,7 @@ namespace AUTOVUEXLib {
                 for (int i = 0; (i < Count); i = (i + 1)) {
                     _DAutoVueXEvents_SinkHelper TempSinkHelper = ((_DAutoVueXEvents_SinkHelper)(this.m_aEventSinkHelpers[i]));
                     if (((TempSinkHelper.m_CrossProbeEventDelegate != null) 
-                                && ((TempSinkHelper.m_CrossProbeEventDelegate.Equals(TempDelegate) == true) && (1 != 0)))) {
+                                && TempSinkHelper.m_CrossProbeEventDelegate.Equals(TempDelegate))) {
                         this.m_aEventSinkHelpers.RemoveAt(i);
                         this.m_ConnectionPoint.Unadvise(TempSinkHelper.m_dwCookie);
                         if ((Count > 1)) {
@@ -188,7 +188,7 @@ namespace AUTOVUEXLib {
                 for (int i = 0; (i < Count); i = (i + 1)) {
                     _DAutoVueXEvents_SinkHelper TempSinkHelper = ((_DAutoVueXEvents_SinkHelper)(this.m_aEventSinkHelpers[i]));
                     if (((TempSinkHelper.m_OnFileLoadProgressDelegate != null) 
-                                && ((TempSinkHelper.m_OnFileLoadProgressDelegate.Equals(TempDelegate) == true) && (1 != 0)))) {
+                                && TempSinkHelper.m_OnFileLoadProgressDelegate.Equals(TempDelegate))) {
                         this.m_aEventSinkHelpers.RemoveAt(i);
                         this.m_ConnectionPoint.Unadvise(TempSinkHelper.m_dwCookie);
                         if ((Count > 1)) {
@@ -233,7 +233,7 @@ namespace AUTOVUEXLib {
                 for (int i = 0; (i < Count); i = (i + 1)) {
                     _DAutoVueXEvents_SinkHelper TempSinkHelper = ((_DAutoVueXEvents_SinkHelper)(this.m_aEventSinkHelpers[i]));
                     if (((TempSinkHelper.m_OnNewDocumentDelegate != null) 
-                                && ((TempSinkHelper.m_OnNewDocumentDelegate.Equals(TempDelegate) == true) && (1 != 0)))) {
+                                && TempSinkHelper.m_OnNewDocumentDelegate.Equals(TempDelegate))) {
                         this.m_aEventSinkHelpers.RemoveAt(i);
                         this.m_ConnectionPoint.Unadvise(TempSinkHelper.m_dwCookie);
                         if ((Count > 1)) {
@@ -278,7 +278,7 @@ namespace AUTOVUEXLib {
                 for (int i = 0; (i < Count); i = (i + 1)) {
                     _DAutoVueXEvents_SinkHelper TempSinkHelper = ((_DAutoVueXEvents_SinkHelper)(this.m_aEventSinkHelpers[i]));
                     if (((TempSinkHelper.m_OnMouseMoveDelegate != null) 
-                                && ((TempSinkHelper.m_OnMouseMoveDelegate.Equals(TempDelegate) == true) && (1 != 0)))) {
+                                && TempSinkHelper.m_OnMouseMoveDelegate.Equals(TempDelegate))) {
                         this.m_aEventSinkHelpers.RemoveAt(i);
                         this.m_ConnectionPoint.Unadvise(TempSinkHelper.m_dwCookie);
                         if ((Count > 1)) {
@@ -322,7 +322,7 @@ namespace AUTOVUEXLib {
                 for (int i = 0; (i < Count); i = (i + 1)) {
                     _DAutoVueXEvents_SinkHelper TempSinkHelper = ((_DAutoVueXEvents_SinkHelper)(this.m_aEventSinkHelpers[i]));
                     if (((TempSinkHelper.m_OnMMButtonDblClkDelegate != null) 
-                                && ((TempSinkHelper.m_OnMMButtonDblClkDelegate.Equals(TempDelegate) == true) && (1 != 0)))) {
+                                && TempSinkHelper.m_OnMMButtonDblClkDelegate.Equals(TempDelegate))) {
                         this.m_aEventSinkHelpers.RemoveAt(i);
                         this.m_ConnectionPoint.Unadvise(TempSinkHelper.m_dwCookie);
                         if ((Count > 1)) {
@@ -366,7 +366,7 @@ namespace AUTOVUEXLib {
                 for (int i = 0; (i < Count); i = (i + 1)) {
                     _DAutoVueXEvents_SinkHelper TempSinkHelper = ((_DAutoVueXEvents_SinkHelper)(this.m_aEventSinkHelpers[i]));
                     if (((TempSinkHelper.m_OnMMButtonUpDelegate != null) 
-                                && ((TempSinkHelper.m_OnMMButtonUpDelegate.Equals(TempDelegate) == true) && (1 != 0)))) {
+                                && TempSinkHelper.m_OnMMButtonUpDelegate.Equals(TempDelegate))) {
                         this.m_aEventSinkHelpers.RemoveAt(i);
                         this.m_ConnectionPoint.Unadvise(TempSinkHelper.m_dwCookie);
                         if ((Count > 1)) {
@@ -410,7 +410,7 @@ namespace AUTOVUEXLib {
                 for (int i = 0; (i < Count); i = (i + 1)) {
                     _DAutoVueXEvents_SinkHelper TempSinkHelper = ((_DAutoVueXEvents_SinkHelper)(this.m_aEventSinkHelpers[i]));
                     if (((TempSinkHelper.m_OnMMButtonDownDelegate != null) 
-                                && ((TempSinkHelper.m_OnMMButtonDownDelegate.Equals(TempDelegate) == true) && (1 != 0)))) {
+                                && TempSinkHelper.m_OnMMButtonDownDelegate.Equals(TempDelegate))) {
                         this.m_aEventSinkHelpers.RemoveAt(i);
                         this.m_ConnectionPoint.Unadvise(TempSinkHelper.m_dwCookie);
                         if ((Count > 1)) {
@@ -454,7 +454,7 @@ namespace AUTOVUEXLib {
                 for (int i = 0; (i < Count); i = (i + 1)) {
                     _DAutoVueXEvents_SinkHelper TempSinkHelper = ((_DAutoVueXEvents_SinkHelper)(this.m_aEventSinkHelpers[i]));
                     if (((TempSinkHelper.m_OnRMButtonDblClkDelegate != null) 
-                                && ((TempSinkHelper.m_OnRMButtonDblClkDelegate.Equals(TempDelegate) == true) && (1 != 0)))) {
+                                && TempSinkHelper.m_OnRMButtonDblClkDelegate.Equals(TempDelegate))) {
                         this.m_aEventSinkHelpers.RemoveAt(i);
                         this.m_ConnectionPoint.Unadvise(TempSinkHelper.m_dwCookie);
                         if ((Count > 1)) {
@@ -498,7 +498,7 @@ namespace AUTOVUEXLib {
                 for (int i = 0; (i < Count); i = (i + 1)) {
                     _DAutoVueXEvents_SinkHelper TempSinkHelper = ((_DAutoVueXEvents_SinkHelper)(this.m_aEventSinkHelpers[i]));
                     if (((TempSinkHelper.m_OnRMButtonUpDelegate != null) 
-                                && ((TempSinkHelper.m_OnRMButtonUpDelegate.Equals(TempDelegate) == true) && (1 != 0)))) {
+                                && TempSinkHelper.m_OnRMButtonUpDelegate.Equals(TempDelegate))) {
                         this.m_aEventSinkHelpers.RemoveAt(i);
                         this.m_ConnectionPoint.Unadvise(TempSinkHelper.m_dwCookie);
                         if ((Count > 1)) {
@@ -542,7 +542,7 @@ namespace AUTOVUEXLib {
                 for (int i = 0; (i < Count); i = (i + 1)) {
                     _DAutoVueXEvents_SinkHelper TempSinkHelper = ((_DAutoVueXEvents_SinkHelper)(this.m_aEventSinkHelpers[i]));
                     if (((TempSinkHelper.m_OnRMButtonDownDelegate != null) 
-                                && ((TempSinkHelper.m_OnRMButtonDownDelegate.Equals(TempDelegate) == true) && (1 != 0)))) {
+                                && TempSinkHelper.m_OnRMButtonDownDelegate.Equals(TempDelegate))) {
                         this.m_aEventSinkHelpers.RemoveAt(i);
                         this.m_ConnectionPoint.Unadvise(TempSinkHelper.m_dwCookie);
                         if ((Count > 1)) {
@@ -586,7 +586,7 @@ namespace AUTOVUEXLib {
                 for (int i = 0; (i < Count); i = (i + 1)) {
                     _DAutoVueXEvents_SinkHelper TempSinkHelper = ((_DAutoVueXEvents_SinkHelper)(this.m_aEventSinkHelpers[i]));
                     if (((TempSinkHelper.m_OnLMButtonDblClkDelegate != null) 
-                                && ((TempSinkHelper.m_OnLMButtonDblClkDelegate.Equals(TempDelegate) == true) && (1 != 0)))) {
+                                && TempSinkHelper.m_OnLMButtonDblClkDelegate.Equals(TempDelegate))) {
                         this.m_aEventSinkHelpers.RemoveAt(i);
                         this.m_ConnectionPoint.Unadvise(TempSinkHelper.m_dwCookie);
                         if ((Count > 1)) {
@@ -630,7 +630,7 @@ namespace AUTOVUEXLib {
                 for (int i = 0; (i < Count); i = (i + 1)) {
                     _DAutoVueXEvents_SinkHelper TempSinkHelper = ((_DAutoVueXEvents_SinkHelper)(this.m_aEventSinkHelpers[i]));
                     if (((TempSinkHelper.m_OnLMButtonUpDelegate != null) 
-                                && ((TempSinkHelper.m_OnLMButtonUpDelegate.Equals(TempDelegate) == true) && (1 != 0)))) {
+                                && TempSinkHelper.m_OnLMButtonUpDelegate.Equals(TempDelegate))) {
                         this.m_aEventSinkHelpers.RemoveAt(i);
                         this.m_ConnectionPoint.Unadvise(TempSinkHelper.m_dwCookie);
                         if ((Count > 1)) {
@@ -674,7 +674,7 @@ namespace AUTOVUEXLib {
                 for (int i = 0; (i < Count); i = (i + 1)) {
                     _DAutoVueXEvents_SinkHelper TempSinkHelper = ((_DAutoVueXEvents_SinkHelper)(this.m_aEventSinkHelpers[i]));
                     if (((TempSinkHelper.m_OnLMButtonDownDelegate != null) 
-                                && ((TempSinkHelper.m_OnLMButtonDownDelegate.Equals(TempDelegate) == true) && (1 != 0)))) {
+                                && TempSinkHelper.m_OnLMButtonDownDelegate.Equals(TempDelegate))) {
                         this.m_aEventSinkHelpers.RemoveAt(i);
                         this.m_ConnectionPoint.Unadvise(TempSinkHelper.m_dwCookie);
                         if ((Count > 1)) {
@@ -719,7 +719,7 @@ namespace AUTOVUEXLib {
                 for (int i = 0; (i < Count); i = (i + 1)) {
                     _DAutoVueXEvents_SinkHelper TempSinkHelper = ((_DAutoVueXEvents_SinkHelper)(this.m_aEventSinkHelpers[i]));
                     if (((TempSinkHelper.m_BookmarkFiredDelegate != null) 
-                                && ((TempSinkHelper.m_BookmarkFiredDelegate.Equals(TempDelegate) == true) && (1 != 0)))) {
+                                && TempSinkHelper.m_BookmarkFiredDelegate.Equals(TempDelegate))) {
                         this.m_aEventSinkHelpers.RemoveAt(i);
                         this.m_ConnectionPoint.Unadvise(TempSinkHelper.m_dwCookie);
                         if ((Count > 1)) {
@@ -763,7 +763,7 @@ namespace AUTOVUEXLib {
                 for (int i = 0; (i < Count); i = (i + 1)) {
                     _DAutoVueXEvents_SinkHelper TempSinkHelper = ((_DAutoVueXEvents_SinkHelper)(this.m_aEventSinkHelpers[i]));
                     if (((TempSinkHelper.m_FlipChangedDelegate != null) 
-                                && ((TempSinkHelper.m_FlipChangedDelegate.Equals(TempDelegate) == true) && (1 != 0)))) {
+                                && TempSinkHelper.m_FlipChangedDelegate.Equals(TempDelegate))) {
                         this.m_aEventSinkHelpers.RemoveAt(i);
                         this.m_ConnectionPoint.Unadvise(TempSinkHelper.m_dwCookie);
                         if ((Count > 1)) {
@@ -807,7 +807,7 @@ namespace AUTOVUEXLib {
                 for (int i = 0; (i < Count); i = (i + 1)) {
                     _DAutoVueXEvents_SinkHelper TempSinkHelper = ((_DAutoVueXEvents_SinkHelper)(this.m_aEventSinkHelpers[i]));
                     if (((TempSinkHelper.m_RotateChangedDelegate != null) 
-                                && ((TempSinkHelper.m_RotateChangedDelegate.Equals(TempDelegate) == true) && (1 != 0)))) {
+                                && TempSinkHelper.m_RotateChangedDelegate.Equals(TempDelegate))) {
                         this.m_aEventSinkHelpers.RemoveAt(i);
                         this.m_ConnectionPoint.Unadvise(TempSinkHelper.m_dwCookie);
                         if ((Count > 1)) {
@@ -851,7 +851,7 @@ namespace AUTOVUEXLib {
                 for (int i = 0; (i < Count); i = (i + 1)) {
                     _DAutoVueXEvents_SinkHelper TempSinkHelper = ((_DAutoVueXEvents_SinkHelper)(this.m_aEventSinkHelpers[i]));
                     if (((TempSinkHelper.m_PageChangedDelegate != null) 
-                                && ((TempSinkHelper.m_PageChangedDelegate.Equals(TempDelegate) == true) && (1 != 0)))) {
+                                && TempSinkHelper.m_PageChangedDelegate.Equals(TempDelegate))) {
                         this.m_aEventSinkHelpers.RemoveAt(i);
                         this.m_ConnectionPoint.Unadvise(TempSinkHelper.m_dwCookie);
                         if ((Count > 1)) {
@@ -895,7 +895,7 @@ namespace AUTOVUEXLib {
                 for (int i = 0; (i < Count); i = (i + 1)) {
                     _DAutoVueXEvents_SinkHelper TempSinkHelper = ((_DAutoVueXEvents_SinkHelper)(this.m_aEventSinkHelpers[i]));
                     if (((TempSinkHelper.m_ExtentsChangedDelegate != null) 
-                                && ((TempSinkHelper.m_ExtentsChangedDelegate.Equals(TempDelegate) == true) && (1 != 0)))) {
+                                && TempSinkHelper.m_ExtentsChangedDelegate.Equals(TempDelegate))) {
                         this.m_aEventSinkHelpers.RemoveAt(i);
                         this.m_ConnectionPoint.Unadvise(TempSinkHelper.m_dwCookie);
                         if ((Count > 1)) {
@@ -939,7 +939,7 @@ namespace AUTOVUEXLib {
                 for (int i = 0; (i < Count); i = (i + 1)) {
                     _DAutoVueXEvents_SinkHelper TempSinkHelper = ((_DAutoVueXEvents_SinkHelper)(this.m_aEventSinkHelpers[i]));
                     if (((TempSinkHelper.m_HelpStringDelegate != null) 
-                                && ((TempSinkHelper.m_HelpStringDelegate.Equals(TempDelegate) == true) && (1 != 0)))) {
+                                && TempSinkHelper.m_HelpStringDelegate.Equals(TempDelegate))) {
                         this.m_aEventSinkHelpers.RemoveAt(i);
                         this.m_ConnectionPoint.Unadvise(TempSinkHelper.m_dwCookie);
                         if ((Count > 1)) {
@@ -983,7 +983,7 @@ namespace AUTOVUEXLib {
                 for (int i = 0; (i < Count); i = (i + 1)) {
                     _DAutoVueXEvents_SinkHelper TempSinkHelper = ((_DAutoVueXEvents_SinkHelper)(this.m_aEventSinkHelpers[i]));
                     if (((TempSinkHelper.m_StatusChangedDelegate != null) 
-                                && ((TempSinkHelper.m_StatusChangedDelegate.Equals(TempDelegate) == true) && (1 != 0)))) {
+                                && TempSinkHelper.m_StatusChangedDelegate.Equals(TempDelegate))) {
                         this.m_aEventSinkHelpers.RemoveAt(i);
                         this.m_ConnectionPoint.Unadvise(TempSinkHelper.m_dwCookie);
                         if ((Count > 1)) {
@@ -1028,7 +1028,7 @@ namespace AUTOVUEXLib {
                 for (int i = 0; (i < Count); i = (i + 1)) {
                     _DAutoVueXEvents_SinkHelper TempSinkHelper = ((_DAutoVueXEvents_SinkHelper)(this.m_aEventSinkHelpers[i]));
                     if (((TempSinkHelper.m_ModeChangedDelegate != null) 
-                                && ((TempSinkHelper.m_ModeChangedDelegate.Equals(TempDelegate) == true) && (1 != 0)))) {
+                                && TempSinkHelper.m_ModeChangedDelegate.Equals(TempDelegate))) {
                         this.m_aEventSinkHelpers.RemoveAt(i);
                         this.m_ConnectionPoint.Unadvise(TempSinkHelper.m_dwCookie);
                         if ((Count > 1)) {
