@@ -70,18 +70,18 @@ namespace AUTOVUEXLib {
         /// Called by the control through the _DAutoVueXEvents interface. The arguments are passed
         /// on unchanged, and any exception thrown by the handler goes back to the caller.
         /// </summary>
-        public void BasefileHyperlinkEvent(short a, short b, string c) {
+        public void BasefileHyperlinkEvent(short nEventType, short nArg1, string szArg2) {
             // Without this null test the call on the next line would throw NullReferenceException
             // whenever the host has not attached a hyperlink handler; every method below uses the
             // same test for the same reason.
             if ((this.m_BasefileHyperlinkEventDelegate != null)) {
-                this.m_BasefileHyperlinkEventDelegate(a, b, c);
+                this.m_BasefileHyperlinkEventDelegate(nEventType, nArg1, szArg2);
             }
         }
         
-        public void CrossProbeEvent(short a) {
+        public void CrossProbeEvent(short nEventType) {
             if ((this.m_CrossProbeEventDelegate != null)) {
-                this.m_CrossProbeEventDelegate(a);
+                this.m_CrossProbeEventDelegate(nEventType);
             }
         }
         
@@ -89,15 +89,15 @@ namespace AUTOVUEXLib {
         /// The progress value reaches the handler exactly as the control sends it; no range check
         /// or scaling is done here.
         /// </summary>
-        public void OnFileLoadProgress(double a) {
+        public void OnFileLoadProgress(double percent) {
             if ((this.m_OnFileLoadProgressDelegate != null)) {
-                this.m_OnFileLoadProgressDelegate(a);
+                this.m_OnFileLoadProgressDelegate(percent);
             }
         }
         
-        public void OnNewDocument(string a) {
+        public void OnNewDocument(string szFileName) {
             if ((this.m_OnNewDocumentDelegate != null)) {
-                this.m_OnNewDocumentDelegate(a);
+                this.m_OnNewDocumentDelegate(szFileName);
             }
         }
         
@@ -105,9 +105,9 @@ namespace AUTOVUEXLib {
         /// Mouse moves can arrive very often, so a handler attached here runs on every move and its
         /// cost directly affects how responsive the viewer is.
         /// </summary>
-        public void OnMouseMove(double a, double b) {
+        public void OnMouseMove(double xPos, double yPos) {
             if ((this.m_OnMouseMoveDelegate != null)) {
-                this.m_OnMouseMoveDelegate(a, b);
+                this.m_OnMouseMoveDelegate(xPos, yPos);
             }
         }
         
@@ -116,81 +116,81 @@ namespace AUTOVUEXLib {
         /// down, up and double-click each reach a separate handler, so a host must attach all the
         /// ones it needs.
         /// </summary>
-        public void OnMMButtonDblClk(double a, double b) {
+        public void OnMMButtonDblClk(double xPos, double yPos) {
             if ((this.m_OnMMButtonDblClkDelegate != null)) {
-                this.m_OnMMButtonDblClkDelegate(a, b);
+                this.m_OnMMButtonDblClkDelegate(xPos, yPos);
             }
         }
         
-        public void OnMMButtonUp(double a, double b) {
+        public void OnMMButtonUp(double xPos, double yPos) {
             if ((this.m_OnMMButtonUpDelegate != null)) {
-                this.m_OnMMButtonUpDelegate(a, b);
+                this.m_OnMMButtonUpDelegate(xPos, yPos);
             }
         }
         
-        public void OnMMButtonDown(double a, double b) {
+        public void OnMMButtonDown(double xPos, double yPos) {
             if ((this.m_OnMMButtonDownDelegate != null)) {
-                this.m_OnMMButtonDownDelegate(a, b);
+                this.m_OnMMButtonDownDelegate(xPos, yPos);
             }
         }
         
-        public void OnRMButtonDblClk(double a, double b) {
+        public void OnRMButtonDblClk(double xPos, double yPos) {
             if ((this.m_OnRMButtonDblClkDelegate != null)) {
-                this.m_OnRMButtonDblClkDelegate(a, b);
+                this.m_OnRMButtonDblClkDelegate(xPos, yPos);
             }
         }
         
-        public void OnRMButtonUp(double a, double b) {
+        public void OnRMButtonUp(double xPos, double yPos) {
             if ((this.m_OnRMButtonUpDelegate != null)) {
-                this.m_OnRMButtonUpDelegate(a, b);
+                this.m_OnRMButtonUpDelegate(xPos, yPos);
             }
         }
         
-        public void OnRMButtonDown(double a, double b) {
+        public void OnRMButtonDown(double xPos, double yPos) {
             if ((this.m_OnRMButtonDownDelegate != null)) {
-                this.m_OnRMButtonDownDelegate(a, b);
+                this.m_OnRMButtonDownDelegate(xPos, yPos);
             }
         }
         
-        public void OnLMButtonDblClk(double a, double b) {
+        public void OnLMButtonDblClk(double xPos, double yPos) {
             if ((this.m_OnLMButtonDblClkDelegate != null)) {
-                this.m_OnLMButtonDblClkDelegate(a, b);
+                this.m_OnLMButtonDblClkDelegate(xPos, yPos);
             }
         }
         
-        public void OnLMButtonUp(double a, double b) {
+        public void OnLMButtonUp(double xPos, double yPos) {
             if ((this.m_OnLMButtonUpDelegate != null)) {
-                this.m_OnLMButtonUpDelegate(a, b);
+                this.m_OnLMButtonUpDelegate(xPos, yPos);
             }
         }
         
-        public void OnLMButtonDown(double a, double b) {
+        public void OnLMButtonDown(double xPos, double yPos) {
             if ((this.m_OnLMButtonDownDelegate != null)) {
-                this.m_OnLMButtonDownDelegate(a, b);
+                this.m_OnLMButtonDownDelegate(xPos, yPos);
             }
         }
         
-        public void BookmarkFired(string a) {
+        public void BookmarkFired(string szFileName) {
             if ((this.m_BookmarkFiredDelegate != null)) {
-                this.m_BookmarkFiredDelegate(a);
+                this.m_BookmarkFiredDelegate(szFileName);
             }
         }
         
-        public void FlipChanged(short a) {
+        public void FlipChanged(short nNewFlip) {
             if ((this.m_FlipChangedDelegate != null)) {
-                this.m_FlipChangedDelegate(a);
+                this.m_FlipChangedDelegate(nNewFlip);
             }
         }
         
-        public void RotateChanged(short a) {
+        public void RotateChanged(short nNewRotate) {
             if ((this.m_RotateChangedDelegate != null)) {
-                this.m_RotateChangedDelegate(a);
+                this.m_RotateChangedDelegate(nNewRotate);
             }
         }
         
-        public void PageChanged(short a) {
+        public void PageChanged(short nNewPage) {
             if ((this.m_PageChangedDelegate != null)) {
-                this.m_PageChangedDelegate(a);
+                this.m_PageChangedDelegate(nNewPage);
             }
         }
         
@@ -198,30 +198,30 @@ namespace AUTOVUEXLib {
         /// All four extent values are passed in the order they are received; swapping them here
         /// would silently change what the handler reads.
         /// </summary>
-        public void ExtentsChanged(double a, double b, double c, double d) {
+        public void ExtentsChanged(double ExtMinX, double ExtMinY, double ExtMaxX, double ExtMaxY) {
             if ((this.m_ExtentsChangedDelegate != null)) {
-                this.m_ExtentsChangedDelegate(a, b, c, d);
+                this.m_ExtentsChangedDelegate(ExtMinX, ExtMinY, ExtMaxX, ExtMaxY);
             }
         }
         
-        public void HelpString(string a) {
+        public void HelpString(string szMsg) {
             if ((this.m_HelpStringDelegate != null)) {
-                this.m_HelpStringDelegate(a);
+                this.m_HelpStringDelegate(szMsg);
             }
         }
         
-        public void StatusChanged(short a) {
+        public void StatusChanged(short nNewStatus) {
             if ((this.m_StatusChangedDelegate != null)) {
-                this.m_StatusChangedDelegate(a);
+                this.m_StatusChangedDelegate(nNewStatus);
             }
         }
         
         /// <summary>
         /// Both short values go to the handler in the order received, with no validation.
         /// </summary>
-        public void ModeChanged(short a, short b) {
+        public void ModeChanged(short nOldMode, short nNewMode) {
             if ((this.m_ModeChangedDelegate != null)) {
-                this.m_ModeChangedDelegate(a, b);
+                this.m_ModeChangedDelegate(nOldMode, nNewMode);
             }
         }
         
