@@ -1453,7 +1453,7 @@ namespace AxAUTOVUEXLib
                 // since the Raise methods only run when the multicaster receives calls.
                 this.cookie = new ConnectionPointCookie(this.ocx, this.eventMulticaster, typeof(AUTOVUEXLib._DAutoVueXEvents));
             }
-            catch (System.Exception ex)
+            catch (System.Exception)
             {
             }
         }
@@ -1468,7 +1468,7 @@ namespace AxAUTOVUEXLib
             {
                 this.cookie.Disconnect();
             }
-            catch (System.Exception ex)
+            catch (System.Exception)
             {
             }
         }
@@ -1482,7 +1482,7 @@ namespace AxAUTOVUEXLib
                 // throws InvalidActiveXStateException.
                 this.ocx = ((AUTOVUEXLib._DAutoVueX)(this.GetOcx()));
             }
-            catch (System.Exception ex)
+            catch (System.Exception)
             {
             }
         }
