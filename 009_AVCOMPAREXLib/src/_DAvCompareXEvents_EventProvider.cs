@@ -34,9 +34,9 @@ namespace AVCOMPAREXLib
         {
             System.Runtime.InteropServices.UCOMIConnectionPoint pCP = null;
             // Interface ID of the outgoing event interface requested from the container.
-            System.Guid tmp = new System.Guid(new byte[] { 156, 170, 29, 207, 0, 67, 213, 17, 183, 236, 0, 224, 41, 27, 244, 3 });
-            m_ConnectionPointContainer.FindConnectionPoint(ref tmp, out pCP);
-            m_ConnectionPoint = ((System.Runtime.InteropServices.UCOMIConnectionPoint)(pCP));
+            System.Guid eventInterfaceId = typeof(_DAvCompareXEvents).GUID;
+            m_ConnectionPointContainer.FindConnectionPoint(ref eventInterfaceId, out pCP);
+            m_ConnectionPoint = pCP;
             m_aEventSinkHelpers = new System.Collections.ArrayList();
         }
         
