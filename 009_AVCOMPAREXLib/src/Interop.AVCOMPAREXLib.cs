@@ -115,14 +115,14 @@ namespace AVCOMPAREXLib
     /// running managed constructor code. The Guid and the listed interfaces must stay matched to
     /// the registered control, or creation and casts fail.
     /// </summary>
-    [global::System.Runtime.InteropServices.TypeLibTypeAttribute(((short)(34)))]
+    [global::System.Runtime.InteropServices.TypeLibTypeAttribute(34)]
     [global::System.Runtime.InteropServices.GuidAttribute("CF1DAA9D-4300-11D5-B7EC-00E0291BF403")]
     [global::System.Runtime.InteropServices.ClassInterfaceAttribute(global::System.Runtime.InteropServices.ClassInterfaceType.None)]
     [global::System.Runtime.InteropServices.ComSourceInterfacesAttribute("AVCOMPAREXLib._DAvCompareXEvents\0\0")]
     [global::System.Runtime.InteropServices.ComImport()]
     public class AvCompareXClass : AVCOMPAREXLib._DAvCompareX, AVCOMPAREXLib.AvCompareX, AVCOMPAREXLib._DAvCompareXEvents_Event
     {
-        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(1)))]
+        [global::System.Runtime.InteropServices.DispIdAttribute(1)]
         public virtual extern string File1 {
             [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
             get;
@@ -130,7 +130,7 @@ namespace AVCOMPAREXLib
             set;
         }
         
-        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(2)))]
+        [global::System.Runtime.InteropServices.DispIdAttribute(2)]
         public virtual extern string File2 {
             [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
             get;
@@ -138,7 +138,7 @@ namespace AVCOMPAREXLib
             set;
         }
         
-        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(3)))]
+        [global::System.Runtime.InteropServices.DispIdAttribute(3)]
         public virtual extern bool ShowMainToolBar {
             [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
             get;
@@ -146,7 +146,7 @@ namespace AVCOMPAREXLib
             set;
         }
         
-        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(4)))]
+        [global::System.Runtime.InteropServices.DispIdAttribute(4)]
         public virtual extern bool ShowAuxiToolBar {
             [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
             get;
@@ -154,7 +154,7 @@ namespace AVCOMPAREXLib
             set;
         }
         
-        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(5)))]
+        [global::System.Runtime.InteropServices.DispIdAttribute(5)]
         public virtual extern bool ShowStatusBar {
             [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
             get;
@@ -162,7 +162,7 @@ namespace AVCOMPAREXLib
             set;
         }
         
-        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(6)))]
+        [global::System.Runtime.InteropServices.DispIdAttribute(6)]
         public virtual extern bool ShowScrollBar {
             [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
             get;
@@ -170,7 +170,7 @@ namespace AVCOMPAREXLib
             set;
         }
         
-        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(7)))]
+        [global::System.Runtime.InteropServices.DispIdAttribute(7)]
         public virtual extern bool EnablePopupMenu {
             [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
             get;
@@ -178,7 +178,7 @@ namespace AVCOMPAREXLib
             set;
         }
         
-        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(8)))]
+        [global::System.Runtime.InteropServices.DispIdAttribute(8)]
         public virtual extern uint CtlBgColor {
             [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
             get;
@@ -186,7 +186,7 @@ namespace AVCOMPAREXLib
             set;
         }
         
-        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(9)))]
+        [global::System.Runtime.InteropServices.DispIdAttribute(9)]
         public virtual extern short Rotate {
             [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
             get;
@@ -194,7 +194,7 @@ namespace AVCOMPAREXLib
             set;
         }
         
-        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(10)))]
+        [global::System.Runtime.InteropServices.DispIdAttribute(10)]
         public virtual extern short Flip {
             [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
             get;
@@ -202,7 +202,7 @@ namespace AVCOMPAREXLib
             set;
         }
         
-        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(11)))]
+        [global::System.Runtime.InteropServices.DispIdAttribute(11)]
         public virtual extern short Page {
             [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
             get;
@@ -210,7 +210,7 @@ namespace AVCOMPAREXLib
             set;
         }
         
-        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(12)))]
+        [global::System.Runtime.InteropServices.DispIdAttribute(12)]
         public virtual extern short ZoomType {
             [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
             get;
@@ -218,7 +218,7 @@ namespace AVCOMPAREXLib
             set;
         }
         
-        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(13)))]
+        [global::System.Runtime.InteropServices.DispIdAttribute(13)]
         public virtual extern double ExtMinX {
             [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
             get;
@@ -226,7 +226,7 @@ namespace AVCOMPAREXLib
             set;
         }
         
-        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(14)))]
+        [global::System.Runtime.InteropServices.DispIdAttribute(14)]
         public virtual extern double ExtMinY {
             [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
             get;
@@ -234,7 +234,7 @@ namespace AVCOMPAREXLib
             set;
         }
         
-        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(15)))]
+        [global::System.Runtime.InteropServices.DispIdAttribute(15)]
         public virtual extern double ExtMaxX {
             [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
             get;
@@ -242,7 +242,7 @@ namespace AVCOMPAREXLib
             set;
         }
         
-        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(16)))]
+        [global::System.Runtime.InteropServices.DispIdAttribute(16)]
         public virtual extern double ExtMaxY {
             [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
             get;
@@ -250,7 +250,7 @@ namespace AVCOMPAREXLib
             set;
         }
         
-        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(17)))]
+        [global::System.Runtime.InteropServices.DispIdAttribute(17)]
         public virtual extern bool ViewAdditions {
             [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
             get;
@@ -258,7 +258,7 @@ namespace AVCOMPAREXLib
             set;
         }
         
-        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(18)))]
+        [global::System.Runtime.InteropServices.DispIdAttribute(18)]
         public virtual extern bool ViewDeletions {
             [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
             get;
@@ -266,7 +266,7 @@ namespace AVCOMPAREXLib
             set;
         }
         
-        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(19)))]
+        [global::System.Runtime.InteropServices.DispIdAttribute(19)]
         public virtual extern bool ViewUnchanged {
             [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
             get;
@@ -291,23 +291,23 @@ namespace AVCOMPAREXLib
         /// call. PreserveSig means no HRESULT-to-exception translation is added in this signature.
         /// </summary>
         [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
-        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(20)))]
+        [global::System.Runtime.InteropServices.DispIdAttribute(20)]
         public virtual extern void ZoomFit();
         
         [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
-        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(21)))]
+        [global::System.Runtime.InteropServices.DispIdAttribute(21)]
         public virtual extern void ZoomPrevious();
         
         [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
-        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(22)))]
+        [global::System.Runtime.InteropServices.DispIdAttribute(22)]
         public virtual extern void ZoomWidth();
         
         [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
-        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(23)))]
+        [global::System.Runtime.InteropServices.DispIdAttribute(23)]
         public virtual extern void ZoomHeight();
         
         [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
-        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(24)))]
+        [global::System.Runtime.InteropServices.DispIdAttribute(24)]
         public virtual extern void ZoomFullResolution();
         
         /// <summary>
@@ -315,7 +315,7 @@ namespace AVCOMPAREXLib
         /// zero, negative or non-finite values reach the control as they are.
         /// </summary>
         [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
-        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(25)))]
+        [global::System.Runtime.InteropServices.DispIdAttribute(25)]
         public virtual extern void ZoomFactor(double factor);
         
         /// <summary>
@@ -323,39 +323,39 @@ namespace AVCOMPAREXLib
         /// what true or false selects is decided by the control.
         /// </summary>
         [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
-        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(26)))]
+        [global::System.Runtime.InteropServices.DispIdAttribute(26)]
         public virtual extern void PrintPreview(bool bDirectPreview);
         
         [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
-        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(27)))]
+        [global::System.Runtime.InteropServices.DispIdAttribute(27)]
         public virtual extern void Print(bool bDirectPrint);
         
         [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
-        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(28)))]
+        [global::System.Runtime.InteropServices.DispIdAttribute(28)]
         public virtual extern void PageNext();
         
         [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
-        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(29)))]
+        [global::System.Runtime.InteropServices.DispIdAttribute(29)]
         public virtual extern void PagePrevious();
         
         [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
-        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(30)))]
+        [global::System.Runtime.InteropServices.DispIdAttribute(30)]
         public virtual extern void PageSelect();
         
         [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
-        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(31)))]
+        [global::System.Runtime.InteropServices.DispIdAttribute(31)]
         public virtual extern void SetContrastLight();
         
         [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
-        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(32)))]
+        [global::System.Runtime.InteropServices.DispIdAttribute(32)]
         public virtual extern void SetContrastDark();
         
         [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
-        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(33)))]
+        [global::System.Runtime.InteropServices.DispIdAttribute(33)]
         public virtual extern void SetContrastNormal();
         
         [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
-        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(34)))]
+        [global::System.Runtime.InteropServices.DispIdAttribute(34)]
         public virtual extern void SetContrastDarkest();
         
         /// <summary>
@@ -363,19 +363,19 @@ namespace AVCOMPAREXLib
         /// each take no value, so the meaning of each returned number comes from the control.
         /// </summary>
         [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
-        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(35)))]
+        [global::System.Runtime.InteropServices.DispIdAttribute(35)]
         public virtual extern int GetContrast();
         
         [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
-        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(36)))]
+        [global::System.Runtime.InteropServices.DispIdAttribute(36)]
         public virtual extern void SetAntiAlias();
         
         [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
-        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(37)))]
+        [global::System.Runtime.InteropServices.DispIdAttribute(37)]
         public virtual extern void InvertImage();
         
         [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
-        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(38)))]
+        [global::System.Runtime.InteropServices.DispIdAttribute(38)]
         public virtual extern void TileModeAutomatic();
         
         /// <summary>
@@ -383,31 +383,31 @@ namespace AVCOMPAREXLib
         /// without changing the DispId it invokes.
         /// </summary>
         [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
-        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(39)))]
+        [global::System.Runtime.InteropServices.DispIdAttribute(39)]
         public virtual extern void TileModePaparSpace();
         
         [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
-        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(40)))]
+        [global::System.Runtime.InteropServices.DispIdAttribute(40)]
         public virtual extern void TileModeModelSpace();
         
         [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
-        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(41)))]
+        [global::System.Runtime.InteropServices.DispIdAttribute(41)]
         public virtual extern void TileModeNoViewPorts();
         
         [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
-        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(42)))]
+        [global::System.Runtime.InteropServices.DispIdAttribute(42)]
         public virtual extern void ShowLayersDlg();
         
         [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
-        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(43)))]
+        [global::System.Runtime.InteropServices.DispIdAttribute(43)]
         public virtual extern void ShowBlocksDlg();
         
         [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
-        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(44)))]
+        [global::System.Runtime.InteropServices.DispIdAttribute(44)]
         public virtual extern void ShowNamedViewsDlg();
         
         [global::System.Runtime.CompilerServices.MethodImpl(global::System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | global::System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=global::System.Runtime.CompilerServices.MethodCodeType.Runtime)]
-        [global::System.Runtime.InteropServices.DispIdAttribute(((int)(45)))]
+        [global::System.Runtime.InteropServices.DispIdAttribute(45)]
         public virtual extern void ShowXRefDlg();
         
         /// <summary>
