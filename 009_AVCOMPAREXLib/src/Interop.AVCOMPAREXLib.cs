@@ -115,7 +115,7 @@ namespace AVCOMPAREXLib
     /// running managed constructor code. The Guid and the listed interfaces must stay matched to
     /// the registered control, or creation and casts fail.
     /// </summary>
-    [global::System.Runtime.InteropServices.TypeLibTypeAttribute(34)]
+    [global::System.Runtime.InteropServices.TypeLibTypeAttribute(global::System.Runtime.InteropServices.TypeLibTypeFlags.FCanCreate | global::System.Runtime.InteropServices.TypeLibTypeFlags.FControl)]
     [global::System.Runtime.InteropServices.GuidAttribute("CF1DAA9D-4300-11D5-B7EC-00E0291BF403")]
     [global::System.Runtime.InteropServices.ClassInterfaceAttribute(global::System.Runtime.InteropServices.ClassInterfaceType.None)]
     [global::System.Runtime.InteropServices.ComSourceInterfacesAttribute("AVCOMPAREXLib._DAvCompareXEvents\0\0")]
