@@ -112,57 +112,53 @@ namespace AVCOMPAREXLib
         [DispId(30)]
         void PageSelect();
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
-        [DispId(0x1f)]
+        [DispId(31)]
         void SetContrastLight();
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
-        [DispId(0x20)]
+        [DispId(32)]
         void SetContrastDark();
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
-        [DispId(0x21)]
+        [DispId(33)]
         void SetContrastNormal();
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
-        [DispId(0x22)]
+        [DispId(34)]
         void SetContrastDarkest();
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
-        [DispId(0x23)]
+        [DispId(35)]
         int GetContrast();
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
-        [DispId(0x24)]
+        [DispId(36)]
         void SetAntiAlias();
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
-        [DispId(0x25)]
+        [DispId(37)]
         void InvertImage();
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
-        [DispId(0x26)]
+        [DispId(38)]
         void TileModeAutomatic();
         /// <summary>
         /// The misspelt name must stay as it is only when code binds to the member by name. The
-        /// call itself still goes through DispId 0x27.
+        /// call itself still goes through DispId 39.
         /// </summary>
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
-        [DispId(0x27)]
+        [DispId(39)]
         void TileModePaparSpace();
-        /// <summary>
-        /// Written in decimal while its neighbours are hex. 40 is 0x28, so the run from 0x1f to
-        /// 0x2e stays contiguous.
-        /// </summary>
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
         [DispId(40)]
         void TileModeModelSpace();
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
-        [DispId(0x29)]
+        [DispId(41)]
         void TileModeNoViewPorts();
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
-        [DispId(0x2a)]
+        [DispId(42)]
         void ShowLayersDlg();
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
-        [DispId(0x2b)]
+        [DispId(43)]
         void ShowBlocksDlg();
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
-        [DispId(0x2c)]
+        [DispId(44)]
         void ShowNamedViewsDlg();
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
-        [DispId(0x2d)]
+        [DispId(45)]
         void ShowXRefDlg();
         /// <summary>
         /// The bool result is the control's own answer to the path it was given. PreserveSig means
