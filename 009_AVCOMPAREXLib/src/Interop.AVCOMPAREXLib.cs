@@ -30,30 +30,30 @@ namespace AVCOMPAREXLib
         /// event raised with no subscriber is dropped silently rather than throwing a
         /// NullReferenceException back into the control.
         /// </summary>
-        public void FlipChanged(short a)
+        public void FlipChanged(short nNewFlip)
         {
             if (m_FlipChangedDelegate != null)
             {
                 // The delegate runs on whatever thread the control raises the event from, and an
                 // exception thrown by a subscriber propagates back through this call into the
                 // control.
-                m_FlipChangedDelegate(a);
+                m_FlipChangedDelegate(nNewFlip);
                 return;
             }
         }
-        public void RotateChanged(short a)
+        public void RotateChanged(short nNewRotate)
         {
             if (m_RotateChangedDelegate != null)
             {
-                m_RotateChangedDelegate(a);
+                m_RotateChangedDelegate(nNewRotate);
                 return;
             }
         }
-        public void PageChanged(short a)
+        public void PageChanged(short nNewPage)
         {
             if (m_PageChangedDelegate != null)
             {
-                m_PageChangedDelegate(a);
+                m_PageChangedDelegate(nNewPage);
                 return;
             }
         }
@@ -61,11 +61,11 @@ namespace AVCOMPAREXLib
         /// The four doubles are passed on in the order the control supplies them, with no
         /// reordering or checking, so subscribers must read them in that same order.
         /// </summary>
-        public void ExtentsChanged(double a, double b, double c, double d)
+        public void ExtentsChanged(double ExtMinX, double ExtMinY, double ExtMaxX, double ExtMaxY)
         {
             if (m_ExtentsChangedDelegate != null)
             {
-                m_ExtentsChangedDelegate(a, b, c, d);
+                m_ExtentsChangedDelegate(ExtMinX, ExtMinY, ExtMaxX, ExtMaxY);
                 return;
             }
         }
@@ -73,19 +73,19 @@ namespace AVCOMPAREXLib
         /// The string is handed to the subscriber exactly as marshalled and may be null or empty;
         /// no check is made here.
         /// </summary>
-        public void HelpString(string a)
+        public void HelpString(string szMsg)
         {
             if (m_HelpStringDelegate != null)
             {
-                m_HelpStringDelegate(a);
+                m_HelpStringDelegate(szMsg);
                 return;
             }
         }
-        public void StatusChanged(short a)
+        public void StatusChanged(short nNewStatus)
         {
             if (m_StatusChangedDelegate != null)
             {
-                m_StatusChangedDelegate(a);
+                m_StatusChangedDelegate(nNewStatus);
                 return;
             }
         }
