@@ -32,11 +32,9 @@ namespace AVCOMPAREXLib
         /// </summary>
         private void Init()
         {
-            System.Runtime.InteropServices.UCOMIConnectionPoint pCP = null;
             // Interface ID of the outgoing event interface requested from the container.
             System.Guid eventInterfaceId = typeof(_DAvCompareXEvents).GUID;
-            m_ConnectionPointContainer.FindConnectionPoint(ref eventInterfaceId, out pCP);
-            m_ConnectionPoint = pCP;
+            m_ConnectionPointContainer.FindConnectionPoint(ref eventInterfaceId, out m_ConnectionPoint);
             m_aEventSinkHelpers = new System.Collections.ArrayList();
         }
         
@@ -56,11 +54,9 @@ namespace AVCOMPAREXLib
                         Init();
                     }
                     _DAvCompareXEvents_SinkHelper helper = new _DAvCompareXEvents_SinkHelper();
-                    int cookie = 0;
                     // Advise runs before the helper is stored. If Advise throws, the list is left
                     // unchanged. The cookie is the only handle Unadvise accepts later.
-                    m_ConnectionPoint.Advise(helper, out cookie);
-                    helper.m_dwCookie = cookie;
+                    m_ConnectionPoint.Advise(helper, out helper.m_dwCookie);
                     // A helper carries one delegate and leaves the others null. This is why the
                     // remove accessors of other events skip it.
                     helper.m_FlipChangedDelegate = value;
@@ -127,9 +123,7 @@ namespace AVCOMPAREXLib
                         Init();
                     }
                     _DAvCompareXEvents_SinkHelper helper = new _DAvCompareXEvents_SinkHelper();
-                    int cookie = 0;
-                    m_ConnectionPoint.Advise(helper, out cookie);
-                    helper.m_dwCookie = cookie;
+                    m_ConnectionPoint.Advise(helper, out helper.m_dwCookie);
                     helper.m_RotateChangedDelegate = value;
                     m_aEventSinkHelpers.Add(helper);
                 }
@@ -185,9 +179,7 @@ namespace AVCOMPAREXLib
                         Init();
                     }
                     _DAvCompareXEvents_SinkHelper helper = new _DAvCompareXEvents_SinkHelper();
-                    int cookie = 0;
-                    m_ConnectionPoint.Advise(helper, out cookie);
-                    helper.m_dwCookie = cookie;
+                    m_ConnectionPoint.Advise(helper, out helper.m_dwCookie);
                     helper.m_PageChangedDelegate = value;
                     m_aEventSinkHelpers.Add(helper);
                 }
@@ -243,9 +235,7 @@ namespace AVCOMPAREXLib
                         Init();
                     }
                     _DAvCompareXEvents_SinkHelper helper = new _DAvCompareXEvents_SinkHelper();
-                    int cookie = 0;
-                    m_ConnectionPoint.Advise(helper, out cookie);
-                    helper.m_dwCookie = cookie;
+                    m_ConnectionPoint.Advise(helper, out helper.m_dwCookie);
                     helper.m_ExtentsChangedDelegate = value;
                     m_aEventSinkHelpers.Add(helper);
                 }
@@ -301,9 +291,7 @@ namespace AVCOMPAREXLib
                         Init();
                     }
                     _DAvCompareXEvents_SinkHelper helper = new _DAvCompareXEvents_SinkHelper();
-                    int cookie = 0;
-                    m_ConnectionPoint.Advise(helper, out cookie);
-                    helper.m_dwCookie = cookie;
+                    m_ConnectionPoint.Advise(helper, out helper.m_dwCookie);
                     helper.m_HelpStringDelegate = value;
                     m_aEventSinkHelpers.Add(helper);
                 }
@@ -359,9 +347,7 @@ namespace AVCOMPAREXLib
                         Init();
                     }
                     _DAvCompareXEvents_SinkHelper helper = new _DAvCompareXEvents_SinkHelper();
-                    int cookie = 0;
-                    m_ConnectionPoint.Advise(helper, out cookie);
-                    helper.m_dwCookie = cookie;
+                    m_ConnectionPoint.Advise(helper, out helper.m_dwCookie);
                     helper.m_StatusChangedDelegate = value;
                     m_aEventSinkHelpers.Add(helper);
                 }
