@@ -52,14 +52,12 @@ namespace AUTOVUEXLib {
                     this.Init();
                 }
                 _DAutoVueXEvents_SinkHelper TempSinkHelper = new _DAutoVueXEvents_SinkHelper();
-                int TempCookie = 0;
                 // Each add call gets its own helper and its own Advise, even when the delegate is
                 // one already added. Advise runs before the helper is stored, so if it throws,
                 // nothing is added to the list.
-                this.m_ConnectionPoint.Advise(TempSinkHelper, out TempCookie);
                 // The cookie is the only handle Unadvise accepts, so it is kept on the helper that
                 // remove later finds.
-                TempSinkHelper.m_dwCookie = TempCookie;
+                this.m_ConnectionPoint.Advise(TempSinkHelper, out TempSinkHelper.m_dwCookie);
                 TempSinkHelper.m_BasefileHyperlinkEventDelegate = TempDelegate;
                 this.m_aEventSinkHelpers.Add(TempSinkHelper);
             }
@@ -121,9 +119,7 @@ namespace AUTOVUEXLib {
                     this.Init();
                 }
                 _DAutoVueXEvents_SinkHelper TempSinkHelper = new _DAutoVueXEvents_SinkHelper();
-                int TempCookie = 0;
-                this.m_ConnectionPoint.Advise(TempSinkHelper, out TempCookie);
-                TempSinkHelper.m_dwCookie = TempCookie;
+                this.m_ConnectionPoint.Advise(TempSinkHelper, out TempSinkHelper.m_dwCookie);
                 TempSinkHelper.m_CrossProbeEventDelegate = TempDelegate;
                 this.m_aEventSinkHelpers.Add(TempSinkHelper);
             }
@@ -167,9 +163,7 @@ namespace AUTOVUEXLib {
                     this.Init();
                 }
                 _DAutoVueXEvents_SinkHelper TempSinkHelper = new _DAutoVueXEvents_SinkHelper();
-                int TempCookie = 0;
-                this.m_ConnectionPoint.Advise(TempSinkHelper, out TempCookie);
-                TempSinkHelper.m_dwCookie = TempCookie;
+                this.m_ConnectionPoint.Advise(TempSinkHelper, out TempSinkHelper.m_dwCookie);
                 TempSinkHelper.m_OnFileLoadProgressDelegate = TempDelegate;
                 this.m_aEventSinkHelpers.Add(TempSinkHelper);
             }
@@ -212,9 +206,7 @@ namespace AUTOVUEXLib {
                     this.Init();
                 }
                 _DAutoVueXEvents_SinkHelper TempSinkHelper = new _DAutoVueXEvents_SinkHelper();
-                int TempCookie = 0;
-                this.m_ConnectionPoint.Advise(TempSinkHelper, out TempCookie);
-                TempSinkHelper.m_dwCookie = TempCookie;
+                this.m_ConnectionPoint.Advise(TempSinkHelper, out TempSinkHelper.m_dwCookie);
                 TempSinkHelper.m_OnNewDocumentDelegate = TempDelegate;
                 this.m_aEventSinkHelpers.Add(TempSinkHelper);
             }
@@ -258,9 +250,7 @@ namespace AUTOVUEXLib {
                     this.Init();
                 }
                 _DAutoVueXEvents_SinkHelper TempSinkHelper = new _DAutoVueXEvents_SinkHelper();
-                int TempCookie = 0;
-                this.m_ConnectionPoint.Advise(TempSinkHelper, out TempCookie);
-                TempSinkHelper.m_dwCookie = TempCookie;
+                this.m_ConnectionPoint.Advise(TempSinkHelper, out TempSinkHelper.m_dwCookie);
                 TempSinkHelper.m_OnMouseMoveDelegate = TempDelegate;
                 this.m_aEventSinkHelpers.Add(TempSinkHelper);
             }
@@ -302,9 +292,7 @@ namespace AUTOVUEXLib {
                     this.Init();
                 }
                 _DAutoVueXEvents_SinkHelper TempSinkHelper = new _DAutoVueXEvents_SinkHelper();
-                int TempCookie = 0;
-                this.m_ConnectionPoint.Advise(TempSinkHelper, out TempCookie);
-                TempSinkHelper.m_dwCookie = TempCookie;
+                this.m_ConnectionPoint.Advise(TempSinkHelper, out TempSinkHelper.m_dwCookie);
                 TempSinkHelper.m_OnMMButtonDblClkDelegate = TempDelegate;
                 this.m_aEventSinkHelpers.Add(TempSinkHelper);
             }
@@ -346,9 +334,7 @@ namespace AUTOVUEXLib {
                     this.Init();
                 }
                 _DAutoVueXEvents_SinkHelper TempSinkHelper = new _DAutoVueXEvents_SinkHelper();
-                int TempCookie = 0;
-                this.m_ConnectionPoint.Advise(TempSinkHelper, out TempCookie);
-                TempSinkHelper.m_dwCookie = TempCookie;
+                this.m_ConnectionPoint.Advise(TempSinkHelper, out TempSinkHelper.m_dwCookie);
                 TempSinkHelper.m_OnMMButtonUpDelegate = TempDelegate;
                 this.m_aEventSinkHelpers.Add(TempSinkHelper);
             }
@@ -390,9 +376,7 @@ namespace AUTOVUEXLib {
                     this.Init();
                 }
                 _DAutoVueXEvents_SinkHelper TempSinkHelper = new _DAutoVueXEvents_SinkHelper();
-                int TempCookie = 0;
-                this.m_ConnectionPoint.Advise(TempSinkHelper, out TempCookie);
-                TempSinkHelper.m_dwCookie = TempCookie;
+                this.m_ConnectionPoint.Advise(TempSinkHelper, out TempSinkHelper.m_dwCookie);
                 TempSinkHelper.m_OnMMButtonDownDelegate = TempDelegate;
                 this.m_aEventSinkHelpers.Add(TempSinkHelper);
             }
@@ -434,9 +418,7 @@ namespace AUTOVUEXLib {
                     this.Init();
                 }
                 _DAutoVueXEvents_SinkHelper TempSinkHelper = new _DAutoVueXEvents_SinkHelper();
-                int TempCookie = 0;
-                this.m_ConnectionPoint.Advise(TempSinkHelper, out TempCookie);
-                TempSinkHelper.m_dwCookie = TempCookie;
+                this.m_ConnectionPoint.Advise(TempSinkHelper, out TempSinkHelper.m_dwCookie);
                 TempSinkHelper.m_OnRMButtonDblClkDelegate = TempDelegate;
                 this.m_aEventSinkHelpers.Add(TempSinkHelper);
             }
@@ -478,9 +460,7 @@ namespace AUTOVUEXLib {
                     this.Init();
                 }
                 _DAutoVueXEvents_SinkHelper TempSinkHelper = new _DAutoVueXEvents_SinkHelper();
-                int TempCookie = 0;
-                this.m_ConnectionPoint.Advise(TempSinkHelper, out TempCookie);
-                TempSinkHelper.m_dwCookie = TempCookie;
+                this.m_ConnectionPoint.Advise(TempSinkHelper, out TempSinkHelper.m_dwCookie);
                 TempSinkHelper.m_OnRMButtonUpDelegate = TempDelegate;
                 this.m_aEventSinkHelpers.Add(TempSinkHelper);
             }
@@ -522,9 +502,7 @@ namespace AUTOVUEXLib {
                     this.Init();
                 }
                 _DAutoVueXEvents_SinkHelper TempSinkHelper = new _DAutoVueXEvents_SinkHelper();
-                int TempCookie = 0;
-                this.m_ConnectionPoint.Advise(TempSinkHelper, out TempCookie);
-                TempSinkHelper.m_dwCookie = TempCookie;
+                this.m_ConnectionPoint.Advise(TempSinkHelper, out TempSinkHelper.m_dwCookie);
                 TempSinkHelper.m_OnRMButtonDownDelegate = TempDelegate;
                 this.m_aEventSinkHelpers.Add(TempSinkHelper);
             }
@@ -566,9 +544,7 @@ namespace AUTOVUEXLib {
                     this.Init();
                 }
                 _DAutoVueXEvents_SinkHelper TempSinkHelper = new _DAutoVueXEvents_SinkHelper();
-                int TempCookie = 0;
-                this.m_ConnectionPoint.Advise(TempSinkHelper, out TempCookie);
-                TempSinkHelper.m_dwCookie = TempCookie;
+                this.m_ConnectionPoint.Advise(TempSinkHelper, out TempSinkHelper.m_dwCookie);
                 TempSinkHelper.m_OnLMButtonDblClkDelegate = TempDelegate;
                 this.m_aEventSinkHelpers.Add(TempSinkHelper);
             }
@@ -610,9 +586,7 @@ namespace AUTOVUEXLib {
                     this.Init();
                 }
                 _DAutoVueXEvents_SinkHelper TempSinkHelper = new _DAutoVueXEvents_SinkHelper();
-                int TempCookie = 0;
-                this.m_ConnectionPoint.Advise(TempSinkHelper, out TempCookie);
-                TempSinkHelper.m_dwCookie = TempCookie;
+                this.m_ConnectionPoint.Advise(TempSinkHelper, out TempSinkHelper.m_dwCookie);
                 TempSinkHelper.m_OnLMButtonUpDelegate = TempDelegate;
                 this.m_aEventSinkHelpers.Add(TempSinkHelper);
             }
@@ -654,9 +628,7 @@ namespace AUTOVUEXLib {
                     this.Init();
                 }
                 _DAutoVueXEvents_SinkHelper TempSinkHelper = new _DAutoVueXEvents_SinkHelper();
-                int TempCookie = 0;
-                this.m_ConnectionPoint.Advise(TempSinkHelper, out TempCookie);
-                TempSinkHelper.m_dwCookie = TempCookie;
+                this.m_ConnectionPoint.Advise(TempSinkHelper, out TempSinkHelper.m_dwCookie);
                 TempSinkHelper.m_OnLMButtonDownDelegate = TempDelegate;
                 this.m_aEventSinkHelpers.Add(TempSinkHelper);
             }
@@ -699,9 +671,7 @@ namespace AUTOVUEXLib {
                     this.Init();
                 }
                 _DAutoVueXEvents_SinkHelper TempSinkHelper = new _DAutoVueXEvents_SinkHelper();
-                int TempCookie = 0;
-                this.m_ConnectionPoint.Advise(TempSinkHelper, out TempCookie);
-                TempSinkHelper.m_dwCookie = TempCookie;
+                this.m_ConnectionPoint.Advise(TempSinkHelper, out TempSinkHelper.m_dwCookie);
                 TempSinkHelper.m_BookmarkFiredDelegate = TempDelegate;
                 this.m_aEventSinkHelpers.Add(TempSinkHelper);
             }
@@ -743,9 +713,7 @@ namespace AUTOVUEXLib {
                     this.Init();
                 }
                 _DAutoVueXEvents_SinkHelper TempSinkHelper = new _DAutoVueXEvents_SinkHelper();
-                int TempCookie = 0;
-                this.m_ConnectionPoint.Advise(TempSinkHelper, out TempCookie);
-                TempSinkHelper.m_dwCookie = TempCookie;
+                this.m_ConnectionPoint.Advise(TempSinkHelper, out TempSinkHelper.m_dwCookie);
                 TempSinkHelper.m_FlipChangedDelegate = TempDelegate;
                 this.m_aEventSinkHelpers.Add(TempSinkHelper);
             }
@@ -787,9 +755,7 @@ namespace AUTOVUEXLib {
                     this.Init();
                 }
                 _DAutoVueXEvents_SinkHelper TempSinkHelper = new _DAutoVueXEvents_SinkHelper();
-                int TempCookie = 0;
-                this.m_ConnectionPoint.Advise(TempSinkHelper, out TempCookie);
-                TempSinkHelper.m_dwCookie = TempCookie;
+                this.m_ConnectionPoint.Advise(TempSinkHelper, out TempSinkHelper.m_dwCookie);
                 TempSinkHelper.m_RotateChangedDelegate = TempDelegate;
                 this.m_aEventSinkHelpers.Add(TempSinkHelper);
             }
@@ -831,9 +797,7 @@ namespace AUTOVUEXLib {
                     this.Init();
                 }
                 _DAutoVueXEvents_SinkHelper TempSinkHelper = new _DAutoVueXEvents_SinkHelper();
-                int TempCookie = 0;
-                this.m_ConnectionPoint.Advise(TempSinkHelper, out TempCookie);
-                TempSinkHelper.m_dwCookie = TempCookie;
+                this.m_ConnectionPoint.Advise(TempSinkHelper, out TempSinkHelper.m_dwCookie);
                 TempSinkHelper.m_PageChangedDelegate = TempDelegate;
                 this.m_aEventSinkHelpers.Add(TempSinkHelper);
             }
@@ -875,9 +839,7 @@ namespace AUTOVUEXLib {
                     this.Init();
                 }
                 _DAutoVueXEvents_SinkHelper TempSinkHelper = new _DAutoVueXEvents_SinkHelper();
-                int TempCookie = 0;
-                this.m_ConnectionPoint.Advise(TempSinkHelper, out TempCookie);
-                TempSinkHelper.m_dwCookie = TempCookie;
+                this.m_ConnectionPoint.Advise(TempSinkHelper, out TempSinkHelper.m_dwCookie);
                 TempSinkHelper.m_ExtentsChangedDelegate = TempDelegate;
                 this.m_aEventSinkHelpers.Add(TempSinkHelper);
             }
@@ -919,9 +881,7 @@ namespace AUTOVUEXLib {
                     this.Init();
                 }
                 _DAutoVueXEvents_SinkHelper TempSinkHelper = new _DAutoVueXEvents_SinkHelper();
-                int TempCookie = 0;
-                this.m_ConnectionPoint.Advise(TempSinkHelper, out TempCookie);
-                TempSinkHelper.m_dwCookie = TempCookie;
+                this.m_ConnectionPoint.Advise(TempSinkHelper, out TempSinkHelper.m_dwCookie);
                 TempSinkHelper.m_HelpStringDelegate = TempDelegate;
                 this.m_aEventSinkHelpers.Add(TempSinkHelper);
             }
@@ -963,9 +923,7 @@ namespace AUTOVUEXLib {
                     this.Init();
                 }
                 _DAutoVueXEvents_SinkHelper TempSinkHelper = new _DAutoVueXEvents_SinkHelper();
-                int TempCookie = 0;
-                this.m_ConnectionPoint.Advise(TempSinkHelper, out TempCookie);
-                TempSinkHelper.m_dwCookie = TempCookie;
+                this.m_ConnectionPoint.Advise(TempSinkHelper, out TempSinkHelper.m_dwCookie);
                 TempSinkHelper.m_StatusChangedDelegate = TempDelegate;
                 this.m_aEventSinkHelpers.Add(TempSinkHelper);
             }
@@ -1007,9 +965,7 @@ namespace AUTOVUEXLib {
                     this.Init();
                 }
                 _DAutoVueXEvents_SinkHelper TempSinkHelper = new _DAutoVueXEvents_SinkHelper();
-                int TempCookie = 0;
-                this.m_ConnectionPoint.Advise(TempSinkHelper, out TempCookie);
-                TempSinkHelper.m_dwCookie = TempCookie;
+                this.m_ConnectionPoint.Advise(TempSinkHelper, out TempSinkHelper.m_dwCookie);
                 TempSinkHelper.m_ModeChangedDelegate = TempDelegate;
                 this.m_aEventSinkHelpers.Add(TempSinkHelper);
             }
