@@ -54,14 +54,8 @@ namespace OfficeControlLIB
 				//setup our sink
 				IDOfficeCtlEvents_SinkHelper oSink = new IDOfficeCtlEvents_SinkHelper();
 
-				//initialize our cookie
-				int intCookie=0;
-
-				//now call interface to actually add the sink
-				m_ConnectionPoint.Advise(oSink,out intCookie);
-
-				//set our sinks cookie
-				oSink.m_dwCookie = intCookie;
+				//now call interface to actually add the sink, keeping its cookie on the sink
+				m_ConnectionPoint.Advise(oSink,out oSink.m_dwCookie);
 
 				//set our delegate for the sink
 				oSink.m_OnSecSignSetInfoDelegate = fireEventDelegate;
@@ -150,14 +144,8 @@ namespace OfficeControlLIB
 				//setup our sink
 				IDOfficeCtlEvents_SinkHelper oSink = new IDOfficeCtlEvents_SinkHelper();
 
-				//initialize our cookie
-				int intCookie=0;
-
-				//now call interface to actually add the sink
-				m_ConnectionPoint.Advise(oSink,out intCookie);
-
-				//set our sinks cookie
-				oSink.m_dwCookie = intCookie;
+				//now call interface to actually add the sink, keeping its cookie on the sink
+				m_ConnectionPoint.Advise(oSink,out oSink.m_dwCookie);
 
 				//set our delegate for the sink
 				oSink.m_OnPPTSlideShowNextSlideDelegate = fireEventDelegate;
@@ -239,14 +227,8 @@ namespace OfficeControlLIB
 				//setup our sink
 				IDOfficeCtlEvents_SinkHelper oSink = new IDOfficeCtlEvents_SinkHelper();
 
-				//initialize our cookie
-				int intCookie=0;
-
-				//now call interface to actually add the sink
-				m_ConnectionPoint.Advise(oSink,out intCookie);
-
-				//set our sinks cookie
-				oSink.m_dwCookie = intCookie;
+				//now call interface to actually add the sink, keeping its cookie on the sink
+				m_ConnectionPoint.Advise(oSink,out oSink.m_dwCookie);
 
 				//set our delegate for the sink
 				oSink.m_OnPPTSlideShowEndDelegate = fireEventDelegate;
@@ -326,14 +308,8 @@ namespace OfficeControlLIB
 				//setup our sink
 				IDOfficeCtlEvents_SinkHelper oSink = new IDOfficeCtlEvents_SinkHelper();
 
-				//initialize our cookie
-				int intCookie=0;
-
-				//now call interface to actually add the sink
-				m_ConnectionPoint.Advise(oSink,out intCookie);
-
-				//set our sinks cookie
-				oSink.m_dwCookie = intCookie;
+				//now call interface to actually add the sink, keeping its cookie on the sink
+				m_ConnectionPoint.Advise(oSink,out oSink.m_dwCookie);
 
 				//set our delegate for the sink
 				oSink.m_OnPPTSlideShowBeginDelegate = fireEventDelegate;
@@ -413,14 +389,8 @@ namespace OfficeControlLIB
 				//setup our sink
 				IDOfficeCtlEvents_SinkHelper oSink = new IDOfficeCtlEvents_SinkHelper();
 
-				//initialize our cookie
-				int intCookie=0;
-
-				//now call interface to actually add the sink
-				m_ConnectionPoint.Advise(oSink,out intCookie);
-
-				//set our sinks cookie
-				oSink.m_dwCookie = intCookie;
+				//now call interface to actually add the sink, keeping its cookie on the sink
+				m_ConnectionPoint.Advise(oSink,out oSink.m_dwCookie);
 
 				//set our delegate for the sink
 				oSink.m_AfterPublishAsPDFToURLDelegate = fireEventDelegate;
@@ -500,14 +470,8 @@ namespace OfficeControlLIB
 				//setup our sink
 				IDOfficeCtlEvents_SinkHelper oSink = new IDOfficeCtlEvents_SinkHelper();
 
-				//initialize our cookie
-				int intCookie=0;
-
-				//now call interface to actually add the sink
-				m_ConnectionPoint.Advise(oSink,out intCookie);
-
-				//set our sinks cookie
-				oSink.m_dwCookie = intCookie;
+				//now call interface to actually add the sink, keeping its cookie on the sink
+				m_ConnectionPoint.Advise(oSink,out oSink.m_dwCookie);
 
 				//set our delegate for the sink
 				oSink.m_OnBeforeDoSecSignFromEkeyDelegate = fireEventDelegate;
@@ -587,14 +551,8 @@ namespace OfficeControlLIB
 				//setup our sink
 				IDOfficeCtlEvents_SinkHelper oSink = new IDOfficeCtlEvents_SinkHelper();
 
-				//initialize our cookie
-				int intCookie=0;
-
-				//now call interface to actually add the sink
-				m_ConnectionPoint.Advise(oSink,out intCookie);
-
-				//set our sinks cookie
-				oSink.m_dwCookie = intCookie;
+				//now call interface to actually add the sink, keeping its cookie on the sink
+				m_ConnectionPoint.Advise(oSink,out oSink.m_dwCookie);
 
 				//set our delegate for the sink
 				oSink.m_OnBeforeDoSecSignDelegate = fireEventDelegate;
@@ -674,14 +632,8 @@ namespace OfficeControlLIB
 				//setup our sink
 				IDOfficeCtlEvents_SinkHelper oSink = new IDOfficeCtlEvents_SinkHelper();
 
-				//initialize our cookie
-				int intCookie=0;
-
-				//now call interface to actually add the sink
-				m_ConnectionPoint.Advise(oSink,out intCookie);
-
-				//set our sinks cookie
-				oSink.m_dwCookie = intCookie;
+				//now call interface to actually add the sink, keeping its cookie on the sink
+				m_ConnectionPoint.Advise(oSink,out oSink.m_dwCookie);
 
 				//set our delegate for the sink
 				oSink.m_BeforeDocUploadedDelegate = fireEventDelegate;
@@ -760,14 +712,8 @@ namespace OfficeControlLIB
 				//setup our sink
 				IDOfficeCtlEvents_SinkHelper oSink = new IDOfficeCtlEvents_SinkHelper();
 
-				//initialize our cookie
-				int intCookie=0;
-
-				//now call interface to actually add the sink
-				m_ConnectionPoint.Advise(oSink,out intCookie);
-
-				//set our sinks cookie
-				oSink.m_dwCookie = intCookie;
+				//now call interface to actually add the sink, keeping its cookie on the sink
+				m_ConnectionPoint.Advise(oSink,out oSink.m_dwCookie);
 
 				//set our delegate for the sink
 				oSink.m_OnPPTBeforeRightClickDelegate = fireEventDelegate;
@@ -846,14 +792,8 @@ namespace OfficeControlLIB
 				//setup our sink
 				IDOfficeCtlEvents_SinkHelper oSink = new IDOfficeCtlEvents_SinkHelper();
 
-				//initialize our cookie
-				int intCookie=0;
-
-				//now call interface to actually add the sink
-				m_ConnectionPoint.Advise(oSink,out intCookie);
-
-				//set our sinks cookie
-				oSink.m_dwCookie = intCookie;
+				//now call interface to actually add the sink, keeping its cookie on the sink
+				m_ConnectionPoint.Advise(oSink,out oSink.m_dwCookie);
 
 				//set our delegate for the sink
 				oSink.m_OnWordBeforeRightClickDelegate = fireEventDelegate;
@@ -931,14 +871,8 @@ namespace OfficeControlLIB
 				//setup our sink
 				IDOfficeCtlEvents_SinkHelper oSink = new IDOfficeCtlEvents_SinkHelper();
 
-				//initialize our cookie
-				int intCookie=0;
-
-				//now call interface to actually add the sink
-				m_ConnectionPoint.Advise(oSink,out intCookie);
-
-				//set our sinks cookie
-				oSink.m_dwCookie = intCookie;
+				//now call interface to actually add the sink, keeping its cookie on the sink
+				m_ConnectionPoint.Advise(oSink,out oSink.m_dwCookie);
 
 				//set our delegate for the sink
 				oSink.m_OnPrintPrnFromURLEventDelegate = fireEventDelegate;
@@ -1016,14 +950,8 @@ namespace OfficeControlLIB
 				//setup our sink
 				IDOfficeCtlEvents_SinkHelper oSink = new IDOfficeCtlEvents_SinkHelper();
 
-				//initialize our cookie
-				int intCookie=0;
-
-				//now call interface to actually add the sink
-				m_ConnectionPoint.Advise(oSink,out intCookie);
-
-				//set our sinks cookie
-				oSink.m_dwCookie = intCookie;
+				//now call interface to actually add the sink, keeping its cookie on the sink
+				m_ConnectionPoint.Advise(oSink,out oSink.m_dwCookie);
 
 				//set our delegate for the sink
 				oSink.m_OnDocActivatedDelegate = fireEventDelegate;
@@ -1103,14 +1031,8 @@ namespace OfficeControlLIB
 				//setup our sink
 				IDOfficeCtlEvents_SinkHelper oSink = new IDOfficeCtlEvents_SinkHelper();
 
-				//initialize our cookie
-				int intCookie=0;
-
-				//now call interface to actually add the sink
-				m_ConnectionPoint.Advise(oSink,out intCookie);
-
-				//set our sinks cookie
-				oSink.m_dwCookie = intCookie;
+				//now call interface to actually add the sink, keeping its cookie on the sink
+				m_ConnectionPoint.Advise(oSink,out oSink.m_dwCookie);
 
 				//set our delegate for the sink
 				oSink.m_BeforeAddSignDelegate = fireEventDelegate;
@@ -1187,14 +1109,8 @@ namespace OfficeControlLIB
 				//setup our sink
 				IDOfficeCtlEvents_SinkHelper oSink = new IDOfficeCtlEvents_SinkHelper();
 
-				//initialize our cookie
-				int intCookie=0;
-
-				//now call interface to actually add the sink
-				m_ConnectionPoint.Advise(oSink,out intCookie);
-
-				//set our sinks cookie
-				oSink.m_dwCookie = intCookie;
+				//now call interface to actually add the sink, keeping its cookie on the sink
+				m_ConnectionPoint.Advise(oSink,out oSink.m_dwCookie);
 
 				//set our delegate for the sink
 				oSink.m_BeforeOriginalMenuCommandDelegate = fireEventDelegate;
@@ -1272,14 +1188,8 @@ namespace OfficeControlLIB
 				//setup our sink
 				IDOfficeCtlEvents_SinkHelper oSink = new IDOfficeCtlEvents_SinkHelper();
 
-				//initialize our cookie
-				int intCookie=0;
-
-				//now call interface to actually add the sink
-				m_ConnectionPoint.Advise(oSink,out intCookie);
-
-				//set our sinks cookie
-				oSink.m_dwCookie = intCookie;
+				//now call interface to actually add the sink, keeping its cookie on the sink
+				m_ConnectionPoint.Advise(oSink,out oSink.m_dwCookie);
 
 				//set our delegate for the sink
 				oSink.m_AfterOpenFromURLDelegate = fireEventDelegate;
@@ -1356,14 +1266,8 @@ namespace OfficeControlLIB
 				//setup our sink
 				IDOfficeCtlEvents_SinkHelper oSink = new IDOfficeCtlEvents_SinkHelper();
 
-				//initialize our cookie
-				int intCookie=0;
-
-				//now call interface to actually add the sink
-				m_ConnectionPoint.Advise(oSink,out intCookie);
-
-				//set our sinks cookie
-				oSink.m_dwCookie = intCookie;
+				//now call interface to actually add the sink, keeping its cookie on the sink
+				m_ConnectionPoint.Advise(oSink,out oSink.m_dwCookie);
 
 				//set our delegate for the sink
 				oSink.m_OnCustomMenuCmd2Delegate = fireEventDelegate;
@@ -1441,14 +1345,8 @@ namespace OfficeControlLIB
 				//setup our sink
 				IDOfficeCtlEvents_SinkHelper oSink = new IDOfficeCtlEvents_SinkHelper();
 
-				//initialize our cookie
-				int intCookie=0;
-
-				//now call interface to actually add the sink
-				m_ConnectionPoint.Advise(oSink,out intCookie);
-
-				//set our sinks cookie
-				oSink.m_dwCookie = intCookie;
+				//now call interface to actually add the sink, keeping its cookie on the sink
+				m_ConnectionPoint.Advise(oSink,out oSink.m_dwCookie);
 
 				//set our delegate for the sink
 				oSink.m_OnSheetChangeDelegate = fireEventDelegate;
@@ -1525,14 +1423,8 @@ namespace OfficeControlLIB
 				//setup our sink
 				IDOfficeCtlEvents_SinkHelper oSink = new IDOfficeCtlEvents_SinkHelper();
 
-				//initialize our cookie
-				int intCookie=0;
-
-				//now call interface to actually add the sink
-				m_ConnectionPoint.Advise(oSink,out intCookie);
-
-				//set our sinks cookie
-				oSink.m_dwCookie = intCookie;
+				//now call interface to actually add the sink, keeping its cookie on the sink
+				m_ConnectionPoint.Advise(oSink,out oSink.m_dwCookie);
 
 				//set our delegate for the sink
 				oSink.m_OnWordWPSSelChangeDelegate = fireEventDelegate;
@@ -1609,14 +1501,8 @@ namespace OfficeControlLIB
 				//setup our sink
 				IDOfficeCtlEvents_SinkHelper oSink = new IDOfficeCtlEvents_SinkHelper();
 
-				//initialize our cookie
-				int intCookie=0;
-
-				//now call interface to actually add the sink
-				m_ConnectionPoint.Advise(oSink,out intCookie);
-
-				//set our sinks cookie
-				oSink.m_dwCookie = intCookie;
+				//now call interface to actually add the sink, keeping its cookie on the sink
+				m_ConnectionPoint.Advise(oSink,out oSink.m_dwCookie);
 
 				//set our delegate for the sink
 				oSink.m_OnSheetBeforeRightClickDelegate = fireEventDelegate;
@@ -1694,14 +1580,8 @@ namespace OfficeControlLIB
 				//setup our sink
 				IDOfficeCtlEvents_SinkHelper oSink = new IDOfficeCtlEvents_SinkHelper();
 
-				//initialize our cookie
-				int intCookie=0;
-
-				//now call interface to actually add the sink
-				m_ConnectionPoint.Advise(oSink,out intCookie);
-
-				//set our sinks cookie
-				oSink.m_dwCookie = intCookie;
+				//now call interface to actually add the sink, keeping its cookie on the sink
+				m_ConnectionPoint.Advise(oSink,out oSink.m_dwCookie);
 
 				//set our delegate for the sink
 				oSink.m_OnSheetBeforeDoubleClickDelegate = fireEventDelegate;
@@ -1779,14 +1659,8 @@ namespace OfficeControlLIB
 				//setup our sink
 				IDOfficeCtlEvents_SinkHelper oSink = new IDOfficeCtlEvents_SinkHelper();
 
-				//initialize our cookie
-				int intCookie=0;
-
-				//now call interface to actually add the sink
-				m_ConnectionPoint.Advise(oSink,out intCookie);
-
-				//set our sinks cookie
-				oSink.m_dwCookie = intCookie;
+				//now call interface to actually add the sink, keeping its cookie on the sink
+				m_ConnectionPoint.Advise(oSink,out oSink.m_dwCookie);
 
 				//set our delegate for the sink
 				oSink.m_OnSheetSelectionChangeDelegate = fireEventDelegate;
@@ -1864,14 +1738,8 @@ namespace OfficeControlLIB
 				//setup our sink
 				IDOfficeCtlEvents_SinkHelper oSink = new IDOfficeCtlEvents_SinkHelper();
 
-				//initialize our cookie
-				int intCookie=0;
-
-				//now call interface to actually add the sink
-				m_ConnectionPoint.Advise(oSink,out intCookie);
-
-				//set our sinks cookie
-				oSink.m_dwCookie = intCookie;
+				//now call interface to actually add the sink, keeping its cookie on the sink
+				m_ConnectionPoint.Advise(oSink,out oSink.m_dwCookie);
 
 				//set our delegate for the sink
 				oSink.m_OnSignSelectDelegate = fireEventDelegate;
@@ -1949,14 +1817,8 @@ namespace OfficeControlLIB
 				//setup our sink
 				IDOfficeCtlEvents_SinkHelper oSink = new IDOfficeCtlEvents_SinkHelper();
 
-				//initialize our cookie
-				int intCookie=0;
-
-				//now call interface to actually add the sink
-				m_ConnectionPoint.Advise(oSink,out intCookie);
-
-				//set our sinks cookie
-				oSink.m_dwCookie = intCookie;
+				//now call interface to actually add the sink, keeping its cookie on the sink
+				m_ConnectionPoint.Advise(oSink,out oSink.m_dwCookie);
 
 				//set our delegate for the sink
 				oSink.m_AfterCheckSignDelegate = fireEventDelegate;
@@ -2034,14 +1896,8 @@ namespace OfficeControlLIB
 				//setup our sink
 				IDOfficeCtlEvents_SinkHelper oSink = new IDOfficeCtlEvents_SinkHelper();
 
-				//initialize our cookie
-				int intCookie=0;
-
-				//now call interface to actually add the sink
-				m_ConnectionPoint.Advise(oSink,out intCookie);
-
-				//set our sinks cookie
-				oSink.m_dwCookie = intCookie;
+				//now call interface to actually add the sink, keeping its cookie on the sink
+				m_ConnectionPoint.Advise(oSink,out oSink.m_dwCookie);
 
 				//set our delegate for the sink
 				oSink.m_AfterHandSignOrDrawDelegate = fireEventDelegate;
@@ -2118,14 +1974,8 @@ namespace OfficeControlLIB
 				//setup our sink
 				IDOfficeCtlEvents_SinkHelper oSink = new IDOfficeCtlEvents_SinkHelper();
 
-				//initialize our cookie
-				int intCookie=0;
-
-				//now call interface to actually add the sink
-				m_ConnectionPoint.Advise(oSink,out intCookie);
-
-				//set our sinks cookie
-				oSink.m_dwCookie = intCookie;
+				//now call interface to actually add the sink, keeping its cookie on the sink
+				m_ConnectionPoint.Advise(oSink,out oSink.m_dwCookie);
 
 				//set our delegate for the sink
 				oSink.m_OnCustomFileMenuCmdDelegate = fireEventDelegate;
@@ -2203,14 +2053,8 @@ namespace OfficeControlLIB
 				//setup our sink
 				IDOfficeCtlEvents_SinkHelper oSink = new IDOfficeCtlEvents_SinkHelper();
 
-				//initialize our cookie
-				int intCookie=0;
-
-				//now call interface to actually add the sink
-				m_ConnectionPoint.Advise(oSink,out intCookie);
-
-				//set our sinks cookie
-				oSink.m_dwCookie = intCookie;
+				//now call interface to actually add the sink, keeping its cookie on the sink
+				m_ConnectionPoint.Advise(oSink,out oSink.m_dwCookie);
 
 				//set our delegate for the sink
 				oSink.m_OnCustomMenuCmdDelegate = fireEventDelegate;
@@ -2288,14 +2132,8 @@ namespace OfficeControlLIB
 				//setup our sink
 				IDOfficeCtlEvents_SinkHelper oSink = new IDOfficeCtlEvents_SinkHelper();
 
-				//initialize our cookie
-				int intCookie=0;
-
-				//now call interface to actually add the sink
-				m_ConnectionPoint.Advise(oSink,out intCookie);
-
-				//set our sinks cookie
-				oSink.m_dwCookie = intCookie;
+				//now call interface to actually add the sink, keeping its cookie on the sink
+				m_ConnectionPoint.Advise(oSink,out oSink.m_dwCookie);
 
 				//set our delegate for the sink
 				oSink.m_OnWebExecuteFinishedDelegate = fireEventDelegate;
@@ -2372,14 +2210,8 @@ namespace OfficeControlLIB
 				//setup our sink
 				IDOfficeCtlEvents_SinkHelper oSink = new IDOfficeCtlEvents_SinkHelper();
 
-				//initialize our cookie
-				int intCookie=0;
-
-				//now call interface to actually add the sink
-				m_ConnectionPoint.Advise(oSink,out intCookie);
-
-				//set our sinks cookie
-				oSink.m_dwCookie = intCookie;
+				//now call interface to actually add the sink, keeping its cookie on the sink
+				m_ConnectionPoint.Advise(oSink,out oSink.m_dwCookie);
 
 				//set our delegate for the sink
 				oSink.m_OnWebGetFinishedDelegate = fireEventDelegate;
@@ -2456,14 +2288,8 @@ namespace OfficeControlLIB
 				//setup our sink
 				IDOfficeCtlEvents_SinkHelper oSink = new IDOfficeCtlEvents_SinkHelper();
 
-				//initialize our cookie
-				int intCookie=0;
-
-				//now call interface to actually add the sink
-				m_ConnectionPoint.Advise(oSink,out intCookie);
-
-				//set our sinks cookie
-				oSink.m_dwCookie = intCookie;
+				//now call interface to actually add the sink, keeping its cookie on the sink
+				m_ConnectionPoint.Advise(oSink,out oSink.m_dwCookie);
 
 				//set our delegate for the sink
 				oSink.m_OnStatusChangeDelegate = fireEventDelegate;
@@ -2540,14 +2366,8 @@ namespace OfficeControlLIB
 				//setup our sink
 				IDOfficeCtlEvents_SinkHelper oSink = new IDOfficeCtlEvents_SinkHelper();
 
-				//initialize our cookie
-				int intCookie=0;
-
-				//now call interface to actually add the sink
-				m_ConnectionPoint.Advise(oSink,out intCookie);
-
-				//set our sinks cookie
-				oSink.m_dwCookie = intCookie;
+				//now call interface to actually add the sink, keeping its cookie on the sink
+				m_ConnectionPoint.Advise(oSink,out oSink.m_dwCookie);
 
 				//set our delegate for the sink
 				oSink.m_AfterPreviewClosedDelegate = fireEventDelegate;
@@ -2624,14 +2444,8 @@ namespace OfficeControlLIB
 				//setup our sink
 				IDOfficeCtlEvents_SinkHelper oSink = new IDOfficeCtlEvents_SinkHelper();
 
-				//initialize our cookie
-				int intCookie=0;
-
-				//now call interface to actually add the sink
-				m_ConnectionPoint.Advise(oSink,out intCookie);
-
-				//set our sinks cookie
-				oSink.m_dwCookie = intCookie;
+				//now call interface to actually add the sink, keeping its cookie on the sink
+				m_ConnectionPoint.Advise(oSink,out oSink.m_dwCookie);
 
 				//set our delegate for the sink
 				oSink.m_OnDocumentClosedDelegate = fireEventDelegate;
@@ -2708,14 +2522,8 @@ namespace OfficeControlLIB
 				//setup our sink
 				IDOfficeCtlEvents_SinkHelper oSink = new IDOfficeCtlEvents_SinkHelper();
 
-				//initialize our cookie
-				int intCookie=0;
-
-				//now call interface to actually add the sink
-				m_ConnectionPoint.Advise(oSink,out intCookie);
-
-				//set our sinks cookie
-				oSink.m_dwCookie = intCookie;
+				//now call interface to actually add the sink, keeping its cookie on the sink
+				m_ConnectionPoint.Advise(oSink,out oSink.m_dwCookie);
 
 				//set our delegate for the sink
 				oSink.m_OnDocumentOpenedDelegate = fireEventDelegate;
@@ -2792,14 +2600,8 @@ namespace OfficeControlLIB
 				//setup our sink
 				IDOfficeCtlEvents_SinkHelper oSink = new IDOfficeCtlEvents_SinkHelper();
 
-				//initialize our cookie
-				int intCookie=0;
-
-				//now call interface to actually add the sink
-				m_ConnectionPoint.Advise(oSink,out intCookie);
-
-				//set our sinks cookie
-				oSink.m_dwCookie = intCookie;
+				//now call interface to actually add the sink, keeping its cookie on the sink
+				m_ConnectionPoint.Advise(oSink,out oSink.m_dwCookie);
 
 				//set our delegate for the sink
 				oSink.m_OnFileCommandDelegate = fireEventDelegate;
