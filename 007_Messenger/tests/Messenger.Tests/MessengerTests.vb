@@ -1,6 +1,6 @@
 Imports Messenger
 
-''' <summary>Issue 5's jobs, each through the program's own forms, then the rules they rest on.</summary>
+''' <summary>Login, the lists, the settings and the tray, each through the program's own forms, then the rules they rest on.</summary>
 Public Class MessengerTests
 
     Public Sub New()

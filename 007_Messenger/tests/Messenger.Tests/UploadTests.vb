@@ -3,7 +3,7 @@ Imports System.Threading
 Imports Messenger
 
 ''' <summary>
-''' Issue 6's jobs: the reminder and the folder upload that frmMain's timer runs, the folder tasks
+''' The reminder and the folder upload that frmMain's timer runs, the folder tasks
 ''' of the tray menu with their category tree, the numbering rules. The example folders C01
 ''' (database), C02 (share folder /tmp/messenger-share) and C03 (the FTP server of .ci/start-ftp).
 ''' </summary>
