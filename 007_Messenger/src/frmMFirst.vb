@@ -245,7 +245,7 @@ Top:
                 End If
             Else
                 ShowMsgEIN("无法连接服务器，可能网络配置不对，请重新配置。")
-                Dim frmSet As New frmSeldetiaServer
+                Dim frmSet As New frmServerSetup
                 frmSet.ShowDialog()
                 If frmSet.DialogResult = Windows.Forms.DialogResult.OK Then
                     frmSet.Dispose()
@@ -287,7 +287,7 @@ Top:
 
     Private Sub cmdSet_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSet.Click
         On Error Resume Next
-        Dim frmSet As New frmSeldetiaServer
+        Dim frmSet As New frmServerSetup
         frmSet.ShowDialog()
         frmSet.Dispose()
     End Sub

@@ -104,7 +104,7 @@ Public Class frmMreload
                 gMySmtpCheck = CInt(dr("E04"))
             Catch
                 ShowMsgEIN("无法连接服务器，可能网络配置不对，请重新配置。")
-                Dim myfrm2 As New frmSeldetiaServer
+                Dim myfrm2 As New frmServerSetup
                 myfrm2.ShowDialog()
                 If myfrm2.DialogResult = Windows.Forms.DialogResult.OK Then
                     myfrm2.Dispose()
@@ -137,7 +137,7 @@ Public Class frmMreload
     End Sub
 
     Private Sub cmdSet_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSet.Click
-        Dim myfrm2 As New frmSeldetiaServer
+        Dim myfrm2 As New frmServerSetup
         myfrm2.ShowDialog()
         myfrm2.Dispose()
     End Sub

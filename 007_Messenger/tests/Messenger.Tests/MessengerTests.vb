@@ -89,7 +89,7 @@ Public Class MessengerTests
         Reset("UPDATE tzMsetsystem SET F01='zhang',F02='123',F03='',F04='bad'")
         Dim act As Action(Of Form) =
             Sub(f As Form)
-                Assert.IsType(Of frmSeldetiaServer)(f)
+                Assert.IsType(Of frmServerSetup)(f)
                 Ctl(Of Button)(f, "cmdOK").PerformClick()
                 Ctl(Of TextBox)(f, "T1").Text = "msguser"
                 Ctl(Of TextBox)(f, "T2").Text = "msgpass"

@@ -1,9 +1,9 @@
-Partial Class frmSeldetiaServer
+Partial Class frmServerSetup
     Inherits System.Windows.Forms.Form
 
 #Region "Windows Form Designer generated code "
     <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
-		Dim resources As System.Resources.ResourceManager = New System.Resources.ResourceManager(GetType(frmSeldetiaServer))
+		Dim resources As System.Resources.ResourceManager = New System.Resources.ResourceManager(GetType(frmServerSetup))
 		Me.cmdClose = New System.Windows.Forms.Button
 		Me.cmdOK = New System.Windows.Forms.Button
 		Me.T1 = New System.Windows.Forms.TextBox
@@ -236,7 +236,7 @@ Partial Class frmSeldetiaServer
 		Me.btTest.TabIndex = 4
 		Me.btTest.Text = "测试连接"
 		'
-		'frmSeldetiaServer
+		'frmServerSetup
 		'
 		Me.AutoScaleBaseSize = New System.Drawing.Size(6, 14)
 		Me.ClientSize = New System.Drawing.Size(402, 287)
@@ -258,7 +258,7 @@ Partial Class frmSeldetiaServer
 		Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
 		Me.MaximizeBox = False
 		Me.MinimizeBox = False
-		Me.Name = "frmSeldetiaServer"
+		Me.Name = "frmServerSetup"
 		Me.ShowInTaskbar = False
 		Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
 		Me.Text = "网络配置"

@@ -1,4 +1,4 @@
-Partial Public Class frmSeldetiaServer
+Partial Public Class frmServerSetup
     Inherits System.Windows.Forms.Form
 
 
@@ -12,7 +12,7 @@ Partial Public Class frmSeldetiaServer
         InitializeComponent()
     End Sub
 
-    Private Sub frmSeldetiaServer_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmServerSetup_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Any failing statement in Load is skipped and the remaining ones still run.
         On Error Resume Next
         '加载窗体时被执行
