@@ -792,21 +792,21 @@ Public Class frmMain
 
 				End If
 			ElseIf strSaveType = "2" Then
-				Dim strQQ As String = ""
-				strQQ = ReadDataOne(gstrConnSQL, "select F17 from tzFolder where FID='" & SqlText(strFLi) & "'") & ""
+				Dim strShare As String = ""
+				strShare = ReadDataOne(gstrConnSQL, "select F17 from tzFolder where FID='" & SqlText(strFLi) & "'") & ""
 
 				' With no F17 path nothing is moved and the file stays in the watched folder, and
 				' True is still returned.
-				If Microsoft.VisualBasic.Len(strQQ) > 0 Then
+				If Microsoft.VisualBasic.Len(strShare) > 0 Then
 					' Normalises the share path so the joined target has one separator, e.g.
 					' "//srv/docs/" becomes "\\srv\docs".
-					strQQ = strQQ.Replace("/", "\")
+					strShare = strShare.Replace("/", "\")
 
-					If Microsoft.VisualBasic.Right(strQQ, 1) = "\" Then
-						strQQ = Microsoft.VisualBasic.Left(strQQ, Len(strQQ) - 1)
+					If Microsoft.VisualBasic.Right(strShare, 1) = "\" Then
+						strShare = Microsoft.VisualBasic.Left(strShare, Len(strShare) - 1)
 					End If
 
-					Dim strFN As String = strQQ & "\" & strFileN
+					Dim strFN As String = strShare & "\" & strFileN
 					' File.Move throws when the target exists, so the older copy is removed first
 					' and the newer file takes its place.
 					If System.IO.File.Exists(strFN) Then
@@ -827,24 +827,24 @@ Public Class frmMain
 			ElseIf strSaveType = "1" Then
 				'远程上传
 
-				Dim strM, strIP, strU, strPwd As String
+				Dim strPwd, strIP, strPort, strUser As String
 				Dim dsF As New DataSet
 				Dim drf As DataRow
-				Dim strPath, strq, strFolder As String
+				Dim strsql, strFtpID, strFolder As String
 
 				'写入FTP服务器
-				strq = ReadDataOne(gstrConnSQL, "select F22 from tzFolder where FID='" & SqlText(strFLi) & "'")
+				strFtpID = ReadDataOne(gstrConnSQL, "select F22 from tzFolder where FID='" & SqlText(strFLi) & "'")
 				strFolder = ReadDataOne(gstrConnSQL, "select F15 from tzFolder where FID='" & SqlText(strFLi) & "'")
 				dsF = New DataSet
 
-				strPath = "select * from tzMftp where FID='" & SqlText(CType(strq, String)) & "'"
-				dsF = GetDataFromDB(gstrConnSQL, strPath)
+				strsql = "select * from tzMftp where FID='" & SqlText(CType(strFtpID, String)) & "'"
+				dsF = GetDataFromDB(gstrConnSQL, strsql)
 				If dsF.Tables(0).Rows.Count > 0 Then
 					drf = dsF.Tables(0).Rows(0)
 					strIP = drf("F01") & ""
-					strU = drf("F02") & ""
-					strPwd = drf("F03") & ""
-					strM = drf("F04") & ""
+					strPort = drf("F02") & ""
+					strUser = drf("F03") & ""
+					strPwd = drf("F04") & ""
 				End If
 				Dim strPFile As String
 				If Microsoft.VisualBasic.Len(strFolder) > 0 Then
@@ -854,7 +854,7 @@ Public Class frmMain
 				End If
 
 				'上传
-				If gUpFile(strIP, CType(strU, Integer), strPwd, strM, fileName, strPFile) = False Then
+				If gUpFile(strIP, CType(strPort, Integer), strUser, strPwd, fileName, strPFile) = False Then
 					Return False
 				End If
 
@@ -934,17 +934,17 @@ Public Class frmMain
 
                 End If
             ElseIf strSaveType = "2" Then
-                Dim strQQ As String = ""
-                strQQ = ReadDataOne(gstrConnSQL, "select F17 from tzFolder where FID='" & SqlText(strFLi) & "'") & ""
+                Dim strShare As String = ""
+                strShare = ReadDataOne(gstrConnSQL, "select F17 from tzFolder where FID='" & SqlText(strFLi) & "'") & ""
 
-                If Microsoft.VisualBasic.Len(strQQ) > 0 Then
-                    strQQ = strQQ.Replace("/", "\")
+                If Microsoft.VisualBasic.Len(strShare) > 0 Then
+                    strShare = strShare.Replace("/", "\")
 
-                    If Microsoft.VisualBasic.Right(strQQ, 1) = "\" Then
-                        strQQ = Microsoft.VisualBasic.Left(strQQ, Len(strQQ) - 1)
+                    If Microsoft.VisualBasic.Right(strShare, 1) = "\" Then
+                        strShare = Microsoft.VisualBasic.Left(strShare, Len(strShare) - 1)
                     End If
 
-                    Dim strFN As String = strQQ & "\" & strFileN
+                    Dim strFN As String = strShare & "\" & strFileN
                     If System.IO.File.Exists(strFN) Then
                         System.IO.File.Delete(strFN)
                     End If
@@ -957,24 +957,24 @@ Public Class frmMain
             ElseIf strSaveType = "1" Then
                 '远程上传
 
-                Dim strM, strIP, strU, strPwd As String
+                Dim strPwd, strIP, strPort, strUser As String
                 Dim dsF As New DataSet
                 Dim drf As DataRow
-                Dim strPath, strq, strFolder As String
+                Dim strsql, strFtpID, strFolder As String
 
                 '写入FTP服务器
-                strq = ReadDataOne(gstrConnSQL, "select F22 from tzFolder where FID='" & SqlText(strFLi) & "'")
+                strFtpID = ReadDataOne(gstrConnSQL, "select F22 from tzFolder where FID='" & SqlText(strFLi) & "'")
                 strFolder = ReadDataOne(gstrConnSQL, "select F15 from tzFolder where FID='" & SqlText(strFLi) & "'")
                 dsF = New DataSet
 
-                strPath = "select * from tzMftp where FID='" & SqlText(CType(strq, String)) & "'"
-                dsF = GetDataFromDB(gstrConnSQL, strPath)
+                strsql = "select * from tzMftp where FID='" & SqlText(CType(strFtpID, String)) & "'"
+                dsF = GetDataFromDB(gstrConnSQL, strsql)
                 If dsF.Tables(0).Rows.Count > 0 Then
                     drf = dsF.Tables(0).Rows(0)
                     strIP = drf("F01") & ""
-                    strU = drf("F02") & ""
-                    strPwd = drf("F03") & ""
-                    strM = drf("F04") & ""
+                    strPort = drf("F02") & ""
+                    strUser = drf("F03") & ""
+                    strPwd = drf("F04") & ""
                 End If
 
                 Dim strPFile As String
@@ -985,9 +985,9 @@ Public Class frmMain
                 End If
 
                 '删除同名的文件
-                Call gDelFTPFile(strIP, CType(strU, Integer), strPwd, strM, strPFile)
+                Call gDelFTPFile(strIP, CType(strPort, Integer), strUser, strPwd, strPFile)
                 '上传
-                If gUpFile(strIP, CType(strU, Integer), strPwd, strM, fileName, strPFile) = False Then
+                If gUpFile(strIP, CType(strPort, Integer), strUser, strPwd, fileName, strPFile) = False Then
                     Return False
                 End If
 
