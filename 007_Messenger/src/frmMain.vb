@@ -837,7 +837,7 @@ Public Class frmMain
 				strFolder = ReadDataOne(gstrConnSQL, "select F15 from tzFolder where FID='" & SqlText(strFLi) & "'")
 				dsF = New DataSet
 
-				strsql = "select * from tzMftp where FID='" & SqlText(CType(strFtpID, String)) & "'"
+				strsql = "select * from tzMftp where FID='" & SqlText(strFtpID) & "'"
 				dsF = GetDataFromDB(gstrConnSQL, strsql)
 				If dsF.Tables(0).Rows.Count > 0 Then
 					drf = dsF.Tables(0).Rows(0)
@@ -967,7 +967,7 @@ Public Class frmMain
                 strFolder = ReadDataOne(gstrConnSQL, "select F15 from tzFolder where FID='" & SqlText(strFLi) & "'")
                 dsF = New DataSet
 
-                strsql = "select * from tzMftp where FID='" & SqlText(CType(strFtpID, String)) & "'"
+                strsql = "select * from tzMftp where FID='" & SqlText(strFtpID) & "'"
                 dsF = GetDataFromDB(gstrConnSQL, strsql)
                 If dsF.Tables(0).Rows.Count > 0 Then
                     drf = dsF.Tables(0).Rows(0)
@@ -1107,7 +1107,7 @@ Public Class frmMain
 
                 ' The placeholder is replaced only when it is written exactly as "$GETID(" & iLen
                 ' & ")".
-                strY = Microsoft.VisualBasic.Replace(strY, "$GETID(" & CType(iLen, String) & ")", CType(strfT, String))
+                strY = Microsoft.VisualBasic.Replace(strY, "$GETID(" & iLen & ")", strfT)
 
             End If
         Else
