@@ -322,9 +322,7 @@ Public Class frmMain
 		m_Connection = New OleDb.OleDbConnection()
 
 		m_Connection.ConnectionString = gstrConnSQL
-		Dim m_SQL As String = msqlstr
-
-		m_Command = New OleDb.OleDbCommand(m_SQL, m_Connection)
+		m_Command = New OleDb.OleDbCommand(msqlstr, m_Connection)
 		'打开循环
 		m_Connection.Open()
 
@@ -558,7 +556,6 @@ Public Class frmMain
 	'显示弹出画面
 	Public Sub ShowLoadAlert(ByVal frm As System.Windows.Forms.Form, ByVal strs As String, ByVal strw As String, ByVal isShowLnk As Boolean)
         On Error Resume Next
-        Dim frmA As New AlertCustom
         ' The alert text is handed over through AlertCustom's shared fields, which are set before
         ' the balloon instance is created below.
         AlertCustom.mShort = strs
