@@ -214,7 +214,7 @@ Public Class frmMain
 
         Dim lCount As Long, i As Integer
         Dim intClos As Integer
-        Dim strSizeInfo As String
+        Dim strField As String
 
         Dim m_DataReader As OleDb.OleDbDataReader
         Dim m_Connection As OleDb.OleDbConnection
@@ -278,26 +278,26 @@ Public Class frmMain
 			.Column(4).UserSortIndicator = FlexCell.Grid.SortIndicatorEnum.flexSortKeyUp
 
 			For i = 0 To intClos - 1
-				strSizeInfo = ds.Tables(0).Columns(i).Caption
+				strField = ds.Tables(0).Columns(i).Caption
 				' The Tag keeps the raw field name, so Grid1_DoubleClick can find the ID column
 				' even after the header text is replaced below.
-				.Cell(0, i + 1).Tag = strSizeInfo
+				.Cell(0, i + 1).Tag = strField
 
-				If strSizeInfo = "ID" Then
+				If strField = "ID" Then
 					.Column(i + 1).Width = 0
 					.Column(i + 1).Locked = True
 				Else
-					If UCase(strSizeInfo) = "LEUSER" Then
+					If UCase(strField) = "LEUSER" Then
 						.Column(i + 1).Width = 26
 						.Column(i + 1).Locked = True
 						.Cell(0, i + 1).Text = "!"
-					ElseIf UCase(strSizeInfo) = "LETIME" Then
+					ElseIf UCase(strField) = "LETIME" Then
 						.Column(i + 1).Width = 0
 					Else
 						' tzMtablej supplies the caption (F11) and the width (F20). The first
 						' character of F16 sets the cell type: 6 is a drop list, 7 a check box.
 						' Fields not listed there show their raw name.
-						strT = "SELECT F11,F16,F20 FROM tzMtablej WHERE F01='" & SqlText(Tname) & "' AND F02='" & SqlText(strSizeInfo) & "'"
+						strT = "SELECT F11,F16,F20 FROM tzMtablej WHERE F01='" & SqlText(Tname) & "' AND F02='" & SqlText(strField) & "'"
 
 						If GetDataFromDB(gstrConnSQL, strT).Tables(0).Rows.Count > 0 Then
 							dr = GetDataFromDB(gstrConnSQL, strT).Tables(0).Rows(0)
@@ -311,7 +311,7 @@ Public Class frmMain
 							End If
 							.Column(i + 1).Width = dr("F20")
 						Else
-							.Cell(0, i + 1).Text = strSizeInfo
+							.Cell(0, i + 1).Text = strField
 						End If
 					End If
 				End If
@@ -487,8 +487,8 @@ Public Class frmMain
     End Function
     Private Sub setDotBEndable(ByVal strN As String, ByVal bVal As Boolean)
         ' strN must be a name created in CreateToolbar, since GetItem finds items by that name.
-        Dim tb3 As DevComponents.DotNetBar.BaseItem = DotNetBarManager1.GetItem(strN)
-        tb3.Enabled = bVal
+        Dim item As DevComponents.DotNetBar.BaseItem = DotNetBarManager1.GetItem(strN)
+        item.Enabled = bVal
     End Sub
     Private Sub InternetUpdates(ByVal sender As Object, ByVal e As System.EventArgs)
     End Sub
