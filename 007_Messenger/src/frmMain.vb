@@ -674,8 +674,8 @@ Public Class frmMain
 		timer1.Enabled = False
 		misStart = True
 
-		Dim strFName, strFLPath, strFLType, strFLid As String
-		Dim FLevel, FType As Integer
+		Dim strFLi, strFLPath, strFLType, strFileType As String
+		Dim FMaxSize, FMinSize As Integer
 
 		' filetrack is read from the Access connection, while the file records go to the SQL
 		' connection.
@@ -687,12 +687,12 @@ Public Class frmMain
 				' Only some fields are passed on. F04 becomes the tzFolder FID for later lookups.
 				' The first character of F13 selects the storage mode, and an empty F13 counts as
 				' "0". F02 is passed as the extension filter.
-				strFLid = dr("F02").ToString ''文件的唯一标识
+				strFileType = dr("F02").ToString
 				strFLPath = dr("F03").ToString
-				strFName = dr("F04").ToString
-				FType = dr("F06") ''1:ftp;0:access数据库;2:文档服务器 
-				FLevel = dr("F07")
-				strFLType = dr("F13").ToString
+				strFLi = dr("F04").ToString
+				FMinSize = dr("F06")
+				FMaxSize = dr("F07")
+				strFLType = dr("F13").ToString ''1:ftp;0:access数据库;2:文档服务器
 
 				If Microsoft.VisualBasic.Len(strFLType) = 0 Then
 
@@ -717,12 +717,12 @@ Public Class frmMain
 						' the existing storage key, and no new record is made.
 						If ReadDataCount(gstrConnSQL, "select ID from tzFile where F02='" & SqlText(strFilz) & "'") = 0 Then
 							''随意写入文件
-							WriteFile(fileName, strFName, Microsoft.VisualBasic.Left(strFLType, 1), strFLid)
+							WriteFile(fileName, strFLi, Microsoft.VisualBasic.Left(strFLType, 1), strFileType)
 						Else
 							strFilz2 = ReadDataOne(gstrConnSQL, "select F13 from tzFile where F02='" & SqlText(strFilz) & "'")
 
 							'存入数据库
-							UpdateFile(fileName, strFilz2, strFName, Microsoft.VisualBasic.Left(strFLType, 1), strFLid)
+							UpdateFile(fileName, strFilz2, strFLi, Microsoft.VisualBasic.Left(strFLType, 1), strFileType)
 
 						End If
 					Next
