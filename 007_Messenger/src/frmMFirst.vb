@@ -19,13 +19,13 @@ Public Class frmMFirst
         mintLogin = 0
         gintOEMid = 0
 
-        Dim mPic As String
+        Dim strWelcome As String
         Dim MyRowGet As DataRow
         Dim strSQL As String
 
         Select Case gintOEMid
             Case 0
-                mPic = "欢迎登录天纵消息通知系统"
+                strWelcome = "欢迎登录天纵消息通知系统"
                 gstrAppCopyRight = "BelroLia (C) 2009 All Rights Reserved"
                 gBelroLiaTel = "(86)000-1000001"
                 gBelroLiaFax = "(86)000-1000002"
@@ -35,7 +35,7 @@ Public Class frmMFirst
                 gstrAppVer = "V3.0.0"
                 gstrAppCompanyName = "天纵国际软件"
             Case 1
-                mPic = "欢迎登录消息通知系统"
+                strWelcome = "欢迎登录消息通知系统"
                 gstrAppCopyRight = "Picture Document Archives System"
                 gBelroLiaTel = "(86)000-1000001"
                 gBelroLiaFax = "(86)000-1000002"
@@ -45,7 +45,7 @@ Public Class frmMFirst
                 gstrAppVer = "V3.0.0"
                 gstrAppCompanyName = "天纵国际软件"
             Case 2
-                mPic = "欢迎登录维通消息通知系统"
+                strWelcome = "欢迎登录维通消息通知系统"
                 gstrAppCopyRight = "ElvoVan 2009 PDM System"
                 gBelroLiaTel = "(86)000-2000001"
                 gBelroLiaFax = "(86)000-2000002"
@@ -55,7 +55,7 @@ Public Class frmMFirst
                 gstrAppVer = "V3.0.0"
                 gstrAppCompanyName = "维通国际软件"
             Case 3
-                mPic = "欢迎登录安信达消息通知系统"
+                strWelcome = "欢迎登录安信达消息通知系统"
                 gstrAppCopyRight = "BrinoRex 2009 PDM System"
                 gBelroLiaTel = "(86)000-3000001"
                 gBelroLiaFax = "(86)000-3000002"
@@ -66,7 +66,7 @@ Public Class frmMFirst
                 gstrAppCompanyName = "安信达国际软件"
         End Select
 
-        Lh1.Text = mPic
+        Lh1.Text = strWelcome
         Lh2.Text = gstrAppCopyRight
 
         gstrConnACESS = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" + Application.StartupPath + "\data\DBBasic.mdb;Jet OLEDB:Database Password=YOUR_DB_PASSWORD"
