@@ -142,48 +142,48 @@ Public Class frmMFirst
             Exit Sub
         End If
 
-        If Len(gMyFileOlder) = 0 Then
-            gMyFileOlder = "C:\BelroLiaFiles"
+        If Len(gMyFileFolder) = 0 Then
+            gMyFileFolder = "C:\BelroLiaFiles"
         End If
 
-        If System.IO.Directory.Exists(gMyFileOlder) = False Then
-            System.IO.Directory.CreateDirectory(gMyFileOlder)
+        If System.IO.Directory.Exists(gMyFileFolder) = False Then
+            System.IO.Directory.CreateDirectory(gMyFileFolder)
         End If
 
         Dim strPath As String
 
-        strPath = gMyFileOlder & "\MailBoxes"
+        strPath = gMyFileFolder & "\MailBoxes"
         If Not System.IO.Directory.Exists(strPath) Then
             System.IO.Directory.CreateDirectory(strPath)
         End If
 
-        strPath = gMyFileOlder & "\MailBoxes\Favorite"
+        strPath = gMyFileFolder & "\MailBoxes\Favorite"
         If Not System.IO.Directory.Exists(strPath) Then
             System.IO.Directory.CreateDirectory(strPath)
         End If
 
-        strPath = gMyFileOlder & "\MailBoxes\InBox"
+        strPath = gMyFileFolder & "\MailBoxes\InBox"
         If Not System.IO.Directory.Exists(strPath) Then
             System.IO.Directory.CreateDirectory(strPath)
         End If
 
-        strPath = gMyFileOlder & "\MailBoxes\OutBox"
+        strPath = gMyFileFolder & "\MailBoxes\OutBox"
         If Not System.IO.Directory.Exists(strPath) Then
             System.IO.Directory.CreateDirectory(strPath)
         End If
 
-        strPath = gMyFileOlder & "\MailBoxes\ReadedBox"
+        strPath = gMyFileFolder & "\MailBoxes\ReadedBox"
         If Not System.IO.Directory.Exists(strPath) Then
             System.IO.Directory.CreateDirectory(strPath)
         End If
 
 
-        strPath = gMyFileOlder & "\MailBoxes\RecBox"
+        strPath = gMyFileFolder & "\MailBoxes\RecBox"
         If Not System.IO.Directory.Exists(strPath) Then
             System.IO.Directory.CreateDirectory(strPath)
         End If
 
-        strPath = gMyFileOlder & "\MailBoxes\SendBox"
+        strPath = gMyFileFolder & "\MailBoxes\SendBox"
         If Not System.IO.Directory.Exists(strPath) Then
             System.IO.Directory.CreateDirectory(strPath)
         End If

@@ -20,7 +20,7 @@ Public Module mMain
     Public gMySmtpCheck As Integer
     Public gComplyName As String
     Public gintCreateToSend As Integer
-    Public gMyFileOlder As String
+    Public gMyFileFolder As String
 
     '提醒参数：间隔分钟，公文与公告开关
     Public gtimes, gts1, gts2 As Integer
