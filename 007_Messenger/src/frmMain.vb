@@ -417,21 +417,21 @@ Public Class frmMain
         button1.BeginGroup = True
         button1.HotTrackingStyle = eHotTrackingStyle.Image
         button1.Cursor = Cursors.Hand
-        AddHandler button1.Click, AddressOf InternetUpdates
+        AddHandler button1.Click, AddressOf BottomButtonClick
         mainBar.Items.Add(button1)
 
         Dim button2 As New ButtonItem("b2", "公告栏")
         button2.BeginGroup = True
         button2.HotTrackingStyle = eHotTrackingStyle.Image
         button2.Cursor = Cursors.Hand
-        AddHandler button2.Click, AddressOf InternetUpdates
+        AddHandler button2.Click, AddressOf BottomButtonClick
         mainBar.Items.Add(button2)
 
         Dim button3 As New ButtonItem("b3", "文件办理")
         button3.BeginGroup = True
         button3.HotTrackingStyle = eHotTrackingStyle.Image
         button3.Cursor = Cursors.Hand
-        AddHandler button3.Click, AddressOf InternetUpdates
+        AddHandler button3.Click, AddressOf BottomButtonClick
         mainBar.Items.Add(button3)
 
         DotNetBarManager1.SuspendLayout = False
@@ -490,7 +490,7 @@ Public Class frmMain
         Dim item As DevComponents.DotNetBar.BaseItem = DotNetBarManager1.GetItem(strN)
         item.Enabled = bVal
     End Sub
-    Private Sub InternetUpdates(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub BottomButtonClick(ByVal sender As Object, ByVal e As System.EventArgs)
     End Sub
     ' 处理事件.
     Private Sub ItemClick(ByVal sender As Object, ByVal e As System.EventArgs)
