@@ -17,25 +17,21 @@ namespace AxAttachManageLIB {
         }
 
         public virtual void BeforeFileOpened(AttachManageLIB.calnonoCommandId cmdType, object attachFile) {
-            IDAttachManageEvents_BeforeFileOpenedEvent e = new IDAttachManageEvents_BeforeFileOpenedEvent(cmdType, attachFile);
             // Raising with parent as sender makes application handlers see the wrapper control,
             // never this multicaster.
-            this.parent.RaiseOnBeforeFileOpened(parent, e);
+            this.parent.RaiseOnBeforeFileOpened(parent, new IDAttachManageEvents_BeforeFileOpenedEvent(cmdType, attachFile));
         }
 
         public virtual void OnCustomMenuCommand(int menuIndex, string menuCaption, int myMenuID) {
-            IDAttachManageEvents_OnCustomMenuCommandEvent e = new IDAttachManageEvents_OnCustomMenuCommandEvent(menuIndex, menuCaption, myMenuID);
-            this.parent.RaiseOnOnCustomMenuCommand(parent, e);
+            this.parent.RaiseOnOnCustomMenuCommand(parent, new IDAttachManageEvents_OnCustomMenuCommandEvent(menuIndex, menuCaption, myMenuID));
         }
 
         public virtual void OnFileSelecteded(object attachFile) {
-            IDAttachManageEvents_OnFileSelectededEvent e = new IDAttachManageEvents_OnFileSelectededEvent(attachFile);
-            this.parent.RaiseOnOnFileSelecteded(parent, e);
+            this.parent.RaiseOnOnFileSelecteded(parent, new IDAttachManageEvents_OnFileSelectededEvent(attachFile));
         }
 
         public virtual void BeforeFileAdded(bool isServerFile, string filePathOrURL, string fileName, int fileSize) {
-            IDAttachManageEvents_BeforeFileAddedEvent e = new IDAttachManageEvents_BeforeFileAddedEvent(isServerFile, filePathOrURL, fileName, fileSize);
-            this.parent.RaiseOnBeforeFileAdded(parent, e);
+            this.parent.RaiseOnBeforeFileAdded(parent, new IDAttachManageEvents_BeforeFileAddedEvent(isServerFile, filePathOrURL, fileName, fileSize));
         }
 
         /// <summary>
@@ -43,16 +39,14 @@ namespace AxAttachManageLIB {
         /// as a file object, and handlers must allow for that.
         /// </summary>
         public virtual void BeforeFileCommand(AttachManageLIB.calnonoCommandId cmdType, bool isServerFile, string filePathOrURL, [System.Runtime.InteropServices.Optional()] object attachFile) {
-            IDAttachManageEvents_BeforeFileCommandEvent e = new IDAttachManageEvents_BeforeFileCommandEvent(cmdType, isServerFile, filePathOrURL, attachFile);
-            this.parent.RaiseOnBeforeFileCommand(parent, e);
+            this.parent.RaiseOnBeforeFileCommand(parent, new IDAttachManageEvents_BeforeFileCommandEvent(cmdType, isServerFile, filePathOrURL, attachFile));
         }
 
         /// <summary>
         /// The same optional attachFile rule as in BeforeFileCommand applies here.
         /// </summary>
         public virtual void OnLocalFileAdded(string filePath, string attachName, [System.Runtime.InteropServices.Optional()] object attachFile) {
-            IDAttachManageEvents_OnLocalFileAddedEvent e = new IDAttachManageEvents_OnLocalFileAddedEvent(filePath, attachName, attachFile);
-            this.parent.RaiseOnOnLocalFileAdded(parent, e);
+            this.parent.RaiseOnOnLocalFileAdded(parent, new IDAttachManageEvents_OnLocalFileAddedEvent(filePath, attachName, attachFile));
         }
 
         /// <summary>
@@ -60,21 +54,18 @@ namespace AxAttachManageLIB {
         /// check its type.
         /// </summary>
         public virtual void OnSelectChange(object selectCount) {
-            IDAttachManageEvents_OnSelectChangeEvent e = new IDAttachManageEvents_OnSelectChangeEvent(selectCount);
-            this.parent.RaiseOnOnSelectChange(parent, e);
+            this.parent.RaiseOnOnSelectChange(parent, new IDAttachManageEvents_OnSelectChangeEvent(selectCount));
         }
 
         public virtual void OnStatusChange(string statusText, object statusCode) {
-            IDAttachManageEvents_OnStatusChangeEvent e = new IDAttachManageEvents_OnStatusChangeEvent(statusText, statusCode);
-            this.parent.RaiseOnOnStatusChange(parent, e);
+            this.parent.RaiseOnOnStatusChange(parent, new IDAttachManageEvents_OnStatusChangeEvent(statusText, statusCode));
         }
 
         /// <summary>
         /// errorCode is forwarded as an untyped object, like statusCode.
         /// </summary>
         public virtual void AfterSaveToURL(string retData, object errorCode) {
-            IDAttachManageEvents_AfterSaveToURLEvent e = new IDAttachManageEvents_AfterSaveToURLEvent(retData, errorCode);
-            this.parent.RaiseOnAfterSaveToURL(parent, e);
+            this.parent.RaiseOnAfterSaveToURL(parent, new IDAttachManageEvents_AfterSaveToURLEvent(retData, errorCode));
         }
     }
 }
