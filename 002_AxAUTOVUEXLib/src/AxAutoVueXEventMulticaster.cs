@@ -19,101 +19,83 @@ namespace AxAUTOVUEXLib {
         }
         
         public virtual void BasefileHyperlinkEvent(short nEventType, short nArg1, string szArg2) {
-            _DAutoVueXEvents_BasefileHyperlinkEventEvent e = new _DAutoVueXEvents_BasefileHyperlinkEventEvent(nEventType, nArg1, szArg2);
             // The wrapper, not this multicaster, is passed as sender, so handlers see the control
             // they subscribed to.
-            parent.RaiseOnBasefileHyperlinkEvent(parent, e);
+            parent.RaiseOnBasefileHyperlinkEvent(parent, new _DAutoVueXEvents_BasefileHyperlinkEventEvent(nEventType, nArg1, szArg2));
         }
         
         public virtual void CrossProbeEvent(short nEventType) {
-            _DAutoVueXEvents_CrossProbeEventEvent e = new _DAutoVueXEvents_CrossProbeEventEvent(nEventType);
-            parent.RaiseOnCrossProbeEvent(parent, e);
+            parent.RaiseOnCrossProbeEvent(parent, new _DAutoVueXEvents_CrossProbeEventEvent(nEventType));
         }
         
         /// <summary>
         /// The percent value is forwarded as received. Nothing here clamps it to a range.
         /// </summary>
         public virtual void OnFileLoadProgress(double percent) {
-            _DAutoVueXEvents_OnFileLoadProgressEvent e = new _DAutoVueXEvents_OnFileLoadProgressEvent(percent);
-            parent.RaiseOnOnFileLoadProgress(parent, e);
+            parent.RaiseOnOnFileLoadProgress(parent, new _DAutoVueXEvents_OnFileLoadProgressEvent(percent));
         }
         
         /// <summary>
         /// String arguments, including a null or empty file name, are passed through unchanged.
         /// </summary>
         public virtual void OnNewDocument(string szFileName) {
-            _DAutoVueXEvents_OnNewDocumentEvent e = new _DAutoVueXEvents_OnNewDocumentEvent(szFileName);
-            parent.RaiseOnOnNewDocument(parent, e);
+            parent.RaiseOnOnNewDocument(parent, new _DAutoVueXEvents_OnNewDocumentEvent(szFileName));
         }
         
         public virtual void OnMouseMove(double xPos, double yPos) {
-            _DAutoVueXEvents_OnMouseMoveEvent e = new _DAutoVueXEvents_OnMouseMoveEvent(xPos, yPos);
-            parent.RaiseOnOnMouseMove(parent, e);
+            parent.RaiseOnOnMouseMove(parent, new _DAutoVueXEvents_OnMouseMoveEvent(xPos, yPos));
         }
         
         public virtual void OnMMButtonDblClk(double xPos, double yPos) {
-            _DAutoVueXEvents_OnMMButtonDblClkEvent e = new _DAutoVueXEvents_OnMMButtonDblClkEvent(xPos, yPos);
-            parent.RaiseOnOnMMButtonDblClk(parent, e);
+            parent.RaiseOnOnMMButtonDblClk(parent, new _DAutoVueXEvents_OnMMButtonDblClkEvent(xPos, yPos));
         }
         
         public virtual void OnMMButtonUp(double xPos, double yPos) {
-            _DAutoVueXEvents_OnMMButtonUpEvent e = new _DAutoVueXEvents_OnMMButtonUpEvent(xPos, yPos);
-            parent.RaiseOnOnMMButtonUp(parent, e);
+            parent.RaiseOnOnMMButtonUp(parent, new _DAutoVueXEvents_OnMMButtonUpEvent(xPos, yPos));
         }
         
         public virtual void OnMMButtonDown(double xPos, double yPos) {
-            _DAutoVueXEvents_OnMMButtonDownEvent e = new _DAutoVueXEvents_OnMMButtonDownEvent(xPos, yPos);
-            parent.RaiseOnOnMMButtonDown(parent, e);
+            parent.RaiseOnOnMMButtonDown(parent, new _DAutoVueXEvents_OnMMButtonDownEvent(xPos, yPos));
         }
         
         public virtual void OnRMButtonDblClk(double xPos, double yPos) {
-            _DAutoVueXEvents_OnRMButtonDblClkEvent e = new _DAutoVueXEvents_OnRMButtonDblClkEvent(xPos, yPos);
-            parent.RaiseOnOnRMButtonDblClk(parent, e);
+            parent.RaiseOnOnRMButtonDblClk(parent, new _DAutoVueXEvents_OnRMButtonDblClkEvent(xPos, yPos));
         }
         
         public virtual void OnRMButtonUp(double xPos, double yPos) {
-            _DAutoVueXEvents_OnRMButtonUpEvent e = new _DAutoVueXEvents_OnRMButtonUpEvent(xPos, yPos);
-            parent.RaiseOnOnRMButtonUp(parent, e);
+            parent.RaiseOnOnRMButtonUp(parent, new _DAutoVueXEvents_OnRMButtonUpEvent(xPos, yPos));
         }
         
         public virtual void OnRMButtonDown(double xPos, double yPos) {
-            _DAutoVueXEvents_OnRMButtonDownEvent e = new _DAutoVueXEvents_OnRMButtonDownEvent(xPos, yPos);
-            parent.RaiseOnOnRMButtonDown(parent, e);
+            parent.RaiseOnOnRMButtonDown(parent, new _DAutoVueXEvents_OnRMButtonDownEvent(xPos, yPos));
         }
         
         public virtual void OnLMButtonDblClk(double xPos, double yPos) {
-            _DAutoVueXEvents_OnLMButtonDblClkEvent e = new _DAutoVueXEvents_OnLMButtonDblClkEvent(xPos, yPos);
-            parent.RaiseOnOnLMButtonDblClk(parent, e);
+            parent.RaiseOnOnLMButtonDblClk(parent, new _DAutoVueXEvents_OnLMButtonDblClkEvent(xPos, yPos));
         }
         
         public virtual void OnLMButtonUp(double xPos, double yPos) {
-            _DAutoVueXEvents_OnLMButtonUpEvent e = new _DAutoVueXEvents_OnLMButtonUpEvent(xPos, yPos);
-            parent.RaiseOnOnLMButtonUp(parent, e);
+            parent.RaiseOnOnLMButtonUp(parent, new _DAutoVueXEvents_OnLMButtonUpEvent(xPos, yPos));
         }
         
         public virtual void OnLMButtonDown(double xPos, double yPos) {
-            _DAutoVueXEvents_OnLMButtonDownEvent e = new _DAutoVueXEvents_OnLMButtonDownEvent(xPos, yPos);
-            parent.RaiseOnOnLMButtonDown(parent, e);
+            parent.RaiseOnOnLMButtonDown(parent, new _DAutoVueXEvents_OnLMButtonDownEvent(xPos, yPos));
         }
         
         public virtual void BookmarkFired(string szFileName) {
-            _DAutoVueXEvents_BookmarkFiredEvent e = new _DAutoVueXEvents_BookmarkFiredEvent(szFileName);
-            parent.RaiseOnBookmarkFired(parent, e);
+            parent.RaiseOnBookmarkFired(parent, new _DAutoVueXEvents_BookmarkFiredEvent(szFileName));
         }
         
         public virtual void FlipChanged(short nNewFlip) {
-            _DAutoVueXEvents_FlipChangedEvent e = new _DAutoVueXEvents_FlipChangedEvent(nNewFlip);
-            parent.RaiseOnFlipChanged(parent, e);
+            parent.RaiseOnFlipChanged(parent, new _DAutoVueXEvents_FlipChangedEvent(nNewFlip));
         }
         
         public virtual void RotateChanged(short nNewRotate) {
-            _DAutoVueXEvents_RotateChangedEvent e = new _DAutoVueXEvents_RotateChangedEvent(nNewRotate);
-            parent.RaiseOnRotateChanged(parent, e);
+            parent.RaiseOnRotateChanged(parent, new _DAutoVueXEvents_RotateChangedEvent(nNewRotate));
         }
         
         public virtual void PageChanged(short nNewPage) {
-            _DAutoVueXEvents_PageChangedEvent e = new _DAutoVueXEvents_PageChangedEvent(nNewPage);
-            parent.RaiseOnPageChanged(parent, e);
+            parent.RaiseOnPageChanged(parent, new _DAutoVueXEvents_PageChangedEvent(nNewPage));
         }
         
         /// <summary>
@@ -122,26 +104,22 @@ namespace AxAUTOVUEXLib {
         /// max.
         /// </summary>
         public virtual void ExtentsChanged(double extMinX, double extMinY, double extMaxX, double extMaxY) {
-            _DAutoVueXEvents_ExtentsChangedEvent e = new _DAutoVueXEvents_ExtentsChangedEvent(extMinX, extMinY, extMaxX, extMaxY);
-            parent.RaiseOnExtentsChanged(parent, e);
+            parent.RaiseOnExtentsChanged(parent, new _DAutoVueXEvents_ExtentsChangedEvent(extMinX, extMinY, extMaxX, extMaxY));
         }
         
         public virtual void HelpString(string szMsg) {
-            _DAutoVueXEvents_HelpStringEvent e = new _DAutoVueXEvents_HelpStringEvent(szMsg);
-            parent.RaiseOnHelpString(parent, e);
+            parent.RaiseOnHelpString(parent, new _DAutoVueXEvents_HelpStringEvent(szMsg));
         }
         
         public virtual void StatusChanged(short nNewStatus) {
-            _DAutoVueXEvents_StatusChangedEvent e = new _DAutoVueXEvents_StatusChangedEvent(nNewStatus);
-            parent.RaiseOnStatusChanged(parent, e);
+            parent.RaiseOnStatusChanged(parent, new _DAutoVueXEvents_StatusChangedEvent(nNewStatus));
         }
         
         /// <summary>
         /// The old mode comes before the new mode, matching the event object's constructor order.
         /// </summary>
         public virtual void ModeChanged(short nOldMode, short nNewMode) {
-            _DAutoVueXEvents_ModeChangedEvent e = new _DAutoVueXEvents_ModeChangedEvent(nOldMode, nNewMode);
-            parent.RaiseOnModeChanged(parent, e);
+            parent.RaiseOnModeChanged(parent, new _DAutoVueXEvents_ModeChangedEvent(nOldMode, nNewMode));
         }
     }
 }
