@@ -19,41 +19,35 @@ namespace AxAVCOMPAREXLib
         
         public virtual void FlipChanged(short nNewFlip)
         {
-            _DAvCompareXEvents_FlipChangedEvent e = new _DAvCompareXEvents_FlipChangedEvent(nNewFlip);
             // The hosting control, not this object, is passed as sender, so handlers see the
             // control that raised the event.
-            parent.RaiseOnFlipChanged(parent, e);
+            parent.RaiseOnFlipChanged(parent, new _DAvCompareXEvents_FlipChangedEvent(nNewFlip));
         }
         
         public virtual void RotateChanged(short nNewRotate)
         {
-            _DAvCompareXEvents_RotateChangedEvent e = new _DAvCompareXEvents_RotateChangedEvent(nNewRotate);
-            parent.RaiseOnRotateChanged(parent, e);
+            parent.RaiseOnRotateChanged(parent, new _DAvCompareXEvents_RotateChangedEvent(nNewRotate));
         }
         
         public virtual void PageChanged(short nNewPage)
         {
-            _DAvCompareXEvents_PageChangedEvent e = new _DAvCompareXEvents_PageChangedEvent(nNewPage);
-            parent.RaiseOnPageChanged(parent, e);
+            parent.RaiseOnPageChanged(parent, new _DAvCompareXEvents_PageChangedEvent(nNewPage));
         }
         
         public virtual void ExtentsChanged(double extMinX, double extMinY, double extMaxX, double extMaxY)
         {
             // The minimum and maximum corners are passed on unchanged, in this order.
-            _DAvCompareXEvents_ExtentsChangedEvent e = new _DAvCompareXEvents_ExtentsChangedEvent(extMinX, extMinY, extMaxX, extMaxY);
-            parent.RaiseOnExtentsChanged(parent, e);
+            parent.RaiseOnExtentsChanged(parent, new _DAvCompareXEvents_ExtentsChangedEvent(extMinX, extMinY, extMaxX, extMaxY));
         }
         
         public virtual void HelpString(string szMsg)
         {
-            _DAvCompareXEvents_HelpStringEvent e = new _DAvCompareXEvents_HelpStringEvent(szMsg);
-            parent.RaiseOnHelpString(parent, e);
+            parent.RaiseOnHelpString(parent, new _DAvCompareXEvents_HelpStringEvent(szMsg));
         }
         
         public virtual void StatusChanged(short nNewStatus)
         {
-            _DAvCompareXEvents_StatusChangedEvent e = new _DAvCompareXEvents_StatusChangedEvent(nNewStatus);
-            parent.RaiseOnStatusChanged(parent, e);
+            parent.RaiseOnStatusChanged(parent, new _DAvCompareXEvents_StatusChangedEvent(nNewStatus));
         }
     }
 }
