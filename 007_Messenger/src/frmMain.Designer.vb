@@ -7,6 +7,9 @@ Partial Class frmMain
 			If Not (components Is Nothing) Then
 				components.Dispose()
 			End If
+			' Under Mono the tray icon does not join components; one left to the finalizer keeps the
+			' program from ending.
+			NoIcon.Dispose()
 		End If
 		MyBase.Dispose(disposing)
 	End Sub

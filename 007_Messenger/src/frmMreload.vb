@@ -125,7 +125,7 @@ Public Class frmMreload
         gfrmMain = New frmMain
         gfrmMain.Show()
         gfrmMain.Visible = False
-        Me.Visible = False
+        Me.Close()
         Cursor.Current = System.Windows.Forms.Cursors.Default
     End Sub
     Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click

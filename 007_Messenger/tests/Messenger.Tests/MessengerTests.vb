@@ -229,6 +229,9 @@ Public Class MessengerTests
                   Assert.Contains("soft@vendor-a.example", seen(0))
                   Assert.Equal("x", seen(1))
                   Assert.NotSame(main, gfrmMain)
+                  ' The old window takes input again once the dialog has ended.
+                  Dim isEnabled As Reflection.MethodInfo = GetType(Form).Assembly.GetType("System.Windows.Forms.XplatUI").GetMethod("IsEnabled", Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic)
+                  Assert.True(CBool(isEnabled.Invoke(Nothing, New Object() {main.Handle})))
                   Assert.Equal("zhang|123", StoredLogin())
                   Assert.Equal("msguser|msgpass", Local("SELECT F03 || '|' || F04 FROM tzMsetsystem"))
               End Sub)
