@@ -322,8 +322,10 @@ Namespace Global.DevComponents.DotNetBar
         End Sub
 
         Private Sub mCloseTimer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles mCloseTimer.Tick
-            mCloseTimer.Stop()
+            ' Under Mono a form does not close while another form is modal and active; the next tick
+            ' tries again.
             Close()
+            If IsDisposed Then mCloseTimer.Stop()
         End Sub
     End Class
 
